@@ -65,14 +65,12 @@ Module LSLIN
     Public Const HELP_HELPONHELP As Short = 4
     Public Const HELP_SETINDEX As Short = 5
 
-    Public Declare Function WinHelp Lib "user32"  Alias "WinHelpA"(ByVal hWnd As Integer, ByVal lpHelpFile As String, ByVal wCommand As Integer, ByVal dwData As Integer) As Integer
     Public Const HELP_KEY As Short = &H101
 
     Public Const HideReadOnly As Integer = &H4
     Public Const OverWritePrompt As Integer = &H2
     Public Const PathMustExist As Integer = &H800
     Public Const FileMustExist As Integer = &H1000
-    Declare Function GetTempPath Lib "kernel32" Alias "GetTempPathA" (ByVal nBufferLength As Integer, ByVal lpBuffer As String) As Integer
     Public XYErr As Boolean
     Public PGPlotAlreadyShown As Boolean
     Public ILinLog As Short

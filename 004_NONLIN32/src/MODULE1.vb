@@ -2,7 +2,6 @@ Option Strict Off
 Option Explicit On
 Imports VB = Microsoft.VisualBasic
 Module Module1
-	Private Declare Function GetTempPath Lib "kernel32.dll"  Alias "GetTempPathA"(ByVal nBufferLength As Integer, ByVal lpBuffer As String) As Integer
 	
 	
 	Function GetTempDir() As String
