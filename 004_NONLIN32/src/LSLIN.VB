@@ -255,7 +255,7 @@ Module LSLIN
         XYErr = False
         VBFitPath = My.Application.Info.DirectoryPath
         VBFitPath = Trim(VBFitPath)
-        If Microsoft.VisualBasic.Right(VBFitPath, 1) <> "\" Then VBFitPath = VBFitPath & "\"
+        If Microsoft.VisualBasic.Right(VBFitPath, 1) <> IO.Path.DirectorySeparatorChar Then VBFitPath = VBFitPath & IO.Path.DirectorySeparatorChar
         frmStart.Show() ' Load frmStart
     End Sub
     Public Sub MyHelp()
