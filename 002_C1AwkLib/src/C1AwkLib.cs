@@ -32,6 +32,41 @@ namespace C1AwkLib {
         [DispId(21)]
         [SpecialName()]
         double get_Eval([MarshalAs(UnmanagedType.BStr)] string Expression);
+
+        [DispId(1)]
+        string FS { [return: MarshalAs(UnmanagedType.BStr)] get; [param: MarshalAs(UnmanagedType.BStr)] set; }
+
+        [DispId(2)]
+        string L { [return: MarshalAs(UnmanagedType.BStr)] get; [param: MarshalAs(UnmanagedType.BStr)] set; }
+
+        [DispId(3)]
+        short NF { get; }
+
+        [DispId(4)]
+        [SpecialName()]
+        [return: MarshalAs(UnmanagedType.BStr)]
+        string get_F(short index);
+    }
+
+    /// <summary>
+    /// The coclass interface: creating a C1Awk creates a C1AwkClass.
+    /// </summary>
+    [ComImport()]
+    [Guid("C6EBD990-AE07-40E7-964D-CFDFD8E344A8")]
+    [CoClass(typeof(C1AwkClass))]
+    public interface C1Awk : IC1Awk, _C1AwkEvents_Event {
+    }
+
+    /// <summary>
+    /// The events of _C1AwkEvents as .NET events.
+    /// </summary>
+    [ComVisible(false)]
+    public interface _C1AwkEvents_Event {
+        event _C1AwkEvents_BeginEventHandler Begin;
+        event _C1AwkEvents_ScanEventHandler Scan;
+        event _C1AwkEvents_EndEventHandler End;
+        event _C1AwkEvents_ErrorEventHandler Error;
+        event _C1AwkEvents_VariableEventHandler Variable;
     }
 
     /// <summary>
@@ -63,6 +98,27 @@ namespace C1AwkLib {
         [DispId(21)]
         [SpecialName()]
         public virtual extern double get_Eval([MarshalAs(UnmanagedType.BStr)] string Expression);
+
+        [DispId(1)]
+        public virtual extern string FS { [MethodImpl(MethodImplOptions.InternalCall)] [return: MarshalAs(UnmanagedType.BStr)] get; [MethodImpl(MethodImplOptions.InternalCall)] [param: MarshalAs(UnmanagedType.BStr)] set; }
+
+        [DispId(2)]
+        public virtual extern string L { [MethodImpl(MethodImplOptions.InternalCall)] [return: MarshalAs(UnmanagedType.BStr)] get; [MethodImpl(MethodImplOptions.InternalCall)] [param: MarshalAs(UnmanagedType.BStr)] set; }
+
+        [DispId(3)]
+        public virtual extern short NF { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        [DispId(4)]
+        [SpecialName()]
+        [return: MarshalAs(UnmanagedType.BStr)]
+        public virtual extern string get_F(short index);
+
+        public virtual extern event _C1AwkEvents_BeginEventHandler Begin;
+        public virtual extern event _C1AwkEvents_ScanEventHandler Scan;
+        public virtual extern event _C1AwkEvents_EndEventHandler End;
+        public virtual extern event _C1AwkEvents_ErrorEventHandler Error;
+        public virtual extern event _C1AwkEvents_VariableEventHandler Variable;
     }
     
     /// <summary>
