@@ -1298,6 +1298,10 @@ ErrorHandler:
 	Private Sub mnyOptShowSum_Click()
 	End Sub
 
+	' The Designer wires this to the never-shown Export item; nothing reaches it.
+	Private Sub mnuExport_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	End Sub
+
 
 	Private Sub vsPrn_MouseDownEvent(ByVal eventSender As System.Object, ByVal eventArgs As AxVSPrinter8Lib._IVSPrinterEvents_MouseDownEvent) Handles vsPrn.MouseDownEvent
 		' Button 2 is the right mouse button, and a shift value of 1 means the Shift key is held
