@@ -15,7 +15,7 @@ Imports System.Reflection
 <Assembly: System.Reflection.AssemblyCompanyAttribute("NONLIN32"),  _
  Assembly: System.Reflection.AssemblyConfigurationAttribute("Debug"),  _
  Assembly: System.Reflection.AssemblyFileVersionAttribute("1.0.0.0"),  _
- Assembly: System.Reflection.AssemblyInformationalVersionAttribute("1.0.0+67cefce614efaa99539fa911a89653fb03fa517c"),  _
+ Assembly: System.Reflection.AssemblyInformationalVersionAttribute("1.0.0+12fa0fb81d1d4738a70ee8071bd55de01d740581"),  _
  Assembly: System.Reflection.AssemblyProductAttribute("NONLIN32"),  _
  Assembly: System.Reflection.AssemblyTitleAttribute("NONLIN32"),  _
  Assembly: System.Reflection.AssemblyVersionAttribute("1.0.0.0")> 
