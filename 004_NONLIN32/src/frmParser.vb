@@ -207,6 +207,35 @@ Friend Class frmParser
 mError:
 	End Sub
 
+	Private Sub cmdSaveEq_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+
+        ' Any error, including from the file dialog or save, ends the handler without a message.
+        On Error GoTo mError
+        CMDialog1Save.Filter = "All Files (*.*)|*.*|Equation Files (*.eqf)|*.eqf"
+        CMDialog1Save.FilterIndex = 1
+        If CMDialog1Save.ShowDialog() = System.Windows.Forms.DialogResult.Cancel Then Exit Sub
+        Me.SaveEqFile(CMDialog1Save.FileName)
+
+        Exit Sub
+mError:
+	End Sub
+
+	' The counterpart of OpenEqFile: the equation box's lines go to the file through TextFile.
+	Private Sub SaveEqFile(ByRef FName As String)
+		Dim bufstr As String
+		Dim mLines As Short
+		Dim K As Short
+
+		bufstr = txtEquation.Text
+		SetEq(bufstr, mLines)
+		LSLIN.objTextFile.CreateNew(mLines)
+		For K = 1 To mLines
+			LSLIN.objTextFile(K) = FuncStr(K)
+		Next K
+		LSLIN.objTextFile.Save(FName)
+		If LSLIN.objTextFile.ErrorNum <> 0 Then MsgBox(LSLIN.objTextFile.ErrorMsg, MsgBoxStyle.Information, "TextFile Object Demo")
+	End Sub
+
 	Private Sub cmdParseVal_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdParseVal.Click
 
         ErrFlag = 0
