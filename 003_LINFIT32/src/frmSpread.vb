@@ -271,7 +271,6 @@ cdlgSprdOpenErr:
         LoadSpreadCaption()
         ' These flags are reached after both the in-place save and the dialog save, but not when
         ' the dialog is cancelled.
-        FileInProgress = True
         FileInProgram = True
         WorkbookChanged = False
         MySaveAs = False
@@ -307,7 +306,6 @@ StartSave:
             FileType = FileTypeTemp
         End If
         LoadSpreadCaption()
-        FileInProgress = True
         FileInProgram = True
         WorkbookChanged = False
         MySaveAs = False

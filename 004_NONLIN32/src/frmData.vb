@@ -209,7 +209,7 @@ Friend Class frmData
 
             Dim result As DialogResult = CMDialog1Open.ShowDialog()
 
-            If result = Windows.Forms.DialogResult.Cancel Then
+            If result = System.Windows.Forms.DialogResult.Cancel Then
                 Exit Sub
             End If
 
@@ -249,7 +249,7 @@ Done:
         CMDialog1Save.Filter = "Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
         CMDialog1Save.FilterIndex = 1
         Dim result As DialogResult = CMDialog1Save.ShowDialog()
-        If result = Windows.Forms.DialogResult.Cancel Then
+        If result = System.Windows.Forms.DialogResult.Cancel Then
             Exit Sub
         End If
         FName = CMDialog1Save.FileName
