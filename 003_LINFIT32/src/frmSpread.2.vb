@@ -55,7 +55,7 @@ Partial Friend Class frmSpread
         ' the form's window handle.
         hwndvb6 = Me.Handle.ToInt32
         dumm = "dummy"
-        response = LSLIN.WinHelp(hwndvb6, dumm, LSLIN.HELP_QUIT, 0)
+        response = WinHelp(hwndvb6, dumm, LSLIN.HELP_QUIT, 0)
 
         ' Closing this form brings the home screen back.
         frmHome.Show()

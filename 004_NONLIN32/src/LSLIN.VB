@@ -256,7 +256,7 @@ Module LSLIN
         VBFitPath = My.Application.Info.DirectoryPath
         VBFitPath = Trim(VBFitPath)
         If Microsoft.VisualBasic.Right(VBFitPath, 1) <> IO.Path.DirectorySeparatorChar Then VBFitPath = VBFitPath & IO.Path.DirectorySeparatorChar
-        frmStart.Show() ' Load frmStart
+        frmStart.ShowDialog() ' Load frmStart
     End Sub
     Public Sub MyHelp()
         Dim X As Short

@@ -334,7 +334,7 @@ mExit:
 		Dim ret As Short
 
 		' WinHelp command 2 closes help opened for this window.
-		ret = LSLIN.WinHelp(Handle.ToInt32, "dummy", 2, 0)
+		ret = WinHelp(Handle.ToInt32, "dummy", 2, 0)
 	End Sub
 	
 	Private Sub optAnalyDeriv_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles optAnalyDeriv.CheckedChanged
