@@ -509,7 +509,7 @@ Iloop:
             If ModeSet Then
                 store_mode(MODE, imode, Yerr, 1, False)
                 If MODE <> 1 Or imode <> 3 Then
-                    SIG(nsel, Yerr, MODE, imode, Y(1), SIGMAY(1), KM, k1)
+                    SIG(nsel, Yerr, MODE, imode, Y, SIGMAY, KM, k1)
                 End If
             End If
 
@@ -524,7 +524,7 @@ Iloop:
                 If ModeXSet Then
                     store_modeX(imodeX, Xerr, 1, False)
                     If imodeX <> 3 Then
-                        SIG(nsel, Xerr, 1, imode, X(1), SIGMAX(1), KM, k1)
+                        SIG(nsel, Xerr, 1, imode, X, SIGMAX, KM, k1)
                     End If
 
                 End If

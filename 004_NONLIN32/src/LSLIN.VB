@@ -34,28 +34,14 @@ Module LSLIN
     Public CancelQuit As Boolean
 
     Public Declare Sub TRAPXY Lib "fitcom32.dll" Alias "_trapxy@16" (ByRef X As Single, ByRef Y As Single, ByVal mystring As String, ByRef ierr As Short)
-    Public Declare Sub trapint Lib "fitcom32.dll" Alias "_trapint@12" (ByVal mystring As String, ByRef intout As Short, ByRef ierr As Short)
-    Public Declare Sub trapreal Lib "fitcom32.dll" Alias "_trapreal@12" (ByVal mystring As String, ByRef xmy As Single, ByRef ierr As Short)
-    Public Declare Sub SIG Lib "fitcom32.dll" Alias "_sig@32" (ByRef npts As Short, ByRef Yerr As Single, ByRef MODE As Short, ByRef imode As Short, ByRef Y As Single, ByRef SIGMAY As Single, ByRef MM As Short, ByRef izerr As Short)
     Public Declare Sub DATA2STR Lib "fitcom32.dll" Alias "_data2str@28" (ByVal mystring As String, ByRef xmy As Single, ByRef ymy As Single, ByRef mysig As Single, ByRef mysigX As Single, ByRef ifsig As Short, ByRef ierr As Short)
-    Public Declare Sub trapzero Lib "fitcom32.dll" Alias "_trapzero@36" (ByRef X As Single, ByRef Y As Single, ByRef SIGMAY As Single, ByRef jf As Short, ByRef npts As Short, ByRef KM As Short, ByRef ixerr As Short, ByRef iyerr As Short, ByRef isigerr As Short)
     Public Declare Sub lslinw Lib "fitlin32.dll" Alias "_lslinw@72" (ByRef X As Single, ByRef Y As Single, ByRef SIGMAY As Single, ByRef npts As Short, ByRef MODE As Short, ByRef NTOT As Short, ByRef NCON As Short, ByRef AA As Single, ByRef Sigfia As Single, ByRef IA As Short, ByRef jf As Short, ByRef CHISQ As Single, ByRef pchi As Single, ByRef yfit As Single, ByRef KM As Short, ByRef KN As Short, ByRef SIGMAX As Single, ByRef KMX As Short)
 
     Public Declare Sub Funcslbuf Lib "fitlin32.dll" Alias "_funcslbuf@24" (ByRef Z As Single, ByRef AA As Single, ByRef yfit As Single, ByRef dyda As Single, ByRef jf As Short, ByRef KN As Short)
-    Public Declare Sub lsnonw Lib "fitnon32.dll" Alias "_lsnonw@72" (ByRef X As Single, ByRef Y As Single, ByRef SIGMAY As Single, ByRef npts As Short, ByRef MODE As Short, ByRef NTOT As Short, ByRef NCON As Short, ByRef AA As Single, ByRef Sigfia As Single, ByRef IA As Short, ByRef jf As Short, ByRef CHISQ As Single, ByRef pchi As Single, ByRef flamda As Single, ByRef niter As Short, ByRef yfit As Single, ByRef KM As Short, ByRef KN As Short)
     Public Declare Sub Funcsnbuf Lib "fitnon32.dll" Alias "_funcsnbuf@28" (ByRef Z As Single, ByRef AA As Single, ByRef FUNCTN As Single, ByRef dyda As Single, ByRef jf As Short, ByRef NTOT As Short, ByRef KN As Short)
-    Public Declare Sub chkparm Lib "fitnon32.dll" Alias "_chkparm@20" (ByVal InString As String, ByRef nterms As Short, ByRef KN As Short, ByVal ErrString As String, ByRef ErrFlag As Short)
-    Public Declare Sub tparsebuf Lib "fitnon32.dll" Alias "_tparsebuf@32" (ByVal InString As String, ByRef AA As Single, ByRef Z As Single, ByRef KN As Short, ByRef nterms As Short, ByRef funcVal As Double, ByVal ErrString As String, ByRef ErrFlag As Short)
-    Public Declare Sub holdstringbuf Lib "fitnon32.dll" Alias "_holdstringbuf@16" (ByVal InString As String, ByVal ErrString As String, ByRef iputget As Short, ByRef ident As Short)
-
-    Public Declare Sub maprootbuf Lib "fitnon32.dll" Alias "_maprootbuf@4" (ByRef IMapRoot As Short)
-    Public Declare Sub DelTemp Lib "pgp32.dll" Alias "_deltemp@4" (ByRef NoDel As Short)
-    Public Declare Sub DelTemp2 Lib "pgp32.dll" Alias "_deltemp2@4" (ByRef NoDel As Short)
 
 
-    Public Declare Sub myexist Lib "pgp32.dll" Alias "_myexist@8" (ByVal FName As String, ByRef IntErr As Short)
-    Public Declare Sub pgdat Lib "pgp32.dll" Alias "_pgdat@20" (ByRef X As Single, ByRef Y As Single, ByRef SIG As Single, ByRef npts As Short, ByRef ifsig As Short)
-    Public Declare Sub AutoscalePG Lib "pgp32.dll" Alias "_autoscale@32" (ByRef Z As Single, ByRef ZErr As Single, ByRef npts As Short, ByRef KM As Short, ByRef zgrmin As Single, ByRef zgrmax As Single, ByRef linlog As Short, ByRef ebar As Short)
+
     Public Declare Sub lybanon Lib "effecvar.dll" Alias "_lybanon@68" (ByRef X As Single, ByRef Y As Single, ByRef SIGX As Single, ByRef sigy As Single, ByRef npts As Short, ByRef MODE As Short, ByRef NTOT As Short, ByRef NCON As Short, ByRef jf As Short, ByRef IA As Short, ByRef KM As Short, ByRef KN As Short, ByRef yfit As Single, ByRef a As Single, ByRef Sigfia As Single, ByRef chisqxy As Single, ByRef pchi As Single)
     Public Declare Sub joliette Lib "effecvar.dll" Alias "_joliette@56" (ByRef X As Single, ByRef Y As Single, ByRef SIGX As Single, ByRef sigy As Single, ByRef npts As Short, ByRef NTOT As Short, ByRef a As Single, ByRef Sigfia As Single, ByRef jf As Short, ByRef CHISQ As Single, ByRef pchi As Single, ByRef yfit As Single, ByRef KM As Short, ByRef KN As Short)
 

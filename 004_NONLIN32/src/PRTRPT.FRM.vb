@@ -107,7 +107,7 @@ Friend Class frmPrintSet
         Dim I As Short
         Dim iStatus As Short
         S.Value = Trim(txtFrom.Text)
-        Call LSLIN.trapint(S.Value, I, iStatus)
+        Call trapint(S.Value, I, iStatus)
         ' A page is kept only when trapint gives status 0 and the page lies in 1..IMax. Otherwise
         ' the text goes back to the last accepted page and focus returns, so the user cannot leave
         ' the box with a bad value.
@@ -139,7 +139,7 @@ Friend Class frmPrintSet
 
         S.Value = Trim(txtNumCopies.Text)
         iStatus = 0
-        Call LSLIN.trapint(S.Value, N, iStatus)
+        Call trapint(S.Value, N, iStatus)
         If iStatus = 0 And N > 0 And N <= 20 Then
             NumCopies = N
             txtNumCopies.Text = Trim(Str(NumCopies))
@@ -172,7 +172,7 @@ Friend Class frmPrintSet
         Dim iStatus As Short
         S.Value = Trim(txtTo.Text)
         iStatus = 0
-        Call LSLIN.trapint(S.Value, E, iStatus)
+        Call trapint(S.Value, E, iStatus)
         ' The end page must also be no lower than IBegin, so the range never runs backwards.
         If iStatus = 0 And E > 0 And E <= IMax And E >= IBegin Then
             IEnd = E

@@ -291,13 +291,13 @@ Done:
         If mode = 1 And modeX = 3 Then
             'do nothing--we assume the errors has already been switched manually by the user
         Else
-            SIG(npts, error_Renamed, mode, modeX, Y(1), SIGMAY(1), KM, Ndum)
+            SIG(npts, error_Renamed, mode, modeX, Y, SIGMAY, KM, Ndum)
         End If
         STOREDAT.store_xysig(X, Y, SIGMAY, KM, 0)
         If XYErr = True Then
             ' Typed X errors (type 3) stay as stored. Types 1 and 2 are rederived from the new X
             ' values.
-            If typeX <> 3 Then SIG(npts, errorX, 1, typeX, X(1), SIGMAX(1), KM, Ndum)
+            If typeX <> 3 Then SIG(npts, errorX, 1, typeX, X, SIGMAX, KM, Ndum)
             STOREDAT.store_sigX(SIGMAX, KM, 0)
         End If
         cleargrid()
@@ -750,7 +750,7 @@ NextLine:
             Next I
         ElseIf mode >= -1 Then
             'set the sig according to the error mode
-            SIG(npoints, error_Renamed, mode, modeX, Y(1), SIGMAY(1), KM, TooFew)
+            SIG(npoints, error_Renamed, mode, modeX, Y, SIGMAY, KM, TooFew)
             If TooFew = 1 Then MsgBox(msg)
         End If
 
@@ -776,7 +776,7 @@ NextLine:
                     End If
                 Next I
             ElseIf typeX > 0 And typeX < 3 Then
-                SIG(npoints, errorX, 1, typeX, X(1), SIGMAX(1), KM, TooFew)
+                SIG(npoints, errorX, 1, typeX, X, SIGMAX, KM, TooFew)
                 If TooFew = 1 Then MsgBox(msg)
             End If
         End If
@@ -1318,10 +1318,10 @@ RetryGet:   Prompt = "Please edit point."
                     X(I) = tempy
                     ' Editing X or Y rederives the matching derived errors so they follow the new
                     ' value.
-                    If XYErr And typeX <> 3 Then SIG(npts, errorX, 1, typeX, X(1), SIGMAX(1), KM, SigFlag)
+                    If XYErr And typeX <> 3 Then SIG(npts, errorX, 1, typeX, X, SIGMAX, KM, SigFlag)
                 ElseIf col = JColY Then
                     Y(I) = tempy
-                    If mode <> 1 Or (mode = 1 And modeX <> 3) Then SIG(npts, error_Renamed, mode, modeX, Y(1), SIGMAY(1), KM, SigFlag)
+                    If mode <> 1 Or (mode = 1 And modeX <> 3) Then SIG(npts, error_Renamed, mode, modeX, Y, SIGMAY, KM, SigFlag)
                 ElseIf col = JColYerr Then
                     If tempy <= 0 Then
                         Prompt = "The Y error cannot be zero or negative; The program divides"

@@ -82,7 +82,7 @@ Friend Class frmErrorMode
 					Return
 				End If
 				TValue = NewString.Value
-				LSLIN.trapreal(TValue, errtypesngl, CheckError)
+				trapreal(TValue, errtypesngl, CheckError)
 				NewString.Value = TValue
 				If CheckError = 1 Then
 					MsgBox("Data Entry Error, Please try again")
@@ -114,7 +114,7 @@ Friend Class frmErrorMode
 					Return
 				End If
 				TValue = NewString.Value
-				LSLIN.trapreal(TValue, errtypesngl, CheckError)
+				trapreal(TValue, errtypesngl, CheckError)
 				NewString.Value = TValue
 				If CheckError = 1 Then
 					MsgBox("Data Entry Error, Please try again")
@@ -179,7 +179,7 @@ Friend Class frmErrorMode
 			Else
 				' All other modes have their Y errors recomputed from the new mode, type and
 				' value, then written back.
-				LSLIN.SIG(errmode, errtypesngl, NewErrorMode, NewErrorType, Y(1), SIGMAY(1), KM, NewErrorFlag)
+				SIG(errmode, errtypesngl, NewErrorMode, NewErrorType, Y, SIGMAY, KM, NewErrorFlag)
 				irw = 0
 				Call store_xysig(X, Y, SIGMAY, KM, irw)
 			End If

@@ -176,7 +176,7 @@ Friend Class frmFit
 			mnuOptShowFull.Checked = False
 			mnuOptShowSum.Checked = True
 		End If
-		Call trapzero(X(1), Y(1), SIGMAY(1), JFitFunc, npts, KM, xstat, ystat, errstat)
+		Call trapzero(X, Y, SIGMAY, JFitFunc, npts, KM, xstat, ystat, errstat)
 		' These zero-value checks hide the form but do not jump to Leave, so the rest of
 		' activation still runs.
 		If errstat = 1 Then
@@ -465,7 +465,7 @@ Leave:
 				Call lslinw(X(1), Y(1), SIGMAY(1), npts, MODE, NTOT, NCON, AA(1), Sigfia(1), IA(1), JFitFunc, CHISQ, pchi, yfit(1), KM, 10, SIGMAX(1), KMX)
 			End If
 		ElseIf Program = "NON" Then
-			Call lsnonw(X(1), Y(1), SIGMAY(1), npts, MODE, NTOT, NCON, AA(1), Sigfia(1), IA(1), JFitFunc, CHISQ, pchi, flamda, niter, yfit(1), KM, 10)
+			Call lsnonw(X, Y, SIGMAY, npts, MODE, NTOT, NCON, AA, Sigfia, IA, JFitFunc, CHISQ, pchi, flamda, niter, yfit, KM, 10)
 			' A negative CHISQ is how a failed lsnonw run is recognised. The explanatory text is
 			' then fetched through holdstringbuf, and the routine leaves before results are
 			' stored, FitDone is set or the save menus are enabled.

@@ -49,7 +49,7 @@ Partial Friend Class frmPGPlot
             Else
                 icount = 0
             End If
-            Call pgdat(X(1), Y(1), sigfile(1), npts, icount)
+            Call pgdat(X, Y, sigfile, npts, icount)
         End If
 
         Call SaveCfg(DataFile, DataFile2, CfgFile, IPlotOut)
@@ -458,14 +458,14 @@ Partial Friend Class frmPGPlot
             ' The seventh argument is 1 for Y in mode 2 and for both axes in mode 3. Any other
             ' LocalLinLog leaves the ranges unchanged. Y is scaled with Sigfit, not SIGMAY.
             If (LocalLinLog = 1) Then
-                Call AutoscalePG(X(1), SIGMAX(1), npts, KM, XGrMin, XGrMax, 0, ebarX)
-                Call AutoscalePG(Y(1), Sigfit(1), npts, KM, YGrMin, YGrMax, 0, ebarY)
+                Call AutoscalePG(X, SIGMAX, npts, KM, XGrMin, XGrMax, 0, ebarX)
+                Call AutoscalePG(Y, Sigfit, npts, KM, YGrMin, YGrMax, 0, ebarY)
             ElseIf (LocalLinLog = 2) Then
-                Call AutoscalePG(X(1), SIGMAX(1), npts, KM, XGrMin, XGrMax, 0, ebarX)
-                Call AutoscalePG(Y(1), Sigfit(1), npts, KM, YGrMin, YGrMax, 1, ebarY)
+                Call AutoscalePG(X, SIGMAX, npts, KM, XGrMin, XGrMax, 0, ebarX)
+                Call AutoscalePG(Y, Sigfit, npts, KM, YGrMin, YGrMax, 1, ebarY)
             ElseIf (LocalLinLog = 3) Then
-                Call AutoscalePG(X(1), SIGMAX(1), npts, KM, XGrMin, XGrMax, 1, ebarX)
-                Call AutoscalePG(Y(1), Sigfit(1), npts, KM, YGrMin, YGrMax, 1, ebarY)
+                Call AutoscalePG(X, SIGMAX, npts, KM, XGrMin, XGrMax, 1, ebarX)
+                Call AutoscalePG(Y, Sigfit, npts, KM, YGrMin, YGrMax, 1, ebarY)
             End If
         End If
 

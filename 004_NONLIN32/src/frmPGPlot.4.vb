@@ -76,7 +76,7 @@ Partial Friend Class frmPGPlot
                 ' The arrays are passed from element 1, so the data are held 1-based. On return N3
                 ' = 1 flags a Y value <= 0 and N2 = 1 an X value <= 0, as the messages below
                 ' state.
-                Call LSLIN.trapzero(X(1), Y(1), SIGMAY(1), 2, npts, KM, N2, N3, N4)
+                Call trapzero(X, Y, SIGMAY, 2, npts, KM, N2, N3, N4)
                 If N3 = 1 Then
                     'can't take log of value <= 0
                     errmsg = "At least one Y value is <= 0, so the logarithm is not defined."
@@ -163,7 +163,7 @@ okay:
         ' The fixed-length string pads short text with spaces and cuts off anything past 50
         ' characters.
         holdstr.Value = txtNErr.Text
-        Call LSLIN.trapint(holdstr.Value, ierr, I)
+        Call trapint(holdstr.Value, ierr, I)
         If I = 1 Or ierr <= 0 Then
             '...data entry error encountered
             teststr = "Data Entry Error, please try again"
@@ -225,7 +225,7 @@ okay:
 		holdstr.Value = txtXMax.Text
 		' Trim strips the padding added by the fixed-length string before parsing.
 		holdstr.Value = VB.Trim(holdstr.Value)
-		Call LSLIN.trapreal(holdstr.Value, XMaxLocal, errflg)
+		Call trapreal(holdstr.Value, XMaxLocal, errflg)
 		If errflg = 1 Then
 			MsgBox("Data Entry Error, please try again.")
 			errflg = 0
@@ -249,7 +249,7 @@ okay:
 		Dim holdstr As New VB6.FixedLengthString(50)
 		holdstr.Value = txtXMin.Text
 		holdstr.Value = VB.Trim(holdstr.Value)
-		Call LSLIN.trapreal(holdstr.Value, XMinLocal, errflg)
+		Call trapreal(holdstr.Value, XMinLocal, errflg)
 		' A bad X minimum keeps the typed text and returns focus to the box so it can be
 		' corrected.
 		If errflg <> 0 Then
@@ -272,7 +272,7 @@ okay:
 		Dim holdstr As New VB6.FixedLengthString(50)
 		holdstr.Value = txtYMax.Text
 		holdstr.Value = VB.Trim(holdstr.Value)
-		Call LSLIN.trapreal(holdstr.Value, YMaxLocal, errflg)
+		Call trapreal(holdstr.Value, YMaxLocal, errflg)
 		If errflg = 1 Then
 			MsgBox("Data Entry Error, please try again.")
 			errflg = 0
@@ -289,7 +289,7 @@ okay:
 		Dim holdstr As New VB6.FixedLengthString(50)
 		holdstr.Value = txtYMin.Text
 		holdstr.Value = VB.Trim(holdstr.Value)
-		Call LSLIN.trapreal(holdstr.Value, YMinLocal, errflg)
+		Call trapreal(holdstr.Value, YMinLocal, errflg)
 		If errflg = 1 Then
 			MsgBox("Data Entry Error, please try again.")
 			errflg = 0

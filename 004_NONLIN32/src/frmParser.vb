@@ -102,7 +102,7 @@ Friend Class frmParser
 			MMapRoot = 0
 		End If
 		
-		LSLIN.MapRootBuf(MMapRoot)
+		MapRootBuf(MMapRoot)
 		
 	End Sub
 	
@@ -122,7 +122,7 @@ Friend Class frmParser
 		
 		If NTOT > 0 Then
 			InString.Value = FuncStr(1)
-            LSLIN.chkparm(InString.Value, nterms, 10, ErrString.Value, ErrFlag)
+            chkparm(InString.Value, nterms, 10, ErrString.Value, ErrFlag)
             If ErrFlag <> 0 Then
                 MsgBox(ErrString.Value)
                 Exit Sub
@@ -171,7 +171,7 @@ Friend Class frmParser
             If JFitFunc = 11 Or JFitFunc = 12 Then
                 InString.Value = FuncStr(1)
                 n = 0
-                LSLIN.holdstringbuf(InString.Value, ErrString.Value, 0, n)
+                holdstringbuf(InString.Value, ErrString.Value, 0, n)
             End If
 
             ' For analytic derivatives, slot i gets the line after the equation for parameter i.
@@ -180,7 +180,7 @@ Friend Class frmParser
                 For i = 1 To NTOT
                     InString.Value = FuncStr(i + 1)
                     n = i
-                    LSLIN.holdstringbuf(InString.Value, ErrString.Value, 0, n)
+                    holdstringbuf(InString.Value, ErrString.Value, 0, n)
                 Next i
             End If
 
@@ -223,7 +223,7 @@ mError:
         ' skipped.
         If txtEquation.SelectionLength = 0 Then
             InString.Value = FuncStr(1)
-            LSLIN.chkparm(InString.Value, nterms, 10, ErrString.Value, ErrFlag)
+            chkparm(InString.Value, nterms, 10, ErrString.Value, ErrFlag)
             If ErrFlag <> 0 Then
                 MsgBox(ErrString.Value)
                 Exit Sub
@@ -233,7 +233,7 @@ mError:
             txtEquation.SelectionLength = 0
         End If
 
-        LSLIN.tparsebuf(InString.Value, AAUser(1), Z, 10, nterms, funcVal, ErrString.Value, ErrFlag)
+        tparsebuf(InString.Value, AAUser, Z, 10, nterms, funcVal, ErrString.Value, ErrFlag)
 
         If ErrFlag <> 0 Then
             MsgBox(ErrString.Value)
@@ -333,7 +333,7 @@ mExit:
 		
         i = 0
         s1.Value = txtNterms.Text
-        LSLIN.trapint(s1.Value, N1, i)
+        trapint(s1.Value, N1, i)
         ' trapint sets i to 1 on invalid input. Focus stays in the box until it parses.
         If i = 1 Then
             MsgBox("Data entry error, please try again")
@@ -355,7 +355,7 @@ mExit:
         i = 0
         NPOS = Index
         s1.Value = txtParamVal(NPOS).Text
-        LSLIN.trapreal(s1.Value, Acoeff, i)
+        trapreal(s1.Value, Acoeff, i)
         If i = 1 Then
             MsgBox("Data entry error, please try again")
             txtParamVal(NPOS).Focus()
@@ -373,7 +373,7 @@ mExit:
 
         i = 0
         s1.Value = txtZVar.Text
-        LSLIN.trapreal(s1.Value, zval, i)
+        trapreal(s1.Value, zval, i)
         If i = 1 Then
             MsgBox("Data entry error, please try again")
             txtZVar.Focus()

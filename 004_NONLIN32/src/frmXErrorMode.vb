@@ -262,7 +262,7 @@ ReQstinp2:
 				' overwrite the XERRORVALUE in Subs Val1 and Val2, but
 				' the other info, mode and XERRROVALUE were set up above
 				' and set in their corresponding resource FORTRAN PAS files.
-				Call SIG(NPT, XERRORVALUE, irw, mode, X(1), SIGMAX(1), KM, IOK)
+				Call SIG(NPT, XERRORVALUE, irw, mode, X, SIGMAX, KM, IOK)
 				' SIGMAX is written back after SIG has filled it from the mode and value.
 				irw = 0
 				store_sigX(SIGMAX, KM, irw)
