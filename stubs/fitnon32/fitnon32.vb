@@ -139,6 +139,25 @@ Public Module fitnon32
 		LastErr = ""
 	End Sub
 
+	' Value FUNCTN of function jf at Z and its derivatives dyda(1..NTOT) by each parameter; 0 where it can't be evaluated.
+	Public Sub Funcsnbuf(ByRef Z As Single, ByVal AA() As Single, ByRef FUNCTN As Single, ByVal dyda() As Single, ByRef jf As Short, ByRef NTOT As Short, ByRef KN As Short)
+		Dim a(NTOT) As Double, j As Integer, r As Double, msg As String = ""
+		mJf = jf
+		For j = 1 To NTOT
+			a(j) = AA(j)
+		Next j
+		Try
+			If jf >= 11 Then UF(0) = Compile(Slots(0))
+			FUNCTN = CSng(If(Fv(Z, a, r, msg), r, 0))
+			For j = 1 To NTOT
+				If jf = 11 Then UF(j) = Compile(Slots(j))
+				dyda(j) = CSng(If(Dv(Z, a, j, r, msg), r, 0))
+			Next j
+		Catch e As FormatException
+			FUNCTN = 0
+		End Try
+	End Sub
+
 	' The curvature matrix al and gradient be of chi-square over the free parameters fr(1..m); sc gets SQRT of al's diagonal.
 	Private Function Curv(ByVal a() As Double, ByVal fr() As Integer, ByVal m As Integer, ByVal al(,) As Double, ByVal be() As Double, ByVal sc() As Double, ByRef msg As String) As Boolean
 		Dim i, j, k As Integer, f As Double, dy(m) As Double

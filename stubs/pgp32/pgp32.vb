@@ -37,14 +37,12 @@ Public Module pgp32
 		End If
 	End Sub
 
-	' Writes the plot data file pgtemp.dat in the temp folder: one line "x y" per point, "x y err" when ifsig is 1.
+	' Writes the plot data file pgtemp.dat in the temp folder as frmPGPlot.SavePGFile writes its points: one line
+	' "x y yerr xerr" per point, yerr taken from SIG when ifsig is 1 and 0 otherwise, xerr 0.
 	Public Sub pgdat(ByVal X() As Single, ByVal Y() As Single, ByVal SIG() As Single, ByRef npts As Short, ByRef ifsig As Short)
 		Dim i As Integer, sb As New System.Text.StringBuilder
-		Dim ci As Globalization.CultureInfo = Globalization.CultureInfo.InvariantCulture
 		For i = 1 To npts
-			sb.Append(X(i).ToString("G7", ci) & " " & Y(i).ToString("G7", ci))
-			If ifsig = 1 Then sb.Append(" " & SIG(i).ToString("G7", ci))
-			sb.Append(vbCrLf)
+			sb.Append(Str(X(i)) & Str(Y(i)) & Str(If(ifsig = 1, SIG(i), 0.0!)) & Str(0.0!) & vbCrLf)
 		Next i
 		IO.File.WriteAllText(IO.Path.Combine(IO.Path.GetTempPath(), "pgtemp.dat"), sb.ToString())
 	End Sub
