@@ -265,6 +265,9 @@ EDeselect:
 
 	Public Sub mnuEditClear_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuEditClear.Click
 		On Error GoTo ErrHandler
+		grdSpread.GetLock()
+		grdSpread.RangeSelection.ClearContents()
+		grdSpread.ReleaseLock()
 
 ErrHandler:
 	End Sub
@@ -630,6 +633,28 @@ ErrHandler:
 	End Sub
 
 	Public Sub mnuFormatRowHeight_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuFormatRowHeight.Click
+		' Sets the height in points of the selected rows, as mnuFormatColWidth_Click does for widths.
+		Dim sEntry As String
+		Dim r As SpreadsheetGear.IRange
+		grdSpread.GetLock()
+		r = grdSpread.RangeSelection
+		sEntry = IIf(r.RowCount = 1, CStr(r.RowHeight), "")
+		grdSpread.ReleaseLock()
+		Do While True
+			sEntry = InputBox("Please enter row height", "", sEntry)
+			' Cancel or an empty box leaves the heights unchanged.
+			If sEntry = "" Then Exit Sub
+			If Not IsNumeric(sEntry) Then
+				MsgBox("Entry is not a number.  Please try again")
+			ElseIf CDbl(sEntry) < 0 Or CDbl(sEntry) > 409 Then
+				MsgBox("Row height must be between 0 and 409 points." & vbCrLf & vbCrLf & "Please try again.")
+			Else
+				Exit Do
+			End If
+		Loop
+		grdSpread.GetLock()
+		r.RowHeight = CDbl(sEntry)
+		grdSpread.ReleaseLock()
 
 	End Sub
 

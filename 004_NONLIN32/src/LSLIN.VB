@@ -306,6 +306,38 @@ Module LSLIN
             frmHome.lblSaveData.Text = "No Data in Program"
         End If
     End Sub
+    Public Sub SaveFile(ByRef FName As String)
+        ' Writes the stored points in the column layouts OpenFile reads: X Y; X Y Yerr when the Y
+        ' errors are per-point; X Xerr Y Yerr when per-point X errors are present.
+        Dim X(), Y(), SIGMAY(), SIGMAX() As Single
+        Dim npts, KM, mode, imode, typeX, I, FileNum As Short
+        Dim Yerr, Xerr As Single
+        Dim XCols, YCols As Boolean
+        STOREDAT.store_npts(npts, 1)
+        STOREDAT.store_KM(KM, 1)
+        STOREDAT.store_xysig(X, Y, SIGMAY, KM, 1)
+        STOREDAT.store_mode(mode, imode, Yerr, 1, False)
+        If XYErr Then STOREDAT.store_modeX(typeX, Xerr, 1, False)
+        XCols = XYErr And typeX = 3 And UserXerrInProgram
+        YCols = mode = 1 And imode = 3
+        If XCols Then STOREDAT.store_sigX(SIGMAX, KM, 1)
+        FileNum = FreeFile()
+        FileOpen(FileNum, FName, OpenMode.Output)
+        For I = 1 To npts
+            If XCols Then
+                PrintLine(FileNum, Trim(Str(X(I))) & vbTab & Trim(Str(SIGMAX(I))) & vbTab & Trim(Str(Y(I))) & vbTab & Trim(Str(SIGMAY(I))))
+            ElseIf YCols Then
+                PrintLine(FileNum, Trim(Str(X(I))) & vbTab & Trim(Str(Y(I))) & vbTab & Trim(Str(SIGMAY(I))))
+            Else
+                PrintLine(FileNum, Trim(Str(X(I))) & vbTab & Trim(Str(Y(I))))
+            End If
+        Next I
+        FileClose(FileNum)
+        ' The other screens now see saved data under this file name.
+        CurrentDataSaved = True
+        STOREDAT.store_DataFileName(FName, 0)
+        SetButton()
+    End Sub
     Public Function Max(ByRef Int1 As Short, ByRef Int2 As Short) As Short
         If Int1 >= Int2 Then
             Max = Int1
