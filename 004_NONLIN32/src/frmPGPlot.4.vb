@@ -7,40 +7,6 @@ Imports System
 Partial Friend Class frmPGPlot
 	Inherits System.Windows.Forms.Form
 
-	''' <summary>
-	''' Field order follows the Win32 structure of the same name and must stay so if it is passed to
-	''' native code.
-	''' </summary>
-	Private Structure PROCESS_INFORMATION
-		Dim hProcess As Integer
-		Dim hThread As Integer
-		Dim dwProcessID As Integer
-		Dim dwThreadID As Integer
-	End Structure
-	''' <summary>
-	''' Field order follows the Win32 structure of the same name and must stay so if it is passed to
-	''' native code.
-	''' </summary>
-	Private Structure STARTUPINFO
-		Dim cb As Integer
-		Dim lpReserved As String
-		Dim lpDesktop As String
-		Dim lpTitle As String
-		Dim dwX As Integer
-		Dim dwY As Integer
-		Dim dwXSize As Integer
-		Dim dwYSize As Integer
-		Dim dwXCountChars As Integer
-		Dim dwYCountChars As Integer
-		Dim dwFillAttribute As Integer
-		Dim dwFlags As Integer
-		Dim wShowWindow As Short
-		Dim cbReserved2 As Short
-		Dim lpReserved2 As Integer
-		Dim hStdInput As Integer
-		Dim hStdOutput As Integer
-		Dim hStdError As Integer
-	End Structure
 
 
 #Region "Control arrays"

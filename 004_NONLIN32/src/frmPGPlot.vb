@@ -155,18 +155,10 @@ Partial Friend Class frmPGPlot
     Dim Legend(4) As Short
     Dim cfgTextFile As New TextFile
     ''' <summary>
-    ''' The ANSI entry point writes into a String the caller must size first. On success it returns
-    ''' the characters written, without the final null. If the buffer is too small, it returns the
-    ''' size needed instead.
-    ''' </summary>
-    Private Declare Function GetLogicalDriveStrings Lib "kernel32" Alias "GetLogicalDriveStringsA" (ByVal nBufferLength As Integer, ByVal lpBuffer As String) As Integer
-    Private Declare Function GetDriveType Lib "kernel32" Alias "GetDriveTypeA" (ByVal nDrive As String) As Integer
-    ''' <summary>
     ''' These match the Win32 values GetDriveType returns for fixed and network drives.
     ''' </summary>
     Private Const DRIVE_FIXED As Short = 3
     Private Const DRIVE_REMOTE As Short = 4
-    Private Declare Function WaitForSingleObject Lib "kernel32" (ByVal hHandle As Integer, ByVal dwMilliseconds As Integer) As Integer
 
     Private Const NORMAL_PRIORITY_CLASS As Integer = &H20
     ''' <summary>
@@ -181,13 +173,7 @@ Partial Friend Class frmPGPlot
     ''' </summary>
     Private Const STARTF_USESHOWWINDOW As Integer = &H1
     Private Const SW_MINIMIZE As Short = 6
-    ''' <summary>
-    ''' Because lpApplicationName is declared Integer, only 0 (null) can be passed, so the program
-    ''' must be the first token of lpCommandLine. The process and thread handles returned in
-    ''' PROCESS_INFORMATION stay open until passed to CloseHandle.
-    ''' </summary>
-    Private Declare Function CreateProcess Lib "kernel32" Alias "CreateProcessA" (ByVal lpApplicationName As Integer, ByVal lpCommandLine As String, ByVal lpProcessAttributes As Integer, ByVal lpThreadAttributes As Integer, ByVal bInheritHandles As Integer, ByVal dwCreationFlags As Integer, ByVal lpEnvironment As Integer, ByVal lpCurrentDirectory As Integer, ByRef lpStartupInfo As STARTUPINFO, ByRef lpProcessInformation As PROCESS_INFORMATION) As Integer
-    Private Declare Function CloseHandle Lib "kernel32" (ByVal hObject As Integer) As Integer
+    ' The kernel32 routines and their structures are in the kernel32 module (stubs/kernel32).
     Dim PlotSecDataSet As Boolean
     Dim pgSecYEbarOn As Boolean
     Dim pgSecYEbarAuto As Boolean

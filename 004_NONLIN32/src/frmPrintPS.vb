@@ -3,22 +3,7 @@ Option Explicit On
 Friend Class frmPrintPS
 	Inherits System.Windows.Forms.Form
 
-	Private Declare Function OpenPrinter Lib "winspool.drv" Alias "OpenPrinterA" (ByRef pPrinterName As String, ByRef phPrinter As Integer, ByVal pDefault As Integer) As Integer
-	Private Declare Function StartDocPrinter Lib "winspool.drv" Alias "StartDocPrinterA" (ByVal hPrinter As Integer, ByVal Level As Integer, ByRef pDocInfo As DOC_INFO_1) As Integer
-	Private Declare Function StartPagePrinter Lib "winspool.drv" (ByVal hPrinter As Integer) As Integer
-	Private Declare Function WritePrinter Lib "winspool.drv" (ByVal hPrinter As Integer, ByVal pBuf As String, ByVal cdBuf As Integer, ByRef pcWritten As Integer) As Integer
-	Private Declare Function EndDocPrinter Lib "winspool.drv" (ByVal hPrinter As Integer) As Integer
-	Private Declare Function EndPagePrinter Lib "winspool.drv" (ByVal hPrinter As Integer) As Integer
-	Private Declare Function ClosePrinter Lib "winspool.drv" (ByVal hPrinter As Integer) As Integer
 
-	''' <summary>
-	''' Field order must match the Win32 DOC_INFO_1 layout.
-	''' </summary>
-	Private Structure DOC_INFO_1
-		Dim pDocName As String
-		Dim pOutputFile As String
-		Dim pDatatype As String
-	End Structure
 
 	Private buffer As String, PrinterName As String
 	Private Sub GetFile(ByRef FileErr As Boolean)
