@@ -474,6 +474,92 @@ Partial Friend Class frmPGPlot
         txtYMin.Text = Form2B(YGrMin)
         txtYMax.Text = Form2B(YGrMax)
     End Sub
+    ' Writes the plot data pgplot.exe reads (pgdat writes the same form): one point a line,
+    ' "x y yerr xerr" as Str numbers; each error is the half-length of its bar, 0 when the screen
+    ' plots no such bars (pgdat may leave out the last columns). When the fit function is
+    ' plotted, a line "curve" follows, then the fit curve as "x y" lines over the x range.
+    Public Sub SavePGFile(ByRef FileName As String)
+        Dim i, FileNum As Short
+        Dim Z, FUNCTN, ey, ex As Single
+        FileNum = FreeFile()
+        FileOpen(FileNum, FileName, OpenMode.Output)
+        For i = 1 To npts
+            ey = 0
+            ex = 0
+            If pgYEbarOn Then ey = Sigfit(i)
+            If pgXEbarOn Then ex = SIGMAX(i)
+            PrintLine(FileNum, Str(X(i)) & Str(Y(i)) & Str(ey) & Str(ex))
+        Next i
+        If PGPlotFitFunc Then
+            PrintLine(FileNum, "curve")
+            For i = 0 To 200
+                If LocalLinLog = 3 And XGrMin > 0 And XGrMax > 0 Then
+                    Z = XGrMin * (XGrMax / XGrMin) ^ (i / 200)
+                Else
+                    Z = XGrMin + (XGrMax - XGrMin) * i / 200
+                End If
+                Call Funcsnbuf(Z, AA, FUNCTN, dyda, JFitFunc, NTOT, 10)
+                PrintLine(FileNum, Str(Z) & Str(FUNCTN))
+            Next i
+        End If
+        FileClose(FileNum)
+    End Sub
+    ' Writes the plot configuration pgplot.exe reads: one "key=value" line per setting of the
+    ' screen. IPlotOut is the output kind (2 screen, else PostScript; 1 goes to the chosen PSFile).
+    Public Sub SaveCfg(ByRef DataFile As String, ByRef DataFile2 As String, ByRef CfgFile As String, ByRef IPlotOut As Short)
+        Dim i, n As Short
+        Dim c(50) As String
+        XNotePos = (lblNote.Left - lblPlot.Left) / lblPlot.Width
+        YNotePos = 1 - (lblNote.Top - lblPlot.Top) / lblPlot.Height
+        n = 0
+        n = n + 1 : c(n) = "device=" & IIf(IPlotOut = 2, "wv", "ps")
+        n = n + 1 : c(n) = "psfile=" & IIf(IPlotOut = 1, PSFile, GetTempDir() & "pgtemp.ps")
+        n = n + 1 : c(n) = "data=" & DataFile
+        If (PlotSecDataSet) Then n = n + 1 : c(n) = "data2=" & DataFile2
+        n = n + 1 : c(n) = "title=" & title
+        n = n + 1 : c(n) = "xlabel=" & XLabel
+        n = n + 1 : c(n) = "ylabel=" & YLabel
+        n = n + 1 : c(n) = "xmin=" & Str(XGrMin)
+        n = n + 1 : c(n) = "xmax=" & Str(XGrMax)
+        n = n + 1 : c(n) = "ymin=" & Str(YGrMin)
+        n = n + 1 : c(n) = "ymax=" & Str(YGrMax)
+        n = n + 1 : c(n) = "linlog=" & Str(LocalLinLog)
+        n = n + 1 : c(n) = "xminor=" & Str(MinorTickX)
+        n = n + 1 : c(n) = "yminor=" & Str(MinorTickY)
+        n = n + 1 : c(n) = "font=" & Str(IFont)
+        n = n + 1 : c(n) = "point=" & Str(IPointStyle)
+        n = n + 1 : c(n) = "line=" & Str(PlotLineStyle)
+        n = n + 1 : c(n) = "fit=" & Str(-CShort(PGPlotFitFunc))
+        n = n + 1 : c(n) = "yebar=" & Str(-CShort(pgYEbarOn))
+        n = n + 1 : c(n) = "yebarauto=" & Str(-CShort(pgYEbarAuto))
+        n = n + 1 : c(n) = "xebar=" & Str(-CShort(pgXEbarOn))
+        n = n + 1 : c(n) = "xebarauto=" & Str(-CShort(pgXEbarAuto))
+        n = n + 1 : c(n) = "ebarskip=" & Str(IEbarSkip)
+        n = n + 1 : c(n) = "orient=" & Str(KOrient)
+        n = n + 1 : c(n) = "size=" & Str(KSize)
+        n = n + 1 : c(n) = "note=" & Str(-CShort(NoteOn))
+        n = n + 1 : c(n) = "notex=" & Str(XNotePos)
+        n = n + 1 : c(n) = "notey=" & Str(YNotePos)
+        n = n + 1 : c(n) = "note1=" & txtNote1.Text
+        n = n + 1 : c(n) = "note2=" & txtNote2.Text
+        n = n + 1 : c(n) = "note3=" & txtNote3.Text
+        n = n + 1 : c(n) = "note4=" & txtNote4.Text
+        For i = 1 To 4
+            n = n + 1 : c(n) = "legend" & Trim(Str(i)) & "=" & Str(Legend(i))
+        Next i
+        n = n + 1 : c(n) = "secpoint=" & Str(ISecPointStyle)
+        n = n + 1 : c(n) = "secline=" & Str(secPlotLineStyle)
+        n = n + 1 : c(n) = "secfit=" & Str(-CShort(pgSecPlotFitFunc))
+        n = n + 1 : c(n) = "secyebar=" & Str(-CShort(pgSecYEbarOn))
+        n = n + 1 : c(n) = "secyebarauto=" & Str(-CShort(pgSecYEbarAuto))
+        n = n + 1 : c(n) = "secxebar=" & Str(-CShort(pgSecXEbarOn))
+        n = n + 1 : c(n) = "secxebarauto=" & Str(-CShort(pgSecXEbarAuto))
+        cfgTextFile.CreateNew(n)
+        For i = 1 To n
+            cfgTextFile(i) = c(i)
+        Next i
+        cfgTextFile.Save(CfgFile)
+    End Sub
 
     Private Sub cboFont_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cboFont.SelectedIndexChanged
         ' Font numbers start at 1, while list indexes start at 0.
