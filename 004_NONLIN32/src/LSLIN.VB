@@ -38,7 +38,6 @@ Module LSLIN
     Public Declare Sub lslinw Lib "fitlin32.dll" Alias "_lslinw@72" (ByRef X As Single, ByRef Y As Single, ByRef SIGMAY As Single, ByRef npts As Short, ByRef MODE As Short, ByRef NTOT As Short, ByRef NCON As Short, ByRef AA As Single, ByRef Sigfia As Single, ByRef IA As Short, ByRef jf As Short, ByRef CHISQ As Single, ByRef pchi As Single, ByRef yfit As Single, ByRef KM As Short, ByRef KN As Short, ByRef SIGMAX As Single, ByRef KMX As Short)
 
     Public Declare Sub Funcslbuf Lib "fitlin32.dll" Alias "_funcslbuf@24" (ByRef Z As Single, ByRef AA As Single, ByRef yfit As Single, ByRef dyda As Single, ByRef jf As Short, ByRef KN As Short)
-    Public Declare Sub Funcsnbuf Lib "fitnon32.dll" Alias "_funcsnbuf@28" (ByRef Z As Single, ByRef AA As Single, ByRef FUNCTN As Single, ByRef dyda As Single, ByRef jf As Short, ByRef NTOT As Short, ByRef KN As Short)
 
 
 
