@@ -8,7 +8,8 @@ namespace C1AwkEngine
 {
     public class Engine : IC1Awk
     {
-        private string fs = " \t", line = "";
+        // The program sets FS to " ," & vbTab before it splits; that is also the default here.
+        private string fs = " ,\t", line = "";
         private string[] fields = new string[0];
 
         public string FS { get { return fs; } set { fs = value ?? ""; Split(); } }
