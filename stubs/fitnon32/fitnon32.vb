@@ -112,7 +112,7 @@ Public Module fitnon32
 					Next k
 				Next j
 				chi2 = ChiSum(b, msg)
-				better = (chi2 <= chi)
+				better = (chi2 <= chi * (1 + 0.000000000001))
 				If better Then Exit Do
 				lam = lam * 10
 			Loop Until lam > 1.0E+20
