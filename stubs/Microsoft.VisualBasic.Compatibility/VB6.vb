@@ -171,101 +171,81 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
 		End Sub
 	End Class
 
-	Public Class RadioButtonArray
+	' The typed arrays: the indexer gives the control under its index.
+	Public MustInherit Class ControlArray(Of T As Control)
 		Inherits BaseControlArray
 		Public Sub New()
 		End Sub
 		Public Sub New(ByVal Container As IContainer)
 			MyBase.New(Container)
 		End Sub
-		Default Public ReadOnly Property Item(ByVal Index As Short) As RadioButton
+		Default Public ReadOnly Property Item(ByVal Index As Short) As T
 			Get
-				Return CType(Items(Index), RadioButton)
+				Return CType(Items(Index), T)
 			End Get
 		End Property
+	End Class
+
+	Public Class RadioButtonArray
+		Inherits ControlArray(Of RadioButton)
+		Public Sub New()
+		End Sub
+		Public Sub New(ByVal Container As IContainer)
+			MyBase.New(Container)
+		End Sub
 	End Class
 
 	Public Class CheckBoxArray
-		Inherits BaseControlArray
+		Inherits ControlArray(Of CheckBox)
 		Public Sub New()
 		End Sub
 		Public Sub New(ByVal Container As IContainer)
 			MyBase.New(Container)
 		End Sub
-		Default Public ReadOnly Property Item(ByVal Index As Short) As CheckBox
-			Get
-				Return CType(Items(Index), CheckBox)
-			End Get
-		End Property
 	End Class
 
 	Public Class TextBoxArray
-		Inherits BaseControlArray
+		Inherits ControlArray(Of TextBox)
 		Public Sub New()
 		End Sub
 		Public Sub New(ByVal Container As IContainer)
 			MyBase.New(Container)
 		End Sub
-		Default Public ReadOnly Property Item(ByVal Index As Short) As TextBox
-			Get
-				Return CType(Items(Index), TextBox)
-			End Get
-		End Property
 	End Class
 
 	Public Class LabelArray
-		Inherits BaseControlArray
+		Inherits ControlArray(Of Label)
 		Public Sub New()
 		End Sub
 		Public Sub New(ByVal Container As IContainer)
 			MyBase.New(Container)
 		End Sub
-		Default Public ReadOnly Property Item(ByVal Index As Short) As Label
-			Get
-				Return CType(Items(Index), Label)
-			End Get
-		End Property
 	End Class
 
 	Public Class GroupBoxArray
-		Inherits BaseControlArray
+		Inherits ControlArray(Of GroupBox)
 		Public Sub New()
 		End Sub
 		Public Sub New(ByVal Container As IContainer)
 			MyBase.New(Container)
 		End Sub
-		Default Public ReadOnly Property Item(ByVal Index As Short) As GroupBox
-			Get
-				Return CType(Items(Index), GroupBox)
-			End Get
-		End Property
 	End Class
 
 	Public Class ComboBoxArray
-		Inherits BaseControlArray
+		Inherits ControlArray(Of ComboBox)
 		Public Sub New()
 		End Sub
 		Public Sub New(ByVal Container As IContainer)
 			MyBase.New(Container)
 		End Sub
-		Default Public ReadOnly Property Item(ByVal Index As Short) As ComboBox
-			Get
-				Return CType(Items(Index), ComboBox)
-			End Get
-		End Property
 	End Class
 
 	Public Class PictureBoxArray
-		Inherits BaseControlArray
+		Inherits ControlArray(Of PictureBox)
 		Public Sub New()
 		End Sub
 		Public Sub New(ByVal Container As IContainer)
 			MyBase.New(Container)
 		End Sub
-		Default Public ReadOnly Property Item(ByVal Index As Short) As PictureBox
-			Get
-				Return CType(Items(Index), PictureBox)
-			End Get
-		End Property
 	End Class
 End Namespace
