@@ -78,6 +78,7 @@ Namespace SpreadsheetGear
             b.Name = IO.Path.GetFileName(fileName)
             b.FileFormat = If(fileName.EndsWith(".xls", StringComparison.OrdinalIgnoreCase), FileFormat.Excel8, FileFormat.OpenXMLWorkbook)
             If b.Worksheets.Count = 0 Then b.Worksheets.Add()
+            Formulas.Recalc(b)
             b.Worksheets(0).Select()
             b.IsModified = False
             MyBase.Add(b)

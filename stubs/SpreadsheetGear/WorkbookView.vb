@@ -20,7 +20,7 @@ Namespace SpreadsheetGear.Windows.Forms
         Private mDisplayRef As String = ""
         Private ReadOnly vs As New VScrollBar, hs As New HScrollBar, editor As New TextBox
         Private dragging As Boolean
-        Private Const HeadH As Integer = 20, HeadW As Integer = 40, TabH As Integer = 20
+        Private Const HeadH As Integer = 20, HeadW As Integer = 32, TabH As Integer = 20
         ' Text last put on the clipboard, and the cells it came from (their formulas and formats).
         Private Shared clipText As String, clipCells As Dictionary(Of Point, Cell)
 
@@ -139,7 +139,7 @@ Namespace SpreadsheetGear.Windows.Forms
 
         ' ---- layout: column and row positions in pixels ----
         Private Function ColPx(ByVal c As Integer) As Integer
-            Return CInt(ActiveWorksheet.ColumnWidth(c) * 7 + 5)
+            Return CInt(ActiveWorksheet.ColumnWidth(c) * 7.5 + 7)
         End Function
         Private Function RowPx(ByVal r As Integer) As Integer
             Return CInt(ActiveWorksheet.RowHeight(r) * 4 / 3)
@@ -278,7 +278,7 @@ Namespace SpreadsheetGear.Windows.Forms
                 ws.Selection.Add(area)
                 ws.ActiveRow = area.Y
                 ws.ActiveCol = area.X
-                dragging = area.Width = 1 And area.Height = 1
+                dragging = True
             End If
             Invalidate()
         End Sub
@@ -288,6 +288,10 @@ Namespace SpreadsheetGear.Windows.Forms
             r = Math.Max(0, r)
             c = Math.Max(0, Math.Min(c, mLastCol))
             Dim a As Rectangle = Rectangle.FromLTRB(Math.Min(c, ws.ActiveCol), Math.Min(r, ws.ActiveRow), Math.Max(c, ws.ActiveCol) + 1, Math.Max(r, ws.ActiveRow) + 1)
+            Dim last As Rectangle = ws.Selection(ws.Selection.Count - 1)
+            ' Whole rows or whole columns stay whole.
+            If last.X = 0 And last.Width > mLastCol Then a = New Rectangle(0, a.Y, last.Width, a.Height)
+            If last.Y = 0 And last.Height = IWorksheet.MaxRows Then a = New Rectangle(a.X, 0, a.Width, IWorksheet.MaxRows)
             ws.Selection(ws.Selection.Count - 1) = a
             Invalidate()
         End Sub

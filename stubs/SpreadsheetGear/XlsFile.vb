@@ -16,7 +16,10 @@ Namespace SpreadsheetGear
                 Dim sh As SS.ISheet = wb.GetSheetAt(i)
                 Dim ws As IWorksheet = book.Worksheets.Add()
                 ws.Name = sh.SheetName
-                ws.PageSetup.PrintArea = If(wb.GetPrintArea(i), "")
+                Try
+                    ws.PageSetup.PrintArea = If(wb.GetPrintArea(i), "")
+                Catch ex As Exception
+                End Try
                 If ws.PageSetup.PrintArea.Contains("!") Then ws.PageSetup.PrintArea = ws.PageSetup.PrintArea.Substring(ws.PageSetup.PrintArea.IndexOf("!"c) + 1)
                 Dim lastCol As Integer = -1
                 For r As Integer = sh.FirstRowNum To sh.LastRowNum
