@@ -87,7 +87,6 @@ Namespace AxVSPrinter8Lib
 
 		Public Sub New()
 			SetStyle(ControlStyles.AllPaintingInWmPaint Or ControlStyles.OptimizedDoubleBuffer Or ControlStyles.UserPaint Or ControlStyles.ResizeRedraw, True)
-			mG.PageUnit = GraphicsUnit.Point
 			BackColor = Color.Gray
 		End Sub
 		Public Sub BeginInit() Implements ISupportInitialize.BeginInit
@@ -153,10 +152,10 @@ Namespace AxVSPrinter8Lib
 		End Sub
 
 		Private Function LineH() As Single
-			Return Font.GetHeight(mG) * 20 * LineSpacing / 100
+			Return Font.GetHeight(mG) * 1440 / mG.DpiY * LineSpacing / 100
 		End Function
 		Private Function TextW(ByVal s As String) As Single
-			Return mG.MeasureString(s, Font, New PointF(0, 0), Fmt).Width * 20
+			Return mG.MeasureString(s, Font, New PointF(0, 0), Fmt).Width * 1440 / mG.DpiX
 		End Function
 		Private Shared Function Fmt() As StringFormat
 			Dim f As StringFormat = CType(StringFormat.GenericTypographic.Clone(), StringFormat)
@@ -166,7 +165,7 @@ Namespace AxVSPrinter8Lib
 
 		Private Sub Place(ByVal x As Single, ByVal s As String)
 			If s.Trim() = "" Then Return
-			Items.Add(New DocItem With {.Page = mPage, .X = x, .Y = mY, .FontName = Font.Name, .Size = Font.SizeInPoints, .Bold = Font.Bold, .Text = s})
+			Items.Add(New DocItem With {.Page = mPage, .X = x, .Y = mY, .FontName = FontName(), .Size = Font.SizeInPoints, .Bold = Font.Bold, .Text = s})
 		End Sub
 
 		' Text is word-wrapped to the width between the margins; a tab moves to the next half-inch stop.
@@ -241,9 +240,13 @@ Namespace AxVSPrinter8Lib
 			End Set
 		End Property
 
+		' The name the caller asked for; Mono's Font.Name gives the substitute family.
+		Private Function FontName() As String
+			Return If(Font.OriginalFontName <> "", Font.OriginalFontName, Font.Name)
+		End Function
 		Private Function RtfFont() As String
-			If Not mFonts.Contains(Font.Name) Then mFonts.Add(Font.Name)
-			Return "\f" & mFonts.IndexOf(Font.Name) & "\fs" & CInt(Font.SizeInPoints * 2) & If(Font.Bold, "\b", "\b0")
+			If Not mFonts.Contains(FontName()) Then mFonts.Add(FontName())
+			Return "\f" & mFonts.IndexOf(FontName()) & "\fs" & CInt(Font.SizeInPoints * 2) & If(Font.Bold, "\b", "\b0")
 		End Function
 		Private Shared Function RtfText(ByVal s As String) As String
 			Dim sb As New StringBuilder
@@ -274,7 +277,7 @@ Namespace AxVSPrinter8Lib
 			For Each it As DocItem In Items
 				sb.Append(it.Page & vbTab & it.X & vbTab & it.Y & vbTab & it.FontName & vbTab & it.Size & vbTab & If(it.Bold, 1, 0) & vbTab & it.Text & vbLf)
 			Next
-			File.WriteAllText(FileName, sb.ToString(), Encoding.UTF8)
+			File.WriteAllText(FileName, sb.ToString(), New UTF8Encoding(False))
 		End Sub
 		Public Sub LoadDoc(ByVal FileName As String)
 			Dim lines() As String = File.ReadAllText(FileName, Encoding.UTF8).TrimEnd(vbLf).Split(vbLf)
@@ -313,7 +316,7 @@ Namespace AxVSPrinter8Lib
 				sb.Append(PageText(p))
 			Next
 			Directory.CreateDirectory(PrinterFolder)
-			File.WriteAllText(Path.Combine(PrinterFolder, "job-" & Date.Now.ToString("yyyyMMdd-HHmmss-fffffff") & ".txt"), sb.ToString(), Encoding.UTF8)
+			File.WriteAllText(Path.Combine(PrinterFolder, "job-" & Date.Now.ToString("yyyyMMdd-HHmmss-fffffff") & ".txt"), sb.ToString(), New UTF8Encoding(False))
 		End Sub
 		' Printer setup has nothing to set on the folder printer.
 		Public Sub PrintDialog(Optional ByVal DialogType As Object = 0)
