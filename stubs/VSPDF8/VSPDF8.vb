@@ -11,6 +11,10 @@ Namespace AxVSPDF8Lib
 		Inherits Control
 		Implements ISupportInitialize
 		Public Property OcxState As AxHost.State
+		' The converter has no face at run time.
+		Public Sub New()
+			Visible = False
+		End Sub
 		Public Sub BeginInit() Implements ISupportInitialize.BeginInit
 		End Sub
 		Public Sub EndInit() Implements ISupportInitialize.EndInit
