@@ -157,6 +157,9 @@ ErrorHandler:
 		Me.lblInfo4.Text = Me.lblInfo4.Text & "the GSView button on the PGPlot screen."
 
 
+		' The printer list (the VB6 Printers collection the upgrade dropped) comes from the spooler.
+		cboPr.Items.Clear()
+		cboPr.Items.AddRange(PrinterNames())
 		' A blank or unset name leaves the combo box empty.
 		If Trim(PrinterName) = "" Then
 			cboPr.Text = vbNullString

@@ -113,8 +113,11 @@ Public Class Plot
 		XMin = Num("xmin") : XMax = Num("xmax", 1) : YMin = Num("ymin") : YMax = Num("ymax", 1)
 		If XMax = XMin Then XMax = XMin + 1
 		If YMax = YMin Then YMax = YMin + 1
-		If LogX And (XMin <= 0 Or XMax <= 0) Then XMin = 0.1 : XMax = 10
-		If LogY And (YMin <= 0 Or YMax <= 0) Then YMin = 0.1 : YMax = 10
+		' a log axis cannot start at or below 0: it then spans two decades below its top
+		If LogX And XMax <= 0 Then XMax = 10
+		If LogX And XMin <= 0 Then XMin = XMax / 100
+		If LogY And YMax <= 0 Then YMax = 10
+		If LogY And YMin <= 0 Then YMin = YMax / 100
 		Dim fs As Single = H / 45 ' character size
 		X0 = W * 0.14F : Y0 = H * 0.13F : BW = W * 0.8F : BH = H * 0.77F
 		cv.FontNo = CInt(Num("font", 1)) : cv.DashStyleNo = 1

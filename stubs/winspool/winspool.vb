@@ -14,6 +14,11 @@ Public Module winspool
 	Private ReadOnly Docs As New Dictionary(Of Integer, FileStream)
 	Private NextHandle As Integer = 100
 
+	' The spooler's printers (EnumPrinters): the folder printer.
+	Public Function PrinterNames() As String()
+		Return New String() {"NonlinPrinter"}
+	End Function
+
 	' Any printer name opens; a blank name has no printer, as the spooler fails then.
 	Public Function OpenPrinter(ByRef pPrinterName As String, ByRef phPrinter As Integer, ByVal pDefault As Integer) As Integer
 		If Trim(pPrinterName) = "" Then Return 0
