@@ -18,7 +18,7 @@ Friend Class frmPrintPS
 		length = LOF(FileNum)
 		' Sizing the string to the file length lets FileGet fill it with the whole file.
 		buffer = Space(length)
-		FileGet(1, buffer)
+		FileGet(FileNum, buffer)
 		FileClose(FileNum)
 	End Sub
 	Private Sub PrintFile()
