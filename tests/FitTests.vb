@@ -32,7 +32,7 @@ Public Class FitTests
 		Return Y
 	End Function
 
-	' Chooses a built-in function on frmFitFn with the given estimates (Nothing = held at that value).
+	' Chooses built-in function jf on frmFitFn with the given estimates; parameter number held (if > 0) is held constant.
 	Private Sub ChooseFunction(ByVal jf As Integer, ByVal est() As Double, Optional ByVal held As Integer = 0)
 		Dim fn As frmFitFn = Forms.frmFitFn
 		fn.Show() : Pump()
