@@ -79,6 +79,8 @@ ErrorHandler:
 
     Private Sub cmdFctn_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdFctn.Click
         frmFitFn.ShowDialog()
+        ' Mono raises no Activated when a modal dialog returns: refresh the screen as Activated does.
+        frmHome_Activated(Me, eventArgs)
 
     End Sub
 
@@ -95,6 +97,8 @@ ErrorHandler:
 
     Private Sub cmdMode_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdMode.Click
         frmErrorMode.ShowDialog()
+        ' Mono raises no Activated when a modal dialog returns: refresh the screen as Activated does.
+        frmHome_Activated(Me, eventArgs)
     End Sub
 
     Private Sub cmdPGPlot_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdPGPlot.Click
