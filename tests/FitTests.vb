@@ -41,7 +41,9 @@ Public Class FitTests
 			fn.txtPrm(k).Text = est(k).ToString(Globalization.CultureInfo.InvariantCulture)
 			Leave(fn.txtPrm(k))
 		Next
-		If held > 0 Then fn.chkPrm(held - 1).CheckState = CheckState.Checked
+		For k As Short = 0 To 4 ' the hold boxes keep the last run's choice (Activated restores IA)
+			fn.chkPrm(k).CheckState = If(k = held - 1, CheckState.Checked, CheckState.Unchecked)
+		Next
 		fn.cmdContinue.PerformClick() : Pump()
 	End Sub
 

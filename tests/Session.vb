@@ -13,9 +13,9 @@ Module Session
 	End Property
 
 	Public Sub Pump()
-		For i As Integer = 1 To 5
+		For i As Integer = 1 To 10
 			Application.DoEvents()
-			Threading.Thread.Sleep(20)
+			Threading.Thread.Sleep(30)
 		Next
 	End Sub
 
@@ -33,8 +33,12 @@ Module Session
 	End Sub
 
 	Public Sub StartProgram(Optional ByVal Name As String = "Ada Tester", Optional ByVal Experiment As String = "Pendulum")
+		' Every form of the last run goes, hidden default instances too, so no setting carries over.
 		For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
 			f.Dispose()
+		Next
+		For Each fld As Reflection.FieldInfo In GetType(MyProject.MyForms).GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic)
+			If GetType(Form).IsAssignableFrom(fld.FieldType) AndAlso fld.GetValue(Forms) IsNot Nothing Then CType(fld.GetValue(Forms), Form).Dispose()
 		Next
 		WhenShown(Of frmStart)(Sub(s)
 			s.txtName.Text = Name
