@@ -478,48 +478,51 @@ Namespace SpreadsheetGear.Windows.Forms
             Invalidate()
         End Sub
 
-        ' ---- printing (the printer stand-in) ----
-        Private prnRow As Integer, prnArea As Rectangle
-        ''' <summary>A document of the print area (or the used cells) of the active sheet.</summary>
-        Private Function MakeDocument() As Printing.PrintDocument
+        ' ---- printing: the printer is a folder (text pages), the preview a picture of the page ----
+        Public Shared ReadOnly PrinterFolder As String = IO.Path.Combine(IO.Path.GetTempPath(), "NonlinPrinter")
+        ''' <summary>The print area (or the used cells) of the active sheet.</summary>
+        Private Function PrintRange() As Rectangle
             Dim ws As IWorksheet = ActiveWorksheet, ext As Point = ws.UsedExtent()
-            prnArea = If(ws.PageSetup.PrintArea <> "", ws.Cells(ws.PageSetup.PrintArea).Areas(0), New Rectangle(0, 0, ext.X + 1, ext.Y + 1))
-            prnRow = prnArea.Y
-            Dim doc As New Printing.PrintDocument With {.DocumentName = mBook.Name}
-            doc.DefaultPageSettings.Landscape = ws.PageSetup.Landscape
-            AddHandler doc.PrintPage, AddressOf PrintPage
-            Return doc
+            Return If(ws.PageSetup.PrintArea <> "", ws.Cells(ws.PageSetup.PrintArea).Areas(0), New Rectangle(0, 0, ext.X + 1, ext.Y + 1))
         End Function
-        ''' <summary>Draws header, the rows that fit on the page, and footer.</summary>
-        Private Sub PrintPage(ByVal sender As Object, ByVal e As Printing.PrintPageEventArgs)
-            Dim ws As IWorksheet = ActiveWorksheet, m As Rectangle = e.MarginBounds, y As Single = m.Top
-            e.Graphics.DrawString(ws.PageSetup.Header, Font, Brushes.Black, m.Left, m.Top - 30)
-            Do While prnRow < prnArea.Bottom And y + RowPx(prnRow) <= m.Bottom
-                Dim x As Single = m.Left
-                For c As Integer = prnArea.X To prnArea.Right - 1
-                    Dim cl As Cell = ws.GetCell(prnRow, c)
-                    If cl IsNot Nothing Then e.Graphics.DrawString(cl.Text(), Font, Brushes.Black, New RectangleF(x, y, ColPx(c), RowPx(prnRow)))
-                    x += ColPx(c)
-                Next
-                y += RowPx(prnRow)
-                prnRow += 1
-            Loop
-            e.Graphics.DrawString(ws.PageSetup.Footer, Font, Brushes.Black, m.Left, m.Bottom + 10)
-            e.HasMorePages = prnRow < prnArea.Bottom
-            If Not e.HasMorePages Then prnRow = prnArea.Y
-        End Sub
+        ''' <summary>Writes header, the print range as tab-separated lines, and footer to a file in
+        ''' PrinterFolder, after asking when showDialog.</summary>
         Public Sub Print(ByVal showDialog As Boolean)
-            Dim doc As Printing.PrintDocument = MakeDocument()
-            If showDialog Then
-                Using dlg As New PrintDialog With {.Document = doc, .UseEXDialog = True}
-                    If dlg.ShowDialog(Me) <> DialogResult.OK Then Return
-                End Using
-            End If
-            doc.Print()
+            If showDialog AndAlso MessageBox.Show("Print " & mBook.Name & " on the text printer (" & PrinterFolder & ")?", "Print", MessageBoxButtons.OKCancel) <> DialogResult.OK Then Return
+            Dim ws As IWorksheet = ActiveWorksheet, a As Rectangle = PrintRange(), sb As New Text.StringBuilder(ws.PageSetup.Header & vbCrLf)
+            For r As Integer = a.Y To a.Bottom - 1
+                Dim f As New List(Of String)
+                For c As Integer = a.X To a.Right - 1
+                    f.Add(ws.Cells(r, c).Text)
+                Next
+                sb.AppendLine(String.Join(vbTab, f))
+            Next
+            sb.AppendLine(ws.PageSetup.Footer)
+            IO.Directory.CreateDirectory(PrinterFolder)
+            IO.File.WriteAllText(IO.Path.Combine(PrinterFolder, "sheet-" & Date.Now.ToString("yyyyMMdd-HHmmss-fffffff") & ".txt"), sb.ToString())
         End Sub
+        ''' <summary>Shows the first page of the print range as it would print.</summary>
         Public Sub PrintPreview()
-            Using dlg As New PrintPreviewDialog With {.Document = MakeDocument()}
-                dlg.ShowDialog(Me)
+            Dim ws As IWorksheet = ActiveWorksheet, a As Rectangle = PrintRange()
+            Dim page As New Bitmap(If(ws.PageSetup.Landscape, 1100, 850), If(ws.PageSetup.Landscape, 850, 1100))
+            Using g As Graphics = Graphics.FromImage(page)
+                g.Clear(Color.White)
+                g.DrawString(ws.PageSetup.Header, Font, Brushes.Black, 75, 40)
+                Dim y As Integer = 75
+                For r As Integer = a.Y To a.Bottom - 1
+                    If y > page.Height - 75 Then Exit For
+                    Dim x As Integer = 75
+                    For c As Integer = a.X To a.Right - 1
+                        g.DrawString(ws.Cells(r, c).Text, Font, Brushes.Black, New RectangleF(x, y, ColPx(c), RowPx(r)))
+                        x += ColPx(c)
+                    Next
+                    y += RowPx(r)
+                Next
+                g.DrawString(ws.PageSetup.Footer, Font, Brushes.Black, 75, page.Height - 60)
+            End Using
+            Using f As New Form With {.Text = "Print Preview - " & mBook.Name, .Size = New Size(700, 800), .StartPosition = FormStartPosition.CenterScreen, .AutoScroll = True}
+                f.Controls.Add(New PictureBox With {.Image = page, .SizeMode = PictureBoxSizeMode.AutoSize})
+                f.ShowDialog(Me)
             End Using
         End Sub
     End Class

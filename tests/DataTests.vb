@@ -1,0 +1,235 @@
+' The data screen's jobs (frmData, and Home's Save Data and quit prompt) done as a user does them:
+' points from 2-, 3- and 4-column files and the keyboard, editing by double-click, deleting rows,
+' switching X and Y, clearing and saving, each with a mistake the program checks for.
+Public Class DataTests
+	Private Shared ReadOnly Dir As String = Path.Combine(Path.GetTempPath(), "nonlin-data-tests")
+
+	Private Shared Function DataFile(ByVal name As String, ByVal text As String) As String
+		Directory.CreateDirectory(Dir)
+		File.WriteAllText(Path.Combine(Dir, name), text.Replace("|", vbLf))
+		Return Path.Combine(Dir, name)
+	End Function
+
+	' The program started, the Y error mode set (mode 1 with imode 3: errors per point; 1/2: one
+	' constant error; 0: none), and Home's Data button pressed.
+	Private Shared Function DataScreen(Optional ByVal mode As Short = 0, Optional ByVal imode As Short = 0) As frmData
+		StartProgram()
+		STOREDAT.store_mode(mode, imode, 0.5!, 0, True)
+		ModeSet = True
+		Forms.frmHome.cmdEnterData.PerformClick()
+		Pump()
+		Return Forms.frmData
+	End Function
+
+	Private Shared ReadOnly FromFile As New Action(Of Form)(Sub(f)
+		DirectCast(f, frmDataEntryOptions).optDataFrFile.Checked = True
+		DirectCast(f, frmDataEntryOptions).cmdOK.PerformClick()
+	End Sub)
+	Private Shared ReadOnly FromKeyboard As New Action(Of Form)(Sub(f)
+		DirectCast(f, frmDataEntryOptions).optDataFrKeyboard.Checked = True
+		DirectCast(f, frmDataEntryOptions).cmdOK.PerformClick()
+	End Sub)
+
+	' Enter Data, "from disk file", the file chosen; more answers follow for the boxes after.
+	Private Shared Sub EnterFile(ByVal d As frmData, ByVal fname As String, ByVal ParamArray more() As Object)
+		d.CMDialog1Open.FileName = fname
+		Answer(New Object() {FromFile, FileOK}.Concat(more).ToArray())
+		d.cmdEnterData.PerformClick()
+		Pump()
+	End Sub
+
+	Private Shared Function Stored(ByRef X() As Single, ByRef Y() As Single, ByRef S() As Single) As Short
+		Dim n, KM As Short
+		STOREDAT.store_npts(n, 1)
+		STOREDAT.store_KM(KM, 1)
+		STOREDAT.store_xysig(X, Y, S, KM, 1)
+		Return n
+	End Function
+
+	Private Shared Function Cell(ByVal d As frmData, ByVal r As Integer, ByVal c As Integer) As String
+		Return d.grdData.ActiveWorksheet.Cells(r, c).Text
+	End Function
+
+	' Layouts OpenFile reads: X Y (a header line is skipped), X Y Yerr, and X Xerr Y Yerr after
+	' the four-column notice; the file's Y errors are used in per-point mode.
+	<Fact> Public Sub EnterDataFromFilesOfTwoThreeAndFourColumns()
+		Dim X(), Y(), S() As Single
+		Dim d As frmData = DataScreen(1, 3)
+		EnterFile(d, DataFile("two.dat", "X Y|1 2.1|2 3.9|3 6.2|4 7.8"))
+		Assert.Equal(4, Stored(X, Y, S))
+		Assert.Equal(7.8!, Y(4))
+		Assert.Equal("1.00", Cell(d, 0, 0).Trim())
+		Assert.Equal(-1S, CurrentDataSaved)
+
+		d = DataScreen(1, 3)
+		EnterFile(d, DataFile("three.dat", "1,2.1,0.2|2,3.9,0.3|3,6.2,0.4"))
+		Assert.Equal(3, Stored(X, Y, S))
+		Assert.Equal(0.3!, S(2))
+		Assert.Equal(0.4, CDbl(d.grdData.ActiveWorksheet.Cells(2, 2).Value), 3)
+
+		d = DataScreen(1, 3)
+		EnterFile(d, DataFile("four.dat", "1" & vbTab & "0.1" & vbTab & "5" & vbTab & "0.2|2 0.1 7 0.3|3 0.1 9 0.4"), MsgBoxResult.Ok)
+		Assert.Contains("four columns", Texts(2))
+		Assert.Equal(3, Stored(X, Y, S))
+		Assert.Equal(7.0!, Y(2))
+		Assert.Equal(0.3!, S(2))
+	End Sub
+
+	<Fact> Public Sub FileWithBadLineIsRefusedWithTheProgramsMessage()
+		Dim d As frmData = DataScreen()
+		EnterFile(d, DataFile("bad.dat", "1 2|2 x3|3 4|4 5"), MsgBoxResult.Ok)
+		Assert.Contains("Error in reading data file", Texts(2))
+		Assert.Equal(0S, DataInProgram)
+	End Sub
+
+	' Points are typed until "*"; fewer than 3 are refused.
+	<Fact> Public Sub EnterDataFromKeyboardNeedsThreePoints()
+		Dim X(), Y(), S() As Single
+		Dim d As frmData = DataScreen()
+		Answer(FromKeyboard, "1,2", "2,4.1", "*", MsgBoxResult.Ok, "3,5.9", "*")
+		d.cmdEnterData.PerformClick()
+		Pump()
+		Assert.Contains("at least 3 data points", Texts(4))
+		Assert.Equal(3, Stored(X, Y, S))
+		Assert.Equal(5.9!, Y(3))
+		Assert.Equal("3.00", Cell(d, 2, 0).Trim())
+		Assert.Equal(-1S, DataInProgram)
+		Assert.Equal(0S, CurrentDataSaved)
+	End Sub
+
+	<Fact> Public Sub AddPointAppendsToTheData()
+		Dim X(), Y(), S() As Single
+		Dim d As frmData = DataScreen()
+		EnterFile(d, DataFile("add.dat", "1 2|2 4|3 6"))
+		Answer("x,y", MsgBoxResult.Ok, "4,8", "*")
+		d.cmdAddPoint.PerformClick()
+		Pump()
+		Assert.Contains("Data Entry Error", Texts(1))
+		Assert.Equal(4, Stored(X, Y, S))
+		Assert.Equal(8.0!, Y(4))
+		Assert.Equal("8.00", Cell(d, 3, 1).Trim())
+	End Sub
+
+	' A double-click edits the cell's point (typing in the cell is cancelled); errors derived
+	' from the error mode cannot be edited.
+	<Fact> Public Sub DoubleClickEditsAPointButNotDerivedErrors()
+		Dim X(), Y(), S() As Single
+		Dim d As frmData = DataScreen(1, 3)
+		EnterFile(d, DataFile("edit.dat", "1 2 0.1|2 4 0.1|3 6 0.1"))
+		d.grdData.ActiveWorksheet.Cells(1, 1).Activate()
+		Answer("4.5")
+		Raise(d.grdData, "OnDoubleClick", EventArgs.Empty)
+		Stored(X, Y, S)
+		Assert.Equal(4.5!, Y(2))
+		Assert.Equal("4.50", Cell(d, 1, 1).Trim())
+		Assert.Equal(0S, CurrentDataSaved)
+
+		d = DataScreen(1, 2)
+		EnterFile(d, DataFile("edit2.dat", "1 2|2 4|3 6"))
+		d.grdData.ActiveWorksheet.Cells(0, 2).Activate()
+		Answer(MsgBoxResult.Ok)
+		Raise(d.grdData, "OnDoubleClick", EventArgs.Empty)
+		Assert.Contains("can't be edited in current error mode", Texts(0))
+		Assert.Equal(0.5, CDbl(d.grdData.ActiveWorksheet.Cells(0, 2).Value), 3)
+	End Sub
+
+	' Whole point rows selected and Delete pressed: confirmed, the points go; rows past the data
+	' are refused.
+	<Fact> Public Sub DeleteKeyRemovesSelectedPointRows()
+		Dim X(), Y(), S() As Single
+		Dim d As frmData = DataScreen()
+		EnterFile(d, DataFile("del.dat", "1 2|2 4|3 6|4 8|5 10"))
+		d.grdData.ActiveWorksheet.Cells("A2:C3").Select()
+		Answer()
+		Raise(d.grdData, "OnKeyDown", New KeyEventArgs(Keys.Delete))
+		Assert.Contains(Texts, Function(t) t.Contains("Data points  2 to  3 will be deleted"))
+		Assert.Equal(3, Stored(X, Y, S))
+		Assert.Equal(New Single() {1, 4, 5}, X.Skip(1).Take(3).ToArray())
+		Assert.Equal("4.00", Cell(d, 1, 0).Trim())
+
+		d.grdData.ActiveWorksheet.Cells("A3:C5").Select()
+		Answer()
+		Raise(d.grdData, "OnKeyDown", New KeyEventArgs(Keys.Delete))
+		Assert.Contains(Texts, Function(t) t.Contains("empty row is selected"))
+		Assert.Equal(3, Stored(X, Y, S))
+	End Sub
+
+	<Fact> Public Sub SwitchAndClearData()
+		Dim X(), Y(), S() As Single
+		Dim d As frmData = DataScreen()
+		EnterFile(d, DataFile("sw.dat", "1 2|2 4|3 6"))
+		d.cmdSwitchXY.PerformClick()
+		Stored(X, Y, S)
+		Assert.Equal(2.0!, X(1))
+		Assert.Equal(1.0!, Y(1))
+		Assert.Equal("2.00", Cell(d, 0, 0).Trim())
+		Assert.Equal(0S, CurrentDataSaved)
+
+		d.cmdClearData.PerformClick()
+		Assert.Equal(0S, DataInProgram)
+		Assert.Equal("", Cell(d, 0, 0))
+		Assert.True(d.cmdEnterData.Enabled)
+	End Sub
+
+	' Save Data writes OpenFile's layout (here X Y Yerr for per-point errors); the file loads back.
+	<Fact> Public Sub SaveDataAndLoadItBack()
+		Dim X(), Y(), S() As Single
+		Dim d As frmData = DataScreen(1, 3)
+		EnterFile(d, DataFile("s.dat", "1 2 0.1|2 4 0.2|3 6 0.3"))
+		d.cmdSwitchXY.PerformClick()
+		Dim saved As String = Path.Combine(Dir, "saved.dat")
+		File.Delete(saved)
+		d.CMDialog1Save.FileName = saved
+		Answer(FileOK)
+		d.cmdSaveData.PerformClick()
+		Pump()
+		Assert.Equal(New String() {"2" & vbTab & "1" & vbTab & ".1", "4" & vbTab & "2" & vbTab & ".2", "6" & vbTab & "3" & vbTab & ".3"}, File.ReadAllLines(saved))
+		Assert.Equal(-1S, CurrentDataSaved)
+		Assert.Equal("Data in program saved", Forms.frmHome.lblSaveData.Text)
+
+		d = DataScreen(1, 3)
+		EnterFile(d, saved)
+		Assert.Equal(3, Stored(X, Y, S))
+		Assert.Equal(6.0!, X(3))
+		Assert.Equal(0.3!, S(3))
+	End Sub
+
+	' Home's Save Data saves; with unsaved data, quitting asks first and Cancel keeps Home open.
+	<Fact> Public Sub HomeSavesAndAsksBeforeQuittingWithUnsavedData()
+		Dim d As frmData = DataScreen()
+		EnterFile(d, DataFile("h.dat", "1 2|2 4|3 6"))
+		d.cmdSwitchXY.PerformClick()
+		d.cmdContinue.PerformClick()
+		Pump()
+		Dim home As frmHome = Forms.frmHome
+		Assert.Equal("Data in program NOT saved", home.lblSaveData.Text)
+		File.Delete(Path.Combine(Dir, "home.dat"))
+		home.CMDialog1Save.FileName = Path.Combine(Dir, "home.dat")
+		Answer(FileOK)
+		home.cmdSaveData.PerformClick()
+		Pump()
+		Assert.Equal("2" & vbTab & "1", File.ReadAllLines(Path.Combine(Dir, "home.dat"))(0))
+		Assert.Equal("Data in program saved", home.lblSaveData.Text)
+
+		Forms.frmData.cmdSwitchXY.PerformClick()
+		Answer(MsgBoxResult.Cancel)
+		home.Close()
+		Pump()
+		Assert.Contains("Save changes in Data file", Texts(0))
+		Assert.True(home.Visible)
+	End Sub
+
+	<Fact> Public Sub WindowMenuMovesBetweenScreens()
+		Dim d As frmData = DataScreen()
+		d.mnuWindowHome.PerformClick()
+		Pump()
+		Assert.True(Forms.frmHome.Visible)
+		Assert.False(d.Visible)
+		Forms.frmHome.cmdEnterData.PerformClick()
+		Pump()
+		d.mnuWindowSpreadsheet.PerformClick()
+		Pump()
+		Assert.True(Forms.frmSpread.Visible)
+		Assert.False(d.Visible)
+	End Sub
+End Class

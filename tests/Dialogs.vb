@@ -1,0 +1,57 @@
+' Answers the modal boxes a job raises, in order, as a user would: a MsgBoxResult (or
+' DialogResult) closes the box with that button, a String is typed into an InputBox and OK
+' pressed, an Action(Of Form) does what the user does on a dialog. Boxes beyond the answers get
+' OK. Texts holds each box's message (or caption), so a test can check what the user was told.
+Imports System.Reflection
+
+Module Dialogs
+	Public ReadOnly Texts As New List(Of String)
+	Private ReadOnly Replies As New Queue(Of Object)
+	Private ReadOnly Done As New List(Of Form)
+	Private WithEvents Ticker As Timer
+
+	Public Sub Answer(ByVal ParamArray r() As Object)
+		Replies.Clear()
+		Texts.Clear()
+		For Each x As Object In r
+			Replies.Enqueue(x)
+		Next
+		' A new timer each time, so it ticks on the thread the test runs on.
+		If Ticker IsNot Nothing Then Ticker.Dispose()
+		Ticker = New Timer With {.Interval = 40}
+		Ticker.Start()
+	End Sub
+
+	Private Sub Ticker_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Ticker.Tick
+		For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+			If Not f.Modal Or Not f.Visible Or Done.Contains(f) Then Continue For
+			Done.Add(f)
+			Dim msg As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+			Texts.Add(If(msg Is Nothing, f.Text, CStr(msg.GetValue(f))))
+			Dim r As Object = If(Replies.Count > 0, Replies.Dequeue(), MsgBoxResult.Ok)
+			If TypeOf r Is String Then
+				f.Controls.OfType(Of TextBox)().First().Text = CStr(r)
+				f.DialogResult = DialogResult.OK
+			ElseIf TypeOf r Is Action(Of Form) Then
+				DirectCast(r, Action(Of Form))(f)
+			Else
+				f.DialogResult = CType(CInt(r), DialogResult)
+			End If
+		Next
+	End Sub
+
+	''' <summary>The Open (or Save) button of a file dialog whose name is already filled in.</summary>
+	Public ReadOnly FileOK As New Action(Of Form)(Sub(f) f.Controls.OfType(Of Button)().First(Function(b) b.Text = "Open" Or b.Text = "Save").PerformClick())
+
+	''' <summary>Calls a member the form keeps to itself (an event raiser or handler).</summary>
+	Public Sub Raise(ByVal target As Object, ByVal name As String, ByVal ParamArray args() As Object)
+		Dim t As Type = target.GetType()
+		Dim m As MethodInfo = Nothing
+		Do While m Is Nothing And t IsNot Nothing
+			m = t.GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.DeclaredOnly)
+			t = t.BaseType
+		Loop
+		m.Invoke(target, args)
+		Pump()
+	End Sub
+End Module
