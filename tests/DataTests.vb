@@ -32,8 +32,7 @@ Public Class DataTests
 
 	' Enter Data, "from disk file", the file chosen; more answers follow for the boxes after.
 	Private Shared Sub EnterFile(ByVal d As frmData, ByVal fname As String, ByVal ParamArray more() As Object)
-		d.CMDialog1Open.FileName = fname
-		Answer(New Object() {FromFile, FileOK}.Concat(more).ToArray())
+		Answer(New Object() {FromFile, FileAs(fname)}.Concat(more).ToArray())
 		d.cmdEnterData.PerformClick()
 		Pump()
 	End Sub
@@ -179,8 +178,7 @@ Public Class DataTests
 		d.cmdSwitchXY.PerformClick()
 		Dim saved As String = Path.Combine(Dir, "saved.dat")
 		File.Delete(saved)
-		d.CMDialog1Save.FileName = saved
-		Answer(FileOK)
+		Answer(FileAs(saved))
 		d.cmdSaveData.PerformClick()
 		Pump()
 		Assert.Equal(New String() {"2" & vbTab & "1" & vbTab & ".1", "4" & vbTab & "2" & vbTab & ".2", "6" & vbTab & "3" & vbTab & ".3"}, File.ReadAllLines(saved))
@@ -204,14 +202,17 @@ Public Class DataTests
 		Dim home As frmHome = Forms.frmHome
 		Assert.Equal("Data in program NOT saved", home.lblSaveData.Text)
 		File.Delete(Path.Combine(Dir, "home.dat"))
-		home.CMDialog1Save.FileName = Path.Combine(Dir, "home.dat")
-		Answer(FileOK)
+		Answer(FileAs(Path.Combine(Dir, "home.dat")))
 		home.cmdSaveData.PerformClick()
 		Pump()
 		Assert.Equal("2" & vbTab & "1", File.ReadAllLines(Path.Combine(Dir, "home.dat"))(0))
 		Assert.Equal("Data in program saved", home.lblSaveData.Text)
 
-		Forms.frmData.cmdSwitchXY.PerformClick()
+		home.cmdEnterData.PerformClick()
+		Pump()
+		d.cmdSwitchXY.PerformClick()
+		d.cmdContinue.PerformClick()
+		Pump()
 		Answer(MsgBoxResult.Cancel)
 		home.Close()
 		Pump()

@@ -23,6 +23,8 @@ Module Dialogs
 	End Sub
 
 	Private Sub Ticker_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Ticker.Tick
+		' A dialog that was closed may be shown again (the program's forms are reused).
+		Done.RemoveAll(Function(x) Not x.Visible)
 		For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
 			If Not f.Modal Or Not f.Visible Or Done.Contains(f) Then Continue For
 			Done.Add(f)
@@ -40,8 +42,13 @@ Module Dialogs
 		Next
 	End Sub
 
-	''' <summary>The Open (or Save) button of a file dialog whose name is already filled in.</summary>
-	Public ReadOnly FileOK As New Action(Of Form)(Sub(f) f.Controls.OfType(Of Button)().First(Function(b) b.Text = "Open" Or b.Text = "Save").PerformClick())
+	''' <summary>A file dialog answered with this file: typed as the name, then Open (or Save).</summary>
+	Public Function FileAs(ByVal fname As String) As Action(Of Form)
+		Return Sub(f)
+			f.Controls.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) And Not c.Text.Contains("(*.")).Text = fname
+			f.Controls.OfType(Of Button)().First(Function(b) b.Text = "Open" Or b.Text = "Save").PerformClick()
+		End Sub
+	End Function
 
 	''' <summary>Calls a member the form keeps to itself (an event raiser or handler).</summary>
 	Public Sub Raise(ByVal target As Object, ByVal name As String, ByVal ParamArray args() As Object)
