@@ -82,7 +82,8 @@ Namespace AxVSPrinter8Lib
 		Public ReadOnly Property [Error] As VSPrinter8Lib.PrinterErrorSettings
 		Public ReadOnly Property PageWidth As Integer = 12240
 		Public ReadOnly Property PageHeight As Integer = 15840
-		' The printer is a folder: each PrintDoc writes one text file of the pages there.
+		' The printer is a folder device (<temp>/NonlinPrinter, the same as the winspool stand-in's): each PrintDoc
+		' writes the pages' text there as one file report-<time>.txt.
 		Public Shared ReadOnly PrinterFolder As String = Path.Combine(Path.GetTempPath(), "NonlinPrinter")
 
 		Public Sub New()
@@ -96,7 +97,7 @@ Namespace AxVSPrinter8Lib
 
 		Public ReadOnly Property Device As String
 			Get
-				Return "Text printer (" & PrinterFolder & ")"
+				Return "NonlinPrinter (" & PrinterFolder & ")"
 			End Get
 		End Property
 		Public ReadOnly Property PageCount As Integer
@@ -240,9 +241,16 @@ Namespace AxVSPrinter8Lib
 			End Set
 		End Property
 
-		' The name the caller asked for; Mono's Font.Name gives the substitute family.
+		' The name the caller asked for: Mono's Font.Name gives the substitute family, and a font made
+		' from another font's family keeps no OriginalFontName.
+		Private mAsked As String = "Arial", mGot As String
+		Protected Overrides Sub OnFontChanged(ByVal e As EventArgs)
+			MyBase.OnFontChanged(e)
+			If Font.OriginalFontName <> "" Then mAsked = Font.OriginalFontName Else If Font.Name <> mGot Then mAsked = Font.Name
+			mGot = Font.Name
+		End Sub
 		Private Function FontName() As String
-			Return If(Font.OriginalFontName <> "", Font.OriginalFontName, Font.Name)
+			Return mAsked
 		End Function
 		Private Function RtfFont() As String
 			If Not mFonts.Contains(FontName()) Then mFonts.Add(FontName())
@@ -316,7 +324,7 @@ Namespace AxVSPrinter8Lib
 				sb.Append(PageText(p))
 			Next
 			Directory.CreateDirectory(PrinterFolder)
-			File.WriteAllText(Path.Combine(PrinterFolder, "job-" & Date.Now.ToString("yyyyMMdd-HHmmss-fffffff") & ".txt"), sb.ToString(), New UTF8Encoding(False))
+			File.WriteAllText(Path.Combine(PrinterFolder, "report-" & Date.Now.ToString("yyyyMMdd-HHmmss-fffffff") & ".txt"), sb.ToString(), New UTF8Encoding(False))
 		End Sub
 		' Printer setup has nothing to set on the folder printer.
 		Public Sub PrintDialog(Optional ByVal DialogType As Object = 0)
