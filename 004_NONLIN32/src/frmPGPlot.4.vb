@@ -7,40 +7,6 @@ Imports System
 Partial Friend Class frmPGPlot
 	Inherits System.Windows.Forms.Form
 
-	''' <summary>
-	''' Field order follows the Win32 structure of the same name and must stay so if it is passed to
-	''' native code.
-	''' </summary>
-	Private Structure PROCESS_INFORMATION
-		Dim hProcess As Integer
-		Dim hThread As Integer
-		Dim dwProcessID As Integer
-		Dim dwThreadID As Integer
-	End Structure
-	''' <summary>
-	''' Field order follows the Win32 structure of the same name and must stay so if it is passed to
-	''' native code.
-	''' </summary>
-	Private Structure STARTUPINFO
-		Dim cb As Integer
-		Dim lpReserved As String
-		Dim lpDesktop As String
-		Dim lpTitle As String
-		Dim dwX As Integer
-		Dim dwY As Integer
-		Dim dwXSize As Integer
-		Dim dwYSize As Integer
-		Dim dwXCountChars As Integer
-		Dim dwYCountChars As Integer
-		Dim dwFillAttribute As Integer
-		Dim dwFlags As Integer
-		Dim wShowWindow As Short
-		Dim cbReserved2 As Short
-		Dim lpReserved2 As Integer
-		Dim hStdInput As Integer
-		Dim hStdOutput As Integer
-		Dim hStdError As Integer
-	End Structure
 
 
 #Region "Control arrays"
@@ -76,7 +42,7 @@ Partial Friend Class frmPGPlot
                 ' The arrays are passed from element 1, so the data are held 1-based. On return N3
                 ' = 1 flags a Y value <= 0 and N2 = 1 an X value <= 0, as the messages below
                 ' state.
-                Call LSLIN.trapzero(X(1), Y(1), SIGMAY(1), 2, npts, KM, N2, N3, N4)
+                Call trapzero(X, Y, SIGMAY, 2, npts, KM, N2, N3, N4)
                 If N3 = 1 Then
                     'can't take log of value <= 0
                     errmsg = "At least one Y value is <= 0, so the logarithm is not defined."
@@ -163,7 +129,7 @@ okay:
         ' The fixed-length string pads short text with spaces and cuts off anything past 50
         ' characters.
         holdstr.Value = txtNErr.Text
-        Call LSLIN.trapint(holdstr.Value, ierr, I)
+        Call trapint(holdstr.Value, ierr, I)
         If I = 1 Or ierr <= 0 Then
             '...data entry error encountered
             teststr = "Data Entry Error, please try again"
@@ -225,7 +191,7 @@ okay:
 		holdstr.Value = txtXMax.Text
 		' Trim strips the padding added by the fixed-length string before parsing.
 		holdstr.Value = VB.Trim(holdstr.Value)
-		Call LSLIN.trapreal(holdstr.Value, XMaxLocal, errflg)
+		Call trapreal(holdstr.Value, XMaxLocal, errflg)
 		If errflg = 1 Then
 			MsgBox("Data Entry Error, please try again.")
 			errflg = 0
@@ -249,7 +215,7 @@ okay:
 		Dim holdstr As New VB6.FixedLengthString(50)
 		holdstr.Value = txtXMin.Text
 		holdstr.Value = VB.Trim(holdstr.Value)
-		Call LSLIN.trapreal(holdstr.Value, XMinLocal, errflg)
+		Call trapreal(holdstr.Value, XMinLocal, errflg)
 		' A bad X minimum keeps the typed text and returns focus to the box so it can be
 		' corrected.
 		If errflg <> 0 Then
@@ -272,7 +238,7 @@ okay:
 		Dim holdstr As New VB6.FixedLengthString(50)
 		holdstr.Value = txtYMax.Text
 		holdstr.Value = VB.Trim(holdstr.Value)
-		Call LSLIN.trapreal(holdstr.Value, YMaxLocal, errflg)
+		Call trapreal(holdstr.Value, YMaxLocal, errflg)
 		If errflg = 1 Then
 			MsgBox("Data Entry Error, please try again.")
 			errflg = 0
@@ -289,7 +255,7 @@ okay:
 		Dim holdstr As New VB6.FixedLengthString(50)
 		holdstr.Value = txtYMin.Text
 		holdstr.Value = VB.Trim(holdstr.Value)
-		Call LSLIN.trapreal(holdstr.Value, YMinLocal, errflg)
+		Call trapreal(holdstr.Value, YMinLocal, errflg)
 		If errflg = 1 Then
 			MsgBox("Data Entry Error, please try again.")
 			errflg = 0

@@ -3,29 +3,16 @@ Option Explicit On
 Friend Class frmPrintPS
 	Inherits System.Windows.Forms.Form
 
-	Private Declare Function OpenPrinter Lib "winspool.drv" Alias "OpenPrinterA" (ByRef pPrinterName As String, ByRef phPrinter As Integer, ByVal pDefault As Integer) As Integer
-	Private Declare Function StartDocPrinter Lib "winspool.drv" Alias "StartDocPrinterA" (ByVal hPrinter As Integer, ByVal Level As Integer, ByRef pDocInfo As DOC_INFO_1) As Integer
-	Private Declare Function StartPagePrinter Lib "winspool.drv" (ByVal hPrinter As Integer) As Integer
-	Private Declare Function WritePrinter Lib "winspool.drv" (ByVal hPrinter As Integer, ByVal pBuf As String, ByVal cdBuf As Integer, ByRef pcWritten As Integer) As Integer
-	Private Declare Function EndDocPrinter Lib "winspool.drv" (ByVal hPrinter As Integer) As Integer
-	Private Declare Function EndPagePrinter Lib "winspool.drv" (ByVal hPrinter As Integer) As Integer
-	Private Declare Function ClosePrinter Lib "winspool.drv" (ByVal hPrinter As Integer) As Integer
 
-	''' <summary>
-	''' Field order must match the Win32 DOC_INFO_1 layout.
-	''' </summary>
-	Private Structure DOC_INFO_1
-		Dim pDocName As String
-		Dim pOutputFile As String
-		Dim pDatatype As String
-	End Structure
 
 	Private buffer As String, PrinterName As String
 	Private Sub GetFile(ByRef FileErr As Boolean)
 		Dim length, FileNum As Integer, TempName, TempPath As String
 		TempPath = Space(500)
-		' Keeps only as many characters of the 500-space buffer as the returned length.
-		TempPath = Strings.Left(TempPath, GetTempPath(Len(TempPath), TempPath))
+		' Keeps only as many characters of the 500-space buffer as the returned length (the call
+		' fills the buffer first: read inside Left, the blank buffer was cut instead).
+		length = GetTempPath(Len(TempPath), TempPath)
+		TempPath = Strings.Left(TempPath, length)
 		' The graph must already be saved under this fixed name in the temporary folder.
 		TempName = Trim(TempPath) & "pgtemp.ps"
 		FileNum = FreeFile()
@@ -33,7 +20,7 @@ Friend Class frmPrintPS
 		length = LOF(FileNum)
 		' Sizing the string to the file length lets FileGet fill it with the whole file.
 		buffer = Space(length)
-		FileGet(1, buffer)
+		FileGet(FileNum, buffer)
 		FileClose(FileNum)
 	End Sub
 	Private Sub PrintFile()
@@ -172,6 +159,9 @@ ErrorHandler:
 		Me.lblInfo4.Text = Me.lblInfo4.Text & "the GSView button on the PGPlot screen."
 
 
+		' The printer list (the VB6 Printers collection the upgrade dropped) comes from the spooler.
+		cboPr.Items.Clear()
+		cboPr.Items.AddRange(PrinterNames())
 		' A blank or unset name leaves the combo box empty.
 		If Trim(PrinterName) = "" Then
 			cboPr.Text = vbNullString
