@@ -181,7 +181,8 @@ Friend Class frmFitFn
 	End Sub
 
 
-	Private Sub frmFitFn_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Activated
+	' Mono stops raising Activated for this dialog once frmParser has been shown from it; Shown comes at every showing.
+	Private Sub frmFitFn_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Activated, Me.Shown
 		Dim K As Short
 		Dim ErrCode As Short
 		Dim tempstr As String
