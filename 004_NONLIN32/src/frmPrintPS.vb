@@ -9,8 +9,10 @@ Friend Class frmPrintPS
 	Private Sub GetFile(ByRef FileErr As Boolean)
 		Dim length, FileNum As Integer, TempName, TempPath As String
 		TempPath = Space(500)
-		' Keeps only as many characters of the 500-space buffer as the returned length.
-		TempPath = Strings.Left(TempPath, GetTempPath(Len(TempPath), TempPath))
+		' Keeps only as many characters of the 500-space buffer as the returned length (the call
+		' fills the buffer first: read inside Left, the blank buffer was cut instead).
+		length = GetTempPath(Len(TempPath), TempPath)
+		TempPath = Strings.Left(TempPath, length)
 		' The graph must already be saved under this fixed name in the temporary folder.
 		TempName = Trim(TempPath) & "pgtemp.ps"
 		FileNum = FreeFile()
@@ -18,7 +20,7 @@ Friend Class frmPrintPS
 		length = LOF(FileNum)
 		' Sizing the string to the file length lets FileGet fill it with the whole file.
 		buffer = Space(length)
-		FileGet(1, buffer)
+		FileGet(FileNum, buffer)
 		FileClose(FileNum)
 	End Sub
 	Private Sub PrintFile()
@@ -157,6 +159,9 @@ ErrorHandler:
 		Me.lblInfo4.Text = Me.lblInfo4.Text & "the GSView button on the PGPlot screen."
 
 
+		' The printer list (the VB6 Printers collection the upgrade dropped) comes from the spooler.
+		cboPr.Items.Clear()
+		cboPr.Items.AddRange(PrinterNames())
 		' A blank or unset name leaves the combo box empty.
 		If Trim(PrinterName) = "" Then
 			cboPr.Text = vbNullString
