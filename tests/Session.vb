@@ -47,7 +47,12 @@ Module Session
 		End Sub)
 		Forms.frmHome.Show()
 		Pump()
-		Forms.frmHome.Activate()
+		Activated(Forms.frmHome)
+	End Sub
+
+	' Raises Activated as a window manager does on focus (Xvfb alone has none to do it).
+	Public Sub Activated(ByVal f As Form)
+		GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {EventArgs.Empty})
 		Pump()
 	End Sub
 End Module
