@@ -44,6 +44,27 @@ Public Class ModeFunctionTests
 		Done.Focus()
 	End Sub
 
+	' A dialog that refused its input is still open a moment later: noted and cancelled. The
+	' check is dropped (Pending) once the dialog has returned.
+	Private Shared Pending As New List(Of Timer)
+	Private Shared Sub IfStillOpen(ByVal f As Form, ByVal Cancel As Button, ByVal Messages As List(Of String))
+		Dim tm As New Timer With {.Interval = 500}, closed As Boolean
+		Dim h As FormClosedEventHandler = Sub() closed = True
+		AddHandler f.FormClosed, h
+		AddHandler tm.Tick, Sub()
+			tm.Stop()
+			RemoveHandler f.FormClosed, h
+			If f.Visible And Not closed Then Messages.Add("still open") : Cancel.PerformClick()
+		End Sub
+		Pending.Add(tm)
+		tm.Start()
+	End Sub
+
+	Private Shared Sub Returned()
+		Pending.ForEach(Sub(t) t.Dispose())
+		Pending.Clear()
+	End Sub
+
 	' Home/Y Error Type: option Index, OK, the InputBox answers; a dialog left open is cancelled.
 	Private Shared Function SetMode(ByVal Index As Short, ByVal ParamArray Answers() As String) As List(Of String)
 		Using a As New Answerer
@@ -51,9 +72,10 @@ Public Class ModeFunctionTests
 			WhenShown(Of frmErrorMode)(Sub(f)
 				f.optErrorMode(Index).Checked = True
 				f.cmdOK.PerformClick()
-				If f.Visible Then a.Messages.Add("still open") : f.cmdCancel.PerformClick()
+				IfStillOpen(f, f.cmdCancel, a.Messages)
 			End Sub)
 			Forms.frmHome.cmdMode.PerformClick()
+			Returned()
 			Return a.Messages
 		End Using
 	End Function
@@ -70,9 +92,10 @@ Public Class ModeFunctionTests
 					f.chkPrm(k).Checked = Held.Contains(k)
 				Next
 				f.cmdContinue.PerformClick()
-				If f.Visible Then a.Messages.Add("still open") : f.cmdCancel.PerformClick()
+				IfStillOpen(f, f.cmdCancel, a.Messages)
 			End Sub)
 			Forms.frmHome.cmdFctn.PerformClick()
+			Returned()
 			Return a.Messages
 		End Using
 	End Function
@@ -83,12 +106,13 @@ Public Class ModeFunctionTests
 			WhenShown(Of frmFitFn)(Sub(f)
 				WhenShown(Of frmParser)(Sub(p)
 					Work(p)
-					If p.Visible Then a.Messages.Add("still open") : p.cmdCancel.PerformClick()
+					IfStillOpen(p, p.cmdCancel, a.Messages)
 				End Sub)
 				f.optFitFunc(10).Checked = True
 				f.cmdContinue.PerformClick()
 			End Sub)
 			Forms.frmHome.cmdFctn.PerformClick()
+			Returned()
 			Return a.Messages.Select(Function(m) Trim(m)).ToList()
 		End Using
 	End Function
