@@ -118,7 +118,7 @@ Public Class PGPlotTests
 		Assert.True(EndStarted("pgplot.exe", "wv", "pgtemp.cfg") >= 1)
 	End Sub
 
-	<Fact(Skip:="Fails in the integrated build: its message boxes are not seen (issue 10 stays open)")> Public Sub SettingsGoToTheConfigurationAndBadRangesAreRefused()
+	<Fact> Public Sub SettingsGoToTheConfigurationAndBadRangesAreRefused()
 		Dim pg As frmPGPlot = OpenPGPlot()
 		pg.txtTitle.Text = "Decay" : Leave(pg.txtTitle)
 		pg.txtXAxis.Text = "t (s)" : Leave(pg.txtXAxis)
@@ -159,7 +159,7 @@ Public Class PGPlotTests
 		Assert.True(lines.Max() > 150)
 	End Sub
 
-	<Fact(Skip:="Fails in the integrated build: its message boxes are not seen (issue 10 stays open)")> Public Sub PrintPostScriptSendsThePageToThePrinter()
+	<Fact> Public Sub PrintPostScriptSendsThePageToThePrinter()
 		Dim pg As frmPGPlot = OpenPGPlot()
 		Dim before As Integer = If(Directory.Exists(winspool.PrinterFolder), Directory.GetFiles(winspool.PrinterFolder, "*.prn").Length, 0)
 		Dim msgs As List(Of String) = AnswerMessages()
@@ -206,7 +206,7 @@ Public Class PGPlotTests
 		Assert.True(EndStarted("gsview32.exe", Tmp & "pgtemp.ps") >= 1)
 	End Sub
 
-	<Fact(Skip:="Fails in the integrated build: its message boxes are not seen (issue 10 stays open)")> Public Sub SecondDataSetIsPlottedWithTheNewDataAndCleared()
+	<Fact> Public Sub SecondDataSetIsPlottedWithTheNewDataAndCleared()
 		Dim pg As frmPGPlot = OpenPGPlot()
 		Dim msgs As List(Of String) = AnswerMessages()
 		pg.C1DockingTab1.SelectedTab = pg.C1DockingTabPage4
