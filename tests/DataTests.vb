@@ -151,6 +151,15 @@ Public Class DataTests
 		Raise(d.grdData, "OnKeyDown", New KeyEventArgs(Keys.Delete))
 		Assert.Contains(Texts, Function(t) t.Contains("empty row is selected"))
 		Assert.Equal(3, Stored(X, Y, S))
+
+		' Every point deleted: new data can be entered again.
+		d.grdData.ActiveWorksheet.Cells("A1:C3").Select()
+		Answer()
+		Raise(d.grdData, "OnKeyDown", New KeyEventArgs(Keys.Delete))
+		Assert.Equal(0, Stored(X, Y, S))
+		Assert.True(d.cmdEnterData.Enabled)
+		EnterFile(d, DataFile("new.dat", "7 8|9 10"))
+		Assert.Equal(2, Stored(X, Y, S))
 	End Sub
 
 	<Fact> Public Sub SwitchAndClearData()
@@ -207,9 +216,11 @@ Public Class DataTests
 		Pump()
 		Assert.Equal("2" & vbTab & "1", File.ReadAllLines(Path.Combine(Dir, "home.dat"))(0))
 		Assert.Equal("Data in program saved", home.lblSaveData.Text)
+		Assert.Contains("home.dat", home.Text)
 
 		home.cmdEnterData.PerformClick()
-		Pump()
+		Activated(d)
+		Assert.Equal("Nonlin -- Data Screen [" & Path.Combine(Dir, "home.dat") & "] ", d.Text)
 		d.cmdSwitchXY.PerformClick()
 		d.cmdContinue.PerformClick()
 		Pump()

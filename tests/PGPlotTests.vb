@@ -8,8 +8,8 @@ Public Class PGPlotTests
 	Private Shared ReadOnly Flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
 
 	' n points of A exp(B x), y errors 0.1, and the fit a1 exp(a2 x) with a1 = A, a2 = B.
-	Private Shared Sub PutData(ByVal A As Single, ByVal B As Single)
-		Dim n As Short = 20, X(20), Y(20), S(20), AA(10), Sig(10) As Single, IA(10) As Short
+	Private Shared Sub PutData(ByVal A As Single, ByVal B As Single, Optional ByVal n As Short = 20)
+		Dim X(n), Y(n), S(n), AA(10), Sig(10) As Single, IA(10) As Short
 		For i As Integer = 1 To n
 			X(i) = i * 0.5F : Y(i) = Yv(A, B, i) : S(i) = 0.1F
 		Next
@@ -110,12 +110,39 @@ Public Class PGPlotTests
 		pg.cmdScreenPlot.PerformClick()
 		Dim dat() As String = File.ReadAllLines(Tmp & "pgtemp.dat")
 		Assert.Equal(20 + 1 + 201, dat.Length)
-		Assert.Equal(" .5" & Str(Yv(5, -0.3F, 1)) & " .1 0", dat(0))
+		Assert.Equal(" .5 " & Str(Yv(5, -0.3F, 1)) & "  .1  0", dat(0))
 		Assert.Equal("curve", dat(20))
-		Assert.StartsWith(" 10 .24893", dat(221))
+		Assert.StartsWith(" 10  .24893", dat(221))
 		Assert.Equal("wv", Cfg()("device"))
 		Threading.Thread.Sleep(1500)
 		Assert.True(EndStarted("pgplot.exe", "wv", "pgtemp.cfg") >= 1)
+		' Back to Home, where the fit function's picture loads from the program's folder; a second plot and back again.
+		pg.cmdContinue.PerformClick() : Activated(Forms.frmHome)
+		Forms.frmHome.cmdPGPlot.PerformClick() : Pump()
+		pg.cmdScreenPlot.PerformClick()
+		pg.mnuWindowHome.PerformClick() : Activated(Forms.frmHome)
+		Assert.True(Forms.frmHome.Visible)
+		Assert.EndsWith("net48" & Path.DirectorySeparatorChar, LSLIN.VBFitPath)
+		Assert.True(EndStarted("pgplot.exe", "wv", "pgtemp.cfg") >= 1)
+	End Sub
+
+	' Negative values reach the renderer as the numbers written, in a small set (SavePGFile) and in a set of
+	' 1000 points or more (pgdat), which is plotted with its fit curve too.
+	<Fact> Public Sub NegativeValuesAndLargeSetsArePlottedWithTheFit()
+		Dim pg As frmPGPlot = OpenPGPlot()
+		For Each n As Short In {20S, 1200S}
+			PutData(-5, -0.3F, n)
+			pg.Hide() : pg.Show() : Activated(pg)
+			pg.cmdScreenPlot.PerformClick()
+			Dim dat() As String = File.ReadAllLines(Tmp & "pgtemp.dat")
+			Assert.Equal(n + 1 + 201, dat.Length)
+			Assert.Equal({.5F, Yv(-5, -0.3F, 1)}, dat(0).Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries).Take(2).Select(Function(v) CSng(Val(v))))
+			Assert.Equal("curve", dat(n))
+			Assert.Equal(2, dat(n + 1).Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries).Length)
+			Assert.True(Val(dat(n + 1).Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)(1)) < 0)
+		Next
+		Threading.Thread.Sleep(1500)
+		Assert.True(EndStarted("pgplot.exe", "wv") >= 1)
 	End Sub
 
 	<Fact> Public Sub SettingsGoToTheConfigurationAndBadRangesAreRefused()
@@ -141,7 +168,7 @@ Public Class PGPlotTests
 		Dim c As Dictionary(Of String, String) = File.ReadAllLines(Tmp & "pgtest.cfg").ToDictionary(Function(l) l.Split("="c)(0), Function(l) l.Substring(l.IndexOf("="c) + 1).Trim())
 		Assert.Equal(Tmp & "pgtest.dat", c("data"))
 		Assert.Equal({"Decay", "t (s)", "rate", "12", "3", "0", "17", "2", "3"}, {c("title"), c("xlabel"), c("ylabel"), c("xmax"), c("linlog"), c("yebar"), c("point"), c("line"), c("font")})
-		Assert.Equal(" .5" & Str(Yv(5, -0.3F, 1)) & " 0 0", File.ReadAllLines(Tmp & "pgtest.dat")(0))
+		Assert.Equal(" .5 " & Str(Yv(5, -0.3F, 1)) & "  0  0", File.ReadAllLines(Tmp & "pgtest.dat")(0))
 	End Sub
 
 	<Fact> Public Sub PostScriptFileHoldsTitlePointsAndCurve()
@@ -213,7 +240,7 @@ Public Class PGPlotTests
 		pg.cmdGetSecData.PerformClick()
 		Assert.StartsWith("A secondary data set should now be in the program.", msgs.Single())
 		Assert.False(pg.cmdGetSecData.Enabled)
-		Assert.Equal(" .5" & Str(Yv(5, -0.3F, 1)) & " .1 0", File.ReadAllLines(Tmp & "pgtemp2.dat")(0))
+		Assert.Equal(" .5 " & Str(Yv(5, -0.3F, 1)) & "  .1  0", File.ReadAllLines(Tmp & "pgtemp2.dat")(0))
 		PutData(3, -0.1F)
 		Dim ymax As String = pg.txtYMax.Text
 		pg.Hide() : pg.Show() : pg.Activate()
@@ -221,7 +248,7 @@ Public Class PGPlotTests
 		pg.cmdScreenPlot.PerformClick()
 		Assert.Equal(Tmp & "pgtemp2.dat", Cfg()("data2"))
 		Assert.Equal("1", Cfg()("secfit"))
-		Assert.StartsWith(" .5" & Str(Yv(3, -0.1F, 1)), File.ReadAllLines(Tmp & "pgtemp.dat")(0))
+		Assert.StartsWith(" .5 " & Str(Yv(3, -0.1F, 1)), File.ReadAllLines(Tmp & "pgtemp.dat")(0))
 		pg.C1DockingTab1.SelectedTab = pg.C1DockingTabPage4
 		pg.cmdClearSecData.PerformClick()
 		Assert.True(pg.cmdGetSecData.Enabled)

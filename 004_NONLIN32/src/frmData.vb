@@ -384,6 +384,8 @@ Done:
         ElseIf mode = 0 And ModeSet Then
             lblErrorMode.Text = "no error entered; program scales to chisq = 1"
         End If
+        ' The name may have changed on Home (Save Data), which stores it as this screen's Continue does.
+        If DataInProgram Then STOREDAT.store_DataFileName(FName, 1)
         LoadDataCaption()
 
         If ADV Then
@@ -1528,6 +1530,7 @@ done2:
                     ' only to receive the zero.
                     cleardata(Nptsold)
                     cleargrid()
+                    cmdEnterData.Enabled = True
                     FitDone = 0
                     CurrentDataSaved = 0
                     DataInProgram = False

@@ -131,7 +131,8 @@ ErrorHandler:
     Private Sub cmdSaveData_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdSaveData.Click
 
         SaveData()
-
+        ' Mono raises no Activated when a modal dialog returns: refresh the screen as Activated does.
+        frmHome_Activated(Me, eventArgs)
     End Sub
 
 

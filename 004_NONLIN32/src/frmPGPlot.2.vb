@@ -50,12 +50,13 @@ Partial Friend Class frmPGPlot
                 icount = 0
             End If
             Call pgdat(X, Y, sigfile, npts, icount)
+            Call SavePGFile(DataFile, True)
         End If
 
         Call SaveCfg(DataFile, DataFile2, CfgFile, IPlotOut)
-        ' A trailing backslash is added so that "pgplot.exe" can be appended directly.
-        If (VB.Right(VBFitPath, 1) <> "\") Then
-            VBFitPath = Trim(VBFitPath) & "\"
+        ' A trailing path separator is added so that "pgplot.exe" can be appended directly.
+        If (VB.Right(VBFitPath, 1) <> IO.Path.DirectorySeparatorChar) Then
+            VBFitPath = Trim(VBFitPath) & IO.Path.DirectorySeparatorChar
         End If
         fntmp.Value = VBFitPath & "pgplot.exe"
         Call myexist(fntmp.Value, iexist)
@@ -475,20 +476,21 @@ Partial Friend Class frmPGPlot
         txtYMax.Text = Form2B(YGrMax)
     End Sub
     ' Writes the plot data pgplot.exe reads (pgdat writes the same form): one point a line,
-    ' "x y yerr xerr" as Str numbers; each error is the half-length of its bar, 0 when the screen
-    ' plots no such bars (pgdat may leave out the last columns). When the fit function is
-    ' plotted, a line "curve" follows, then the fit curve as "x y" lines over the x range.
-    Public Sub SavePGFile(ByRef FileName As String)
+    ' "x y yerr xerr" as Str numbers apart; each error is the half-length of its bar, 0 when the
+    ' screen plots no such bars. When the fit function is plotted, a line "curve" follows, then
+    ' the fit curve as "x y" lines over the x range. CurveOnly appends the curve alone to the
+    ' points pgdat wrote.
+    Public Sub SavePGFile(ByRef FileName As String, Optional ByVal CurveOnly As Boolean = False)
         Dim i, FileNum As Short
         Dim Z, FUNCTN, ey, ex As Single
         FileNum = FreeFile()
-        FileOpen(FileNum, FileName, OpenMode.Output)
-        For i = 1 To npts
+        FileOpen(FileNum, FileName, IIf(CurveOnly, OpenMode.Append, OpenMode.Output))
+        For i = 1 To IIf(CurveOnly, 0, npts)
             ey = 0
             ex = 0
             If pgYEbarOn Then ey = Sigfit(i)
             If pgXEbarOn Then ex = SIGMAX(i)
-            PrintLine(FileNum, Str(X(i)) & Str(Y(i)) & Str(ey) & Str(ex))
+            PrintLine(FileNum, Str(X(i)) & " " & Str(Y(i)) & " " & Str(ey) & " " & Str(ex))
         Next i
         If PGPlotFitFunc Then
             PrintLine(FileNum, "curve")
@@ -499,7 +501,7 @@ Partial Friend Class frmPGPlot
                     Z = XGrMin + (XGrMax - XGrMin) * i / 200
                 End If
                 Call Funcsnbuf(Z, AA, FUNCTN, dyda, JFitFunc, NTOT, 10)
-                PrintLine(FileNum, Str(Z) & Str(FUNCTN))
+                PrintLine(FileNum, Str(Z) & " " & Str(FUNCTN))
             Next i
         End If
         FileClose(FileNum)

@@ -42,7 +42,7 @@ Public Module pgp32
 	Public Sub pgdat(ByVal X() As Single, ByVal Y() As Single, ByVal SIG() As Single, ByRef npts As Short, ByRef ifsig As Short)
 		Dim i As Integer, sb As New System.Text.StringBuilder
 		For i = 1 To npts
-			sb.Append(Str(X(i)) & Str(Y(i)) & Str(If(ifsig = 1, SIG(i), 0.0!)) & Str(0.0!) & vbCrLf)
+			sb.Append(Str(X(i)) & " " & Str(Y(i)) & " " & Str(If(ifsig = 1, SIG(i), 0.0!)) & " " & Str(0.0!) & vbCrLf)
 		Next i
 		IO.File.WriteAllText(IO.Path.Combine(IO.Path.GetTempPath(), "pgtemp.dat"), sb.ToString())
 	End Sub
