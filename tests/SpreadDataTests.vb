@@ -128,6 +128,19 @@ Public Class SpreadDataTests
 	End Sub
 
 	<Fact>
+	Public Sub TypedCommaTextStaysTextAndParsesIntoThreeColumns()
+		Dim f As frmSpread = OnSheet()
+		Dim c = f.grdSpread.ActiveWorksheet.Cells
+		c("E1").Select()
+		SpreadTests.Typed(f, "4,5,6" & vbCr)
+		c("E1").Select()
+		Answer(MsgBoxResult.Ok)
+		f.mnuDataParse.PerformClick()
+		Assert.StartsWith("Data will be parsed into  3 columns", Texts(0))
+		Assert.Equal(New Object() {"4", "5", "6"}, New Object() {c("E1").Value, c("F1").Value, c("G1").Value})
+	End Sub
+
+	<Fact>
 	Public Sub ParseSplitsXCommaYTextIntoTwoColumns()
 		Dim f As frmSpread = OnSheet()
 		Dim c = f.grdSpread.ActiveWorksheet.Cells

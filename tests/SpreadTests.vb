@@ -40,6 +40,36 @@ Public Class SpreadTests
 		Pump()
 	End Sub
 
+	' Keys typed into the grid, routed as Windows Forms does: the focused control's pre-processing
+	' (dialog keys, mnemonics) first, then its window procedure (a character; vbCr is Enter).
+	Friend Shared Sub Typed(ByVal s As frmSpread, ByVal keys As String)
+		s.grdSpread.Focus()
+		For Each ch As Char In keys
+			Dim c As Control = s.ActiveControl, m As Message = Message.Create(c.Handle, If(ch = vbCr, &H100, &H102), New IntPtr(AscW(ch)), IntPtr.Zero)
+			If c.PreProcessControlMessage(m) <> PreProcessControlState.MessageProcessed Then Raise(c, "WndProc", m)
+		Next
+	End Sub
+
+	<Fact> Public Sub TypingGoesIntoTheCellNotTheMenus()
+		Dim s As frmSpread = Sheet()
+		Typed(s, "single" & vbCr)
+		Assert.Equal("single", Cells(s)("A1").Value)
+		Assert.Equal(1, s.grdSpread.ActiveWorkbook.Worksheets.Count)
+		Assert.DoesNotContain(s.MainMenu1.Items.OfType(Of ToolStripMenuItem)(), Function(m) m.DropDown.Visible)
+	End Sub
+
+	' A file that is not a workbook: the bad-file message, then an empty workbook Format works on.
+	<Fact> Public Sub OpenBadFileLeavesAnEmptyWorkbook()
+		Dim s As frmSpread = Sheet()
+		Directory.CreateDirectory(Dir)
+		File.WriteAllText(Path.Combine(Dir, "bad.xlsx"), "not a workbook")
+		OpenBook(s, Path.Combine(Dir, "bad.xlsx"))
+		Assert.Contains("incompatible file format", Texts(1))
+		Assert.Equal(5, s.grdSpread.ActiveWorkbook.Worksheets.Count)
+		s.mnuFormatNumber.PerformClick()
+		Application.OpenForms.OfType(Of SpreadsheetGear.Windows.Forms.RangeExplorer)().Single().Close()
+	End Sub
+
 	<Fact> Public Sub OpenXlsxAndXlsMadeWithAnotherTool()
 		Dim s As frmSpread = Sheet()
 		OpenBook(s, MadeBook("made.xlsx"))

@@ -39,7 +39,12 @@ Namespace SpreadsheetGear
             Return New IWorkbookSet()
         End Function
         Public Shared Function GetWorkbook(ByVal fileName As String, Optional ByVal culture As CultureInfo = Nothing) As IWorkbook
-            Return New IWorkbookSet().Workbooks.Open(fileName)
+            Try
+                Return New IWorkbookSet().Workbooks.Open(fileName)
+            Catch ex As Exception
+                ' A file it cannot read is reported as a bad file type (error 20011).
+                Err.Raise(20011, , ex.Message)
+            End Try
         End Function
     End Class
 
@@ -544,7 +549,7 @@ Namespace SpreadsheetGear
                     Next
                     Formulas.Recalc(Worksheet.Workbook)
                     Worksheet.Workbook.IsModified = True
-                ElseIf Double.TryParse(s, NumberStyles.Float Or NumberStyles.AllowThousands, CultureInfo.CurrentCulture, d) Then
+                ElseIf Double.TryParse(s, NumberStyles.Float, CultureInfo.CurrentCulture, d) Then
                     Value = d
                 ElseIf Boolean.TryParse(s, b) Then
                     Value = b

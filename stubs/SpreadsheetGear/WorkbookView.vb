@@ -320,6 +320,10 @@ Namespace SpreadsheetGear.Windows.Forms
         Protected Overrides Function IsInputKey(ByVal k As Keys) As Boolean
             Return True
         End Function
+        ''' <summary>Typed characters go into the cell, not to the menus' mnemonics.</summary>
+        Protected Overrides Function IsInputChar(ByVal c As Char) As Boolean
+            Return True
+        End Function
         ''' <summary>Raises KeyDown; unless handled: arrows, Enter, Tab and paging move the active
         ''' cell (Shift extends), F2 edits, Delete and Ctrl+X/C/V edit when edit commands are allowed.</summary>
         Protected Overrides Sub OnKeyDown(ByVal e As KeyEventArgs)
