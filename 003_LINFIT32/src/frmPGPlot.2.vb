@@ -69,7 +69,7 @@ Partial Friend Class frmPGPlot
 				i = 0
 			End If
 
-			Call pgdat(X, Y, sigfile, npts, i)
+			Call pgdat(X(1), Y(1), sigfile(1), npts, i)
 		End If
 		' The config file names both data files, including the secondary one.
 		Call SaveCfg(LocDat, LocDat2, LocCfg, IPlotOut)
@@ -530,17 +530,17 @@ Partial Friend Class frmPGPlot
 			' limits unchanged.
 			If (LocalLinLog = 1) Then
 				iauto = 0
-				Call AutoScalePG(X, SIGMAX, npts, KM, XGrMin, XGrMax, iauto, ebarX)
-				Call AutoScalePG(Y, Sigfit, npts, KM, YGrMin, YGrMax, iauto, ebarY)
+				Call AutoScalePG(X(1), SIGMAX(1), npts, KM, XGrMin, XGrMax, iauto, ebarX)
+				Call AutoScalePG(Y(1), Sigfit(1), npts, KM, YGrMin, YGrMax, iauto, ebarY)
 			ElseIf (LocalLinLog = 2) Then 
 				iauto = 0
-				Call AutoScalePG(X, SIGMAX, npts, KM, XGrMin, XGrMax, iauto, ebarX)
+				Call AutoScalePG(X(1), SIGMAX(1), npts, KM, XGrMin, XGrMax, iauto, ebarX)
 				iauto = 1
-				Call AutoScalePG(Y, Sigfit, npts, KM, YGrMin, YGrMax, iauto, ebarY)
+				Call AutoScalePG(Y(1), Sigfit(1), npts, KM, YGrMin, YGrMax, iauto, ebarY)
 			ElseIf (LocalLinLog = 3) Then 
 				iauto = 1
-				Call AutoScalePG(X, SIGMAX, npts, KM, XGrMin, XGrMax, iauto, ebarX)
-				Call AutoScalePG(Y, Sigfit, npts, KM, YGrMin, YGrMax, iauto, ebarY)
+				Call AutoScalePG(X(1), SIGMAX(1), npts, KM, XGrMin, XGrMax, iauto, ebarX)
+				Call AutoScalePG(Y(1), Sigfit(1), npts, KM, YGrMin, YGrMax, iauto, ebarY)
 			End If
 		End If
 		txtXMin.Text = (Form2B(XGrMin))

@@ -154,16 +154,16 @@ Partial Friend Class frmPGPlot
             ' passes 1 for both. The error-bar flags are set just above, so the ranges include
             ' bars only when they will be drawn.
             If LL = 1 Then
-                AutoscalePG(X, SIGMAX, npts, KM, XGrMin, XGrMax, 0, ebarX)
-                AutoscalePG(Y, Sigfit, npts, KM, YGrMin, YGrMax, 0, ebarY)
+                AutoscalePG(X(1), SIGMAX(1), npts, KM, XGrMin, XGrMax, 0, ebarX)
+                AutoscalePG(Y(1), Sigfit(1), npts, KM, YGrMin, YGrMax, 0, ebarY)
                 optGrTyp(0).Checked = True
             ElseIf LL = 2 Then
-                AutoscalePG(X, SIGMAX, npts, KM, XGrMin, XGrMax, 0, ebarX)
-                AutoscalePG(Y, Sigfit, npts, KM, YGrMin, YGrMax, 1, ebarY)
+                AutoscalePG(X(1), SIGMAX(1), npts, KM, XGrMin, XGrMax, 0, ebarX)
+                AutoscalePG(Y(1), Sigfit(1), npts, KM, YGrMin, YGrMax, 1, ebarY)
                 optGrTyp(1).Checked = True
             ElseIf LL = 3 Then
-                AutoscalePG(X, SIGMAX, npts, KM, XGrMin, XGrMax, 1, ebarX)
-                AutoscalePG(Y, Sigfit, npts, KM, YGrMin, YGrMax, 1, ebarY)
+                AutoscalePG(X(1), SIGMAX(1), npts, KM, XGrMin, XGrMax, 1, ebarX)
+                AutoscalePG(Y(1), Sigfit(1), npts, KM, YGrMin, YGrMax, 1, ebarY)
                 optGrTyp(2).Checked = True
             End If
             ' Keeping LL here makes later activations reuse this screen's choice instead of

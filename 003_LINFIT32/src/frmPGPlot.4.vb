@@ -63,7 +63,7 @@ Partial Friend Class frmPGPlot
                     ' Both semi-log and log-log need every Y above zero, so the Y check runs for
                     ' either. IWarn = 1 means a Y value is <= 0, and IZERAT = 1 means an X value
                     ' is <= 0.
-                    Call trapzero(X, Y, SIGMAY, 2, npts, KM, IZERAT, IWarn, KZERO)
+                    Call LSLIN.trapzero(X(1), Y(1), SIGMAY(1), 2, npts, KM, IZERAT, IWarn, KZERO)
                     If IWarn = 1 Then
                         Msg = "At least one Y value is <= 0, so the logarithm is not defined."
                         Msg = Msg & "  Therefore the program cannot plot a semi-log or log-log graph."
@@ -160,7 +160,7 @@ ExitOptGrTypSel:    LocalLinLog = Index + 1
         ' A fixed-length string of 50 pads shorter input with spaces and cuts longer input to 50
         ' characters before it is parsed.
         Staging.Value = txtNErr.Text
-        Call trapint(Staging.Value, NERR, IEBCHECK)
+        Call LSLIN.trapint(Staging.Value, NERR, IEBCHECK)
         ' N must lie between 1 and npts. After an error the box is refilled from IEbarSkip, which
         ' changes only on a valid entry, and focus returns here.
         If IEBCHECK = 1 Or NERR <= 0 Then
@@ -221,7 +221,7 @@ ExitOptGrTypSel:    LocalLinLog = Index + 1
         Staging.Value = txtXMax.Text
         Staging.Value = Trim(Staging.Value)
         Dim XGMXP As Single
-        Call trapreal(Staging.Value, XGMXP, IerEN)
+        Call LSLIN.trapreal(Staging.Value, XGMXP, IerEN)
         If IerEN = 1 Then
             MsgBox("Data Entry Error, please try again.")
             IerEN = 0
@@ -249,7 +249,7 @@ ExitOptGrTypSel:    LocalLinLog = Index + 1
         Staging.Value = txtXMin.Text
         Staging.Value = Trim(Staging.Value)
         Dim XGMNP As Single
-        Call trapreal(Staging.Value, XGMNP, IerEN)
+        Call LSLIN.trapreal(Staging.Value, XGMNP, IerEN)
         ' Unlike the other limits, a bad entry stays in the box and focus returns to it.
         If IerEN <> 0 Then
             MsgBox("Data Entry Error, please try again.")
@@ -273,7 +273,7 @@ ExitOptGrTypSel:    LocalLinLog = Index + 1
         Staging.Value = txtYMax.Text
         Staging.Value = Trim(Staging.Value)
         Dim YGMXP As Single
-        Call trapreal(Staging.Value, YGMXP, IerEN)
+        Call LSLIN.trapreal(Staging.Value, YGMXP, IerEN)
         If IerEN = 1 Then
             MsgBox("Data Entry Error, please try again.")
             IerEN = 0
@@ -292,7 +292,7 @@ ExitOptGrTypSel:    LocalLinLog = Index + 1
         Staging.Value = txtYMin.Text
         Staging.Value = Trim(Staging.Value)
         Dim YGMNP As Single
-        Call trapreal(Staging.Value, YGMNP, IerEN)
+        Call LSLIN.trapreal(Staging.Value, YGMNP, IerEN)
         If IerEN = 1 Then
             MsgBox("Data Entry Error, please try again.")
             IerEN = 0
