@@ -39,7 +39,7 @@ Partial Friend Class frmPGPlot
                 LocalLinLog = 1
 
             ElseIf Index = 1 Or Index = 2 Then 'semilog or log-log plot
-                ' The arrays are passed from element 1, so the data are held 1-based. On return N3
+                ' The whole arrays are passed and the data are held 1-based. On return N3
                 ' = 1 flags a Y value <= 0 and N2 = 1 an X value <= 0, as the messages below
                 ' state.
                 Call trapzero(X, Y, SIGMAY, 2, npts, KM, N2, N3, N4)

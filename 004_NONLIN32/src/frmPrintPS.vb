@@ -9,8 +9,7 @@ Friend Class frmPrintPS
 	Private Sub GetFile(ByRef FileErr As Boolean)
 		Dim length, FileNum As Integer, TempName, TempPath As String
 		TempPath = Space(500)
-		' Keeps only as many characters of the 500-space buffer as the returned length (the call
-		' fills the buffer first: read inside Left, the blank buffer was cut instead).
+		' Keeps only as many characters of the 500-space buffer as the returned length.
 		length = GetTempPath(Len(TempPath), TempPath)
 		TempPath = Strings.Left(TempPath, length)
 		' The graph must already be saved under this fixed name in the temporary folder.
