@@ -80,11 +80,6 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
 			Value = ""
 		End Sub
 
-		Public Sub New(ByVal MaxChars As Integer, ByVal InitialValue As String)
-			Me.New(MaxChars)
-			Value = InitialValue
-		End Sub
-
 		' Padded with spaces to the fixed length, longer text cut, as a VB6 String * n.
 		Public Property Value() As String
 			Get
@@ -108,16 +103,10 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
 
 		Protected Items As New Dictionary(Of Short, Control)
 
-		Public Event Click As EventHandler
 		Public Event CheckedChanged As EventHandler
-		Public Event CheckStateChanged As EventHandler
 		Public Event TextChanged As EventHandler
 		Public Event SelectedIndexChanged As EventHandler
-		Public Event Enter As EventHandler
 		Public Event Leave As EventHandler
-		Public Event KeyPress As KeyPressEventHandler
-		Public Event MouseMove As MouseEventHandler
-		Public Event MouseDown As MouseEventHandler
 
 		Public Sub New()
 		End Sub
@@ -128,18 +117,10 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
 
 		Public Sub SetIndex(ByVal o As Control, ByVal Index As Short)
 			Items(Index) = o
-			AddHandler o.Click, Sub(s, e) RaiseEvent Click(s, e)
 			AddHandler o.TextChanged, Sub(s, e) RaiseEvent TextChanged(s, e)
-			AddHandler o.Enter, Sub(s, e) RaiseEvent Enter(s, e)
 			AddHandler o.Leave, Sub(s, e) RaiseEvent Leave(s, e)
-			AddHandler o.KeyPress, Sub(s, e) RaiseEvent KeyPress(s, e)
-			AddHandler o.MouseMove, Sub(s, e) RaiseEvent MouseMove(s, e)
-			AddHandler o.MouseDown, Sub(s, e) RaiseEvent MouseDown(s, e)
 			If TypeOf o Is RadioButton Then AddHandler CType(o, RadioButton).CheckedChanged, Sub(s, e) RaiseEvent CheckedChanged(s, e)
-			If TypeOf o Is CheckBox Then
-				AddHandler CType(o, CheckBox).CheckedChanged, Sub(s, e) RaiseEvent CheckedChanged(s, e)
-				AddHandler CType(o, CheckBox).CheckStateChanged, Sub(s, e) RaiseEvent CheckStateChanged(s, e)
-			End If
+			If TypeOf o Is CheckBox Then AddHandler CType(o, CheckBox).CheckedChanged, Sub(s, e) RaiseEvent CheckedChanged(s, e)
 			If TypeOf o Is ComboBox Then AddHandler CType(o, ComboBox).SelectedIndexChanged, Sub(s, e) RaiseEvent SelectedIndexChanged(s, e)
 		End Sub
 
@@ -148,20 +129,6 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
 				If kv.Value Is o Then Return kv.Key
 			Next
 			Return -1
-		End Function
-
-		Public ReadOnly Property Count() As Short
-			Get
-				Return CShort(Items.Count)
-			End Get
-		End Property
-
-		Public Function LBound() As Short
-			Return Items.Keys.Min()
-		End Function
-
-		Public Function UBound() As Short
-			Return Items.Keys.Max()
 		End Function
 
 		Public Sub BeginInit() Implements ISupportInitialize.BeginInit

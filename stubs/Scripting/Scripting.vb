@@ -9,10 +9,6 @@ Namespace Scripting
 		End Function
 	End Class
 
-	Public Class FileSystemObjectClass
-		Inherits FileSystemObject
-	End Class
-
 	Public Class Folder
 		Private ReadOnly Info As DirectoryInfo
 		Friend Sub New(ByVal d As DirectoryInfo)
@@ -39,11 +35,6 @@ Namespace Scripting
 				List.Add(New Folder(s))
 			Next
 		End Sub
-		Public ReadOnly Property Count() As Integer
-			Get
-				Return List.Count
-			End Get
-		End Property
 		Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
 			Return List.GetEnumerator()
 		End Function

@@ -16,7 +16,6 @@ Namespace VSPrinter8Lib
 		paActionCopyToClipboard = 13
 	End Enum
 	Public Enum PrinterErrorSettings
-		paErrNone = 0
 		paErrNoPrinters = 4
 		paErrNoData = 6
 	End Enum
