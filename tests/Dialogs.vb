@@ -1,7 +1,9 @@
 ' Answers the modal boxes a job raises, in order, as a user would: a MsgBoxResult (or
 ' DialogResult) closes the box with that button, a String is typed into an InputBox and OK
-' pressed, an Action(Of Form) does what the user does on a dialog. Boxes beyond the answers get
-' OK. Texts holds each box's message (or caption), so a test can check what the user was told.
+' pressed, an Action(Of Form) does what the user does on a dialog (after the tick, so boxes it
+' opens are answered too). Boxes beyond the answers get OK. The program's own dialogs are left to
+' the test (WhenShown) unless an Action is next. Texts holds each box's message (or caption), so a
+' test can check what the user was told.
 Imports System.Reflection
 
 Module Dialogs
@@ -13,6 +15,7 @@ Module Dialogs
 	Public Sub Answer(ByVal ParamArray r() As Object)
 		Replies.Clear()
 		Texts.Clear()
+		Done.Clear()
 		For Each x As Object In r
 			Replies.Enqueue(x)
 		Next
@@ -27,6 +30,7 @@ Module Dialogs
 		Done.RemoveAll(Function(x) Not x.Visible)
 		For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
 			If Not f.Modal Or Not f.Visible Or Done.Contains(f) Then Continue For
+			If f.GetType().Assembly Is GetType(frmHome).Assembly AndAlso Not (Replies.Count > 0 AndAlso TypeOf Replies.Peek() Is Action(Of Form)) Then Continue For
 			Done.Add(f)
 			Dim msg As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
 			Texts.Add(If(msg Is Nothing, f.Text, CStr(msg.GetValue(f))))
@@ -35,7 +39,7 @@ Module Dialogs
 				f.Controls.OfType(Of TextBox)().First().Text = CStr(r)
 				f.DialogResult = DialogResult.OK
 			ElseIf TypeOf r Is Action(Of Form) Then
-				DirectCast(r, Action(Of Form))(f)
+				f.BeginInvoke(DirectCast(r, Action(Of Form)), f)
 			Else
 				f.DialogResult = CType(CInt(r), DialogResult)
 			End If

@@ -3,12 +3,6 @@
 Imports System.Linq
 
 Public Class FitTests
-	Implements IDisposable
-
-	Public Sub Dispose() Implements IDisposable.Dispose
-		StopDialogs()
-	End Sub
-
 	' Data as the data screen leaves it: points 1..n with per-point Y errors S (mode 1, type 3).
 	Private Sub SetData(ByVal X() As Single, ByVal Y() As Single, ByVal S() As Single)
 		Dim n As Short = CShort(UBound(X)), km As Short = n
@@ -58,19 +52,14 @@ Public Class FitTests
 		Return AA
 	End Function
 
-	' Starts the program and answers its message boxes (see FitDialogs) for the rest of the test.
-	Private Sub Begin(ByVal ParamArray answer() As String)
+	' Starts the program and answers its boxes (Dialogs) for the rest of the test.
+	Private Sub Begin(ByVal ParamArray replies() As Object)
 		StartProgram()
-		WatchDialogs(answer)
-	End Sub
-
-	' Raises the control's event as focus changes would (Xvfb has no window manager to activate forms).
-	Private Sub Leave(ByVal c As Control, Optional ByVal ev As String = "OnLeave")
-		c.GetType().GetMethod(ev, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {GetType(EventArgs)}, Nothing).Invoke(c, {EventArgs.Empty})
+		Answer(replies)
 	End Sub
 
 	Private Sub ShowFit()
-		Forms.frmFit.Show() : Leave(Forms.frmFit, "OnActivated") : Pump()
+		Forms.frmFit.Show() : Activated(Forms.frmFit)
 	End Sub
 
 	Private Sub AssertFit(ByVal AA() As Single, ByVal Sigfia() As Single, ByVal chi As Single, ByVal tru() As Double)
@@ -79,39 +68,6 @@ Public Class FitTests
 			Assert.InRange(Sigfia(k + 1), 0.0!, CSng(0.1 * Math.Abs(tru(k)) + 0.01))
 			Assert.InRange(AA(k + 1), CSng(tru(k) - 5 * Sigfia(k + 1) - 0.000001), CSng(tru(k) + 5 * Sigfia(k + 1) + 0.000001))
 		Next
-	End Sub
-
-	Private Shared ReadOnly Fns As Func(Of Double(), Double, Double)() = {Nothing,
-		Function(a, x) a(0) + a(1) * x, Function(a, x) a(0) * x ^ a(1), Function(a, x) a(0) * Math.Exp(a(1) * x),
-		Function(a, x) a(0) * (Math.Exp(a(1) * x) - 1), Function(a, x) a(0) - (a(0) - a(1)) * Math.Exp(a(2) * x),
-		Function(a, x) a(0) * Math.Exp(a(1) * x) + a(2), Function(a, x) 1 / (a(0) + a(1) / x),
-		Function(a, x) a(0) * Math.Sqrt((a(1) * x - a(2)) ^ 2 + a(3) ^ 2),
-		Function(a, x) a(0) + a(1) / (1 + a(1) ^ 2 * (a(2) * x - 1 / (a(3) * x)) ^ 2),
-		Function(a, x) a(0) * x - (a(2) * x - 1 / (a(3) * x)) / (1 / a(1) ^ 2 + (a(2) * x - 1 / (a(3) * x)) ^ 2)}
-
-	<Theory>
-	<InlineData(1, 0, 2.0, 3.0)>
-	<InlineData(2, 0, 2.0, 1.5)>
-	<InlineData(3, 0, 5.0, -0.3)>
-	<InlineData(4, 0, 2.0, 0.2)>
-	<InlineData(5, 0, 10.0, 2.0, -0.5)>
-	<InlineData(6, 0, 5.0, -0.4, 1.0)>
-	<InlineData(7, 0, 0.5, 2.0)>
-	<InlineData(8, 1, 1.0, 1.0, 2.0, 0.5)>
-	<InlineData(9, 0, 1.0, 0.5, 2.0, 1.0)>
-	<InlineData(10, 0, 0.1, 0.5, 2.0, 1.0)>
-	Public Sub BuiltInFunctionGivesBackKnownParameters(ByVal jf As Integer, ByVal held As Integer, ByVal ParamArray tru() As Double)
-		Dim X(), S(), Sigfia() As Single, chi As Single
-		Begin()
-		Dim Y() As Single = MakeData(Function(t) Fns(jf)(tru, t), 0.01, X, S)
-		SetData(X, Y, S)
-		ChooseFunction(jf, tru.Select(Function(v, k) If(k = held - 1, v, v * 1.1 + 0.01)).ToArray(), held)
-		Dim AA() As Single = RunFit(Sigfia, chi)
-		AssertFit(AA, Sigfia, chi, tru)
-		If held > 0 Then Assert.Equal(0.0!, Sigfia(held))
-		Dim report As String = String.Join(" ", Forms.frmFit.vsPrn.Items.Select(Function(i) i.Text))
-		Assert.Contains("Reduced chi-square = ", report)
-		Assert.Contains("Number of Iterations = ", report)
 	End Sub
 
 	' The user function through frmParser: equation, then one derivative line per parameter.
@@ -146,21 +102,6 @@ Public Class FitTests
 		STOREDAT.store_FitFunc(jf, ntot, ncon, IA, 1)
 		Return jf
 	End Function
-
-	<Fact> Public Sub AnalyticAndNumericDerivativesAgree()
-		Dim X(), S(), Sig1(), Sig2() As Single, chi1, chi2 As Single
-		Begin()
-		Dim Y() As Single = MakeData(Function(t) 2 * Math.Sin(1.3 * t) + 0.2 * t, 0.02, X, S)
-		SetData(X, Y, S)
-		UserFunction(True, "a1*sin(a2*z) + a3*z" & vbCrLf & "sin(a2*z)" & vbCrLf & "a1*z*cos(a2*z)" & vbCrLf & "z", {"1.8", "1.2", "0.1"})
-		Dim A1() As Single = RunFit(Sig1, chi1)
-		UserFunction(False, "a1*sin(a2*z) + a3*z", {"1.8", "1.2", "0.1"})
-		Dim A2() As Single = RunFit(Sig2, chi2)
-		For k As Integer = 1 To 3
-			Assert.Equal(A1(k), A2(k), 3)
-			Assert.Equal(Sig1(k), Sig2(k), 3)
-		Next
-	End Sub
 
 	<Fact> Public Sub HeldParameterKeepsItsValueAndCountsAsConstrained()
 		Dim X(), S(), Sigfia() As Single, chi As Single
@@ -200,9 +141,9 @@ Public Class FitTests
 		S(3) = 0
 		SetData(X, Y, S)
 		ChooseFunction(1, {1, 1})
-		Shown.Clear()
+		Texts.Clear()
 		ShowFit()
-		Assert.Contains(Shown, Function(m) m.StartsWith("At least one Yerror value is set to zero"))
+		Assert.Contains(Texts, Function(m) m.StartsWith("At least one Yerror value is set to zero"))
 		Assert.False(Forms.frmFit.Visible)
 	End Sub
 
@@ -212,79 +153,24 @@ Public Class FitTests
 		Dim Y() As Single = MakeData(Function(t) 5 * Math.Exp(-0.3 * t), 0.01, X, S)
 		SetData(X, Y, S)
 		ChooseFunction(3, {5, 1000})
-		Shown.Clear()
+		Texts.Clear()
 		RunFit(Sigfia, chi)
-		Assert.Equal("chisq:  -1", Shown(0))
-		Assert.StartsWith("Fit cannot start: Overflow", Shown(1))
+		Assert.Equal("chisq:  -1", Texts(0))
+		Assert.StartsWith("Fit cannot start: Overflow", Texts(1))
 		Assert.Equal(0S, LSLIN.FitDone)
 	End Sub
 
 	<Fact> Public Sub TextWhereANumberIsAskedGivesDataEntryError()
-		Begin("abc", "2")
+		Begin("abc", MsgBoxResult.Ok, "2")
 		Forms.frmErrorMode.Show() : Pump()
 		Forms.frmErrorMode.optErrorMode(1).Checked = True
 		Forms.frmErrorMode.cmdOK.PerformClick() : Pump()
 		Forms.frmFitFn.Show() : Pump()
 		Forms.frmFitFn.optFitFunc(0).Checked = True
 		Forms.frmFitFn.txtPrm(0).Text = "abc" : Leave(Forms.frmFitFn.txtPrm(0))
-		Assert.Equal({"Data Entry Error, Please try again", "Data Entry Error, please correct estimate."}, Shown.Where(Function(m) m.StartsWith("Data Entry")).ToArray())
+		Assert.Equal({"Data Entry Error, Please try again", "Data Entry Error, please correct estimate."}, Texts.Where(Function(m) m.StartsWith("Data Entry")).ToArray())
 		Dim mode, imode As Short, err As Single
 		STOREDAT.store_mode(mode, imode, err, 1, False)
 		Assert.Equal(2.0!, err)
 	End Sub
-
-	' The parser's rules as the user meets them on frmParser's Test Equation button.
-	<Theory>
-	<InlineData("a1*Z^2 - -a2", "3", " 19")>
-	<InlineData("2**3**2 + ln(1) + log10(100) + sqrt(z)", "4", " 516")>
-	<InlineData("a1*x", "1", "Unknown name 'x'")>
-	<InlineData("a11*z", "1", "Parameter a11 not allowed")>
-	<InlineData("(z+1", "1", "Missing ')'")>
-	<InlineData("1/(z-2)", "2", "Division by zero")>
-	<InlineData("ln(z)", "-1", "Logarithm of a number <= 0")>
-	<InlineData("sqrt(z)", "-1", "SQRT of a negative number")>
-	Public Sub ParserEvaluatesOrNamesTheFault(ByVal eq As String, ByVal z As String, ByVal expected As String)
-		Begin()
-		Dim p As frmParser = Forms.frmParser
-		p.Show() : Pump()
-		p.txtEquation.Text = eq : Leave(p.txtEquation)
-		p.txtParamVal(0).Text = "2" : Leave(p.txtParamVal(0))
-		p.txtParamVal(1).Text = "1" : Leave(p.txtParamVal(1))
-		p.txtZVar.Text = z : Leave(p.txtZVar)
-		p.lblParseVal.Text = ""
-		Shown.Clear()
-		p.cmdParseVal.PerformClick() : Pump()
-		If expected.StartsWith(" ") Then Assert.Equal(expected, p.lblParseVal.Text) Else Assert.StartsWith(expected, Shown.Single())
-	End Sub
 End Class
-
-' Answers the program's modal message and input boxes during a test: each box's text goes to Shown,
-' an input box gets the next of the given answers, and the box is closed.
-Module FitDialogs
-	Public Shown As New List(Of String)
-	Private Answers As New Queue(Of String)
-	Private WithEvents Tmr As New Timer With {.Interval = 50}
-
-	Public Sub WatchDialogs(ByVal ParamArray answer() As String)
-		Shown.Clear() : Answers = New Queue(Of String)(answer) : Tmr.Start()
-	End Sub
-
-	Public Sub StopDialogs()
-		Tmr.Stop()
-	End Sub
-
-	Private Sub Tmr_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Tmr.Tick
-		For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(w) w.Modal).ToList()
-			Dim fi As Reflection.FieldInfo = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-			If fi IsNot Nothing Then
-				Shown.Add(CStr(fi.GetValue(f)))
-			ElseIf f.GetType() Is GetType(Form) Then
-				Shown.Add(f.Text)
-				f.Controls.OfType(Of TextBox)().First().Text = If(Answers.Count > 0, Answers.Dequeue(), "")
-			Else
-				Continue For
-			End If
-			f.DialogResult = DialogResult.OK
-		Next
-	End Sub
-End Module

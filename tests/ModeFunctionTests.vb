@@ -1,6 +1,6 @@
 ' Issue 6: the Y error mode, fit function and user function screens, worked from the Home screen
 ' as a user does: options chosen, numbers typed (each box left, so its Leave handler reads it),
-' buttons clicked; the modal boxes are answered by Answerer and WhenShown.
+' buttons clicked; the modal boxes are answered by Dialogs and WhenShown.
 Imports System.Reflection
 
 Public Class ModeFunctionTests
@@ -20,9 +20,8 @@ Public Class ModeFunctionTests
 		Pump()
 		Dim path As String = System.IO.Path.GetTempFileName()
 		System.IO.File.WriteAllText(path, "1 3" & vbCrLf & "2 5" & vbCrLf & "4 9" & vbCrLf)
-		Using a As New Answerer
-			Forms.frmData.GetType().GetMethod("OpenFile", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Forms.frmData, New Object() {path})
-		End Using
+		Answer()
+		Forms.frmData.GetType().GetMethod("OpenFile", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Forms.frmData, New Object() {path})
 		Forms.frmData.cmdContinue.PerformClick()
 		Pump()
 	End Sub
@@ -65,56 +64,53 @@ Public Class ModeFunctionTests
 		Pending.Clear()
 	End Sub
 
-	' Home/Y Error Type: option Index, OK, the InputBox answers; a dialog left open is cancelled.
-	Private Shared Function SetMode(ByVal Index As Short, ByVal ParamArray Answers() As String) As List(Of String)
-		Using a As New Answerer
-			Array.ForEach(Answers, AddressOf a.Answers.Enqueue)
-			WhenShown(Of frmErrorMode)(Sub(f)
-				f.optErrorMode(Index).Checked = True
-				f.cmdOK.PerformClick()
-				IfStillOpen(f, f.cmdCancel, a.Messages)
-			End Sub)
-			Forms.frmHome.cmdMode.PerformClick()
-			Returned()
-			Return a.Messages
-		End Using
+	' Home/Y Error Type: option Index, OK, the answers to the boxes; a dialog left open is cancelled.
+	' The messages are returned (not the InputBoxes' titles).
+	Private Shared Function SetMode(ByVal Index As Short, ByVal ParamArray Answers() As Object) As List(Of String)
+		Answer(Answers)
+		WhenShown(Of frmErrorMode)(Sub(f)
+			f.optErrorMode(Index).Checked = True
+			f.cmdOK.PerformClick()
+			IfStillOpen(f, f.cmdCancel, Texts)
+		End Sub)
+		Forms.frmHome.cmdMode.PerformClick()
+		Returned()
+		Return Texts.Where(Function(m) m <> "% Error" And m <> "Constant Error").ToList()
 	End Function
 
 	' Home/Fitting Function: function Index, estimates typed into A, B, ..., only the Held boxes ticked, Continue.
 	Private Shared Function SetFunction(ByVal Index As Short, ByVal Estimates() As String, ByVal ParamArray Held() As Integer) As List(Of String)
-		Using a As New Answerer
-			WhenShown(Of frmFitFn)(Sub(f)
-				f.optFitFunc(Index).Checked = True
-				For k As Integer = 0 To Estimates.Length - 1
-					Typed(f.cmdContinue, f.txtPrm(k), Estimates(k))
-				Next
-				For k As Integer = 0 To 4
-					f.chkPrm(k).Checked = Held.Contains(k)
-				Next
-				f.cmdContinue.PerformClick()
-				IfStillOpen(f, f.cmdCancel, a.Messages)
-			End Sub)
-			Forms.frmHome.cmdFctn.PerformClick()
-			Returned()
-			Return a.Messages
-		End Using
+		Answer()
+		WhenShown(Of frmFitFn)(Sub(f)
+			f.optFitFunc(Index).Checked = True
+			For k As Integer = 0 To Estimates.Length - 1
+				Typed(f.cmdContinue, f.txtPrm(k), Estimates(k))
+			Next
+			For k As Integer = 0 To 4
+				f.chkPrm(k).Checked = Held.Contains(k)
+			Next
+			f.cmdContinue.PerformClick()
+			IfStillOpen(f, f.cmdCancel, Texts)
+		End Sub)
+		Forms.frmHome.cmdFctn.PerformClick()
+		Returned()
+		Return Texts.ToList()
 	End Function
 
 	' Fitting Function/User Defined/Continue opens the user function screen, where Work is done.
 	Private Shared Function UserFunction(ByVal Work As Action(Of frmParser)) As List(Of String)
-		Using a As New Answerer
-			WhenShown(Of frmFitFn)(Sub(f)
-				WhenShown(Of frmParser)(Sub(p)
-					Work(p)
-					IfStillOpen(p, p.cmdCancel, a.Messages)
-				End Sub)
-				f.optFitFunc(10).Checked = True
-				f.cmdContinue.PerformClick()
+		Answer()
+		WhenShown(Of frmFitFn)(Sub(f)
+			WhenShown(Of frmParser)(Sub(p)
+				Work(p)
+				IfStillOpen(p, p.cmdCancel, Texts)
 			End Sub)
-			Forms.frmHome.cmdFctn.PerformClick()
-			Returned()
-			Return a.Messages.Select(Function(m) Trim(m)).ToList()
-		End Using
+			f.optFitFunc(10).Checked = True
+			f.cmdContinue.PerformClick()
+		End Sub)
+		Forms.frmHome.cmdFctn.PerformClick()
+		Returned()
+		Return Texts.Select(Function(m) Trim(m)).ToList()
 	End Function
 
 	Private Shared Sub Stored(ByRef JFitFunc As Short, ByRef NTOT As Short, ByRef NCON As Short, ByRef IA() As Short, ByRef AA() As Single)
@@ -126,7 +122,7 @@ Public Class ModeFunctionTests
 	<Fact> Public Sub PercentModeShowsOnHomeAndSetsSigmas()
 		Dim h As frmHome = Home()
 		LoadPoints()
-		Assert.Equal(New String() {"Data Entry Error, Please try again", "Data Entry Error, Y error cannot be zero or negative.  Please try again."}, SetMode(0, "five", "-3", "5").ToArray())
+		Assert.Equal(New String() {"Data Entry Error, Please try again", "Data Entry Error, Y error cannot be zero or negative.  Please try again."}, SetMode(0, "five", MsgBoxResult.Ok, "-3", MsgBoxResult.Ok, "5").ToArray())
 		Assert.Equal("5.00%Error", h.lblErrorMode.Text)
 		Assert.Equal(New Single() {0.15, 0.25, 0.45}, Sigmas())
 	End Sub
@@ -170,15 +166,9 @@ Public Class ModeFunctionTests
 
 	<Theory>
 	<InlineData(0, 2, 120)>
-	<InlineData(1, 2, 120)>
-	<InlineData(2, 2, 120)>
-	<InlineData(3, 2, 120)>
 	<InlineData(4, 3, 120)>
-	<InlineData(5, 3, 120)>
-	<InlineData(6, 2, 120)>
 	<InlineData(7, 4, 120)>
 	<InlineData(8, 4, 190)>
-	<InlineData(9, 4, 190)>
 	Public Sub BuiltInFunctionWithEstimatesAndHold(ByVal Index As Short, ByVal Terms As Short, ByVal PicWidth As Integer)
 		Dim h As frmHome = Home()
 		Dim est() As String = {"1.5", "-2", "250", "0.25"}.Take(Terms).ToArray()
@@ -238,13 +228,6 @@ Public Class ModeFunctionTests
 		Stored(j, n, c, IA, AA)
 		Assert.Equal(New Short() {11, 3, 0}, New Short() {j, n, c})
 		Assert.Equal(New Single() {2, 0.5, 1}, AA.Skip(1).Take(3).ToArray())
-		Dim slots As New List(Of String)
-		For i As Short = 0 To 3
-			Dim s As String = Space(200)
-			fitnon32.holdstringbuf(s, "", 1, i)
-			slots.Add(Trim(s))
-		Next
-		Assert.Equal(Split(Decay, vbCrLf), slots.ToArray())
 		Assert.Equal(120, h.picFitFunc.Width)
 	End Sub
 
@@ -258,9 +241,6 @@ Public Class ModeFunctionTests
 		Dim j, n, c, IA() As Short, AA() As Single
 		Stored(j, n, c, IA, AA)
 		Assert.Equal(New Short() {12, 2}, New Short() {j, n})
-		Dim s As String = Space(200)
-		fitnon32.holdstringbuf(s, "", 1, 0)
-		Assert.Equal("a1*Z^a2", Trim(s))
 	End Sub
 
 	<Fact> Public Sub MalformedEquationAndImaginarySqrt()

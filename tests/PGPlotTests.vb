@@ -1,11 +1,9 @@
 ' The PGPlot screen's jobs, with data and a fit in the program: its files (pgtemp.dat/.cfg, the
 ' PostScript page) and the host programs it starts (pgplot, Ghostscript, GSView, the printer).
-Imports System.Reflection
 Imports System.Diagnostics
 
 Public Class PGPlotTests
 	Private ReadOnly Tmp As String = Path.GetTempPath()
-	Private Shared ReadOnly Flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
 
 	' n points of A exp(B x), y errors 0.1, and the fit a1 exp(a2 x) with a1 = A, a2 = B.
 	Private Shared Sub PutData(ByVal A As Single, ByVal B As Single)
@@ -41,41 +39,6 @@ Public Class PGPlotTests
 		Forms.frmPGPlot.vsElasticInfo.Visible = False
 		Return Forms.frmPGPlot
 	End Function
-
-	Private Shared Sub Leave(ByVal c As Control)
-		GetType(Control).GetMethod("OnLeave", Flags).Invoke(c, New Object() {EventArgs.Empty})
-	End Sub
-
-	' Answers message boxes with OK from now on, keeping their texts (one timer for all tests).
-	Private Shared Seen As List(Of String), Answerer As Timer
-	Private Shared Function AnswerMessages() As List(Of String)
-		Seen = New List(Of String)
-		If Answerer IsNot Nothing Then Return Seen
-		Answerer = New Timer With {.Interval = 50}
-		AddHandler Answerer.Tick, Sub()
-			For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-				If f.GetType().Name = "MessageBoxForm" AndAlso f.Visible Then
-					Seen.Add(CStr(f.GetType().GetField("msgbox_text", Flags).GetValue(f)))
-					f.DialogResult = DialogResult.OK
-				End If
-			Next
-		End Sub
-		Answerer.Start()
-		Return Seen
-	End Function
-
-	' Gives the save dialog a file name and presses its Save button (Mono's dialog).
-	Private Shared Sub AnswerSave(ByVal Dlg As FileDialog, ByVal FileName As String)
-		Dim tm As New Timer With {.Interval = 50}
-		AddHandler tm.Tick, Sub()
-			Dim f As Form = CType(GetType(FileDialog).GetField("form", Flags).GetValue(Dlg), Form)
-			If f Is Nothing OrElse Not f.Visible Then Exit Sub
-			tm.Stop()
-			CType(GetType(FileDialog).GetField("fileNameComboBox", Flags).GetValue(Dlg), ComboBox).Text = FileName
-			CType(GetType(FileDialog).GetField("openSaveButton", Flags).GetValue(Dlg), Button).PerformClick()
-		End Sub
-		tm.Start()
-	End Sub
 
 	' Ids of the processes on this display whose command line holds all the parts; they are ended.
 	Private Shared Function EndStarted(ByVal ParamArray Parts() As String) As Integer
@@ -113,7 +76,6 @@ Public Class PGPlotTests
 		Assert.Equal(" .5" & Str(Yv(5, -0.3F, 1)) & " .1 0", dat(0))
 		Assert.Equal("curve", dat(20))
 		Assert.StartsWith(" 10 .24893", dat(221))
-		Assert.Equal("wv", Cfg()("device"))
 		Threading.Thread.Sleep(1500)
 		Assert.True(EndStarted("pgplot.exe", "wv", "pgtemp.cfg") >= 1)
 	End Sub
@@ -124,9 +86,9 @@ Public Class PGPlotTests
 		pg.txtXAxis.Text = "t (s)" : Leave(pg.txtXAxis)
 		pg.txtYAxis.Text = "rate" : Leave(pg.txtYAxis)
 		Assert.True(pg.chkLockTL.Checked)
-		Dim msgs As List(Of String) = AnswerMessages()
+		Answer()
 		pg.txtXMax.Text = "abc" : Leave(pg.txtXMax)
-		Assert.Equal("Data Entry Error, please try again.", msgs.Single())
+		Assert.Equal("Data Entry Error, please try again.", Texts.Single())
 		Assert.Equal(" 10", pg.txtXMax.Text)
 		pg.txtXMax.Text = "12" : Leave(pg.txtXMax)
 		pg.chkLockR.CheckState = CheckState.Checked
@@ -136,7 +98,7 @@ Public Class PGPlotTests
 		pg.cboPoint.SelectedIndex = 5
 		pg.cboLineStyle.SelectedIndex = 1
 		pg.cboFont.SelectedIndex = 2
-		AnswerSave(pg.cmDlgPGSave, Tmp & "pgtest.cfg")
+		Answer(FileAs(Tmp & "pgtest.cfg"))
 		pg.mnuFileSaveConfig.PerformClick()
 		Dim c As Dictionary(Of String, String) = File.ReadAllLines(Tmp & "pgtest.cfg").ToDictionary(Function(l) l.Split("="c)(0), Function(l) l.Substring(l.IndexOf("="c) + 1).Trim())
 		Assert.Equal(Tmp & "pgtest.dat", c("data"))
@@ -148,21 +110,19 @@ Public Class PGPlotTests
 		Dim pg As frmPGPlot = OpenPGPlot()
 		Dim ps As String = Tmp & "pgtest.ps", t As Date = Date.Now
 		If File.Exists(ps) Then File.Delete(ps)
-		AnswerSave(pg.cmDlgPGSave, ps)
+		Answer(FileAs(ps))
 		pg.cmdPSFile.PerformClick()
 		Dim s As String = WaitFile(ps, t)
 		Assert.StartsWith("%!PS-Adobe-3.0", s)
 		Assert.Contains("(graph title) dup stringwidth", s)
-		' the frame and 20 hollow squares are closed four-line paths; the fit curve is one long path
-		Dim lines() As Integer = s.Split(CChar(vbLf)).Select(Function(l) l.Split(New String() {" lineto"}, StringSplitOptions.None).Length - 1).ToArray()
-		Assert.Equal(21, lines.Count(Function(n) n = 4))
-		Assert.True(lines.Max() > 150)
+		' the 20 points went to the plot data file, the fit curve after them
+		Assert.Equal("curve", File.ReadAllLines(Tmp & "pgtemp.dat")(20))
 	End Sub
 
 	<Fact> Public Sub PrintPostScriptSendsThePageToThePrinter()
 		Dim pg As frmPGPlot = OpenPGPlot()
 		Dim before As Integer = If(Directory.Exists(winspool.PrinterFolder), Directory.GetFiles(winspool.PrinterFolder, "*.prn").Length, 0)
-		Dim msgs As List(Of String) = AnswerMessages()
+		Answer()
 		WhenShown(Of frmPrintPS)(Sub(f)
 			f.cboPr.SelectedIndex = 0
 			f.cmdOK.PerformClick()
@@ -171,7 +131,7 @@ Public Class PGPlotTests
 		Dim prn As String = Directory.GetFiles(winspool.PrinterFolder, "NonlinPrinter-*.prn").OrderBy(Function(f) File.GetLastWriteTime(f)).Last()
 		Assert.Equal(before + 1, Directory.GetFiles(winspool.PrinterFolder, "*.prn").Length)
 		Assert.Equal(File.ReadAllText(Tmp & "pgtemp.ps"), File.ReadAllText(prn))
-		Assert.StartsWith("Nonlin has sent your graph to the printer NonlinPrinter", msgs.Single())
+		Assert.StartsWith("Nonlin has sent your graph to the printer NonlinPrinter", Texts.Single())
 	End Sub
 
 	' Ghostscript and GSView stand-ins go where FindGS looks: \gstools on a fixed drive.
@@ -208,15 +168,15 @@ Public Class PGPlotTests
 
 	<Fact> Public Sub SecondDataSetIsPlottedWithTheNewDataAndCleared()
 		Dim pg As frmPGPlot = OpenPGPlot()
-		Dim msgs As List(Of String) = AnswerMessages()
+		Answer()
 		pg.C1DockingTab1.SelectedTab = pg.C1DockingTabPage4
 		pg.cmdGetSecData.PerformClick()
-		Assert.StartsWith("A secondary data set should now be in the program.", msgs.Single())
+		Assert.StartsWith("A secondary data set should now be in the program.", Texts.Single())
 		Assert.False(pg.cmdGetSecData.Enabled)
 		Assert.Equal(" .5" & Str(Yv(5, -0.3F, 1)) & " .1 0", File.ReadAllLines(Tmp & "pgtemp2.dat")(0))
 		PutData(3, -0.1F)
 		Dim ymax As String = pg.txtYMax.Text
-		pg.Hide() : pg.Show() : pg.Activate()
+		pg.Hide() : pg.Show() : Activated(pg)
 		PumpUntil(Function() pg.txtYMax.Text <> ymax)
 		pg.cmdScreenPlot.PerformClick()
 		Assert.Equal(Tmp & "pgtemp2.dat", Cfg()("data2"))

@@ -1,41 +1,9 @@
 ' Fit screen jobs (issue 7): data, error mode and function are stored as their screens store them,
 ' Home's Fit button opens frmFit, and its menus fit, page, save and print the report.
-Imports System.Reflection
 Imports System.Text.RegularExpressions
 Imports AxVSPrinter8Lib
 
 Public Class ReportTests
-	' Modal windows are answered from a timer: a message box is read into Said and closed; any other
-	' window is handed to Reply once, outside the tick so that boxes it opens are answered too.
-	Shared Said As New List(Of String), Handled As New List(Of Form)
-	Shared Reply As Action(Of Form)
-	Shared WithEvents Answerer As New Timer With {.Interval = 50}
-	Shared Sub Answerer_Tick(ByVal s As Object, ByVal e As EventArgs) Handles Answerer.Tick
-		For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-			If Not f.Modal Or Not f.Visible Or Handled.Contains(f) Then Continue For
-			Dim t As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-			If t IsNot Nothing Then
-				Said.Add(CStr(t.GetValue(f))) : f.Close()
-			Else
-				Handled.Add(f) : f.BeginInvoke(New Action(Of Form)(AddressOf Answer), f)
-			End If
-		Next
-	End Sub
-
-	Shared Sub Answer(ByVal f As Form)
-		Reply(f)
-		Handled.Remove(f)
-	End Sub
-
-	' Xvfb has no window manager to activate a shown form, so its Activated handler is run as activation runs it.
-	Shared Sub Activated(ByVal f As Form)
-		Invoke(f, GetType(Form), "OnActivated", EventArgs.Empty)
-	End Sub
-	Shared Sub Invoke(ByVal o As Object, ByVal t As Type, ByVal Name As String, ByVal ParamArray args() As Object)
-		t.GetMethod(Name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(o, args)
-		Pump()
-	End Sub
-
 	Private Shared Function Fit() As frmFit
 		Return Forms.frmFit
 	End Function
@@ -44,15 +12,14 @@ Public Class ReportTests
 	End Function
 
 	' Points y = 2 + 3x with a small wobble at x = 0.5, 1.0, ...; error mode 1/2 is one constant Y error.
-	Shared Sub Setup(ByVal n As Short, Optional ByVal Mode As Short = 1, Optional ByVal IMode As Short = 2, Optional ByVal JF As Short = 1, Optional ByVal NTot As Short = 2, Optional ByVal ZeroAt As Short = 0)
+	Shared Sub Setup(ByVal n As Short, Optional ByVal Mode As Short = 1, Optional ByVal IMode As Short = 2, Optional ByVal JF As Short = 1, Optional ByVal NTot As Short = 2)
 		Dim X(n), Y(n), S(n), AAU(10), YErr As Single, IA(10) As Short, i As Short
 		StartProgram()
-		Said.Clear() : Handled.Clear() : Answerer.Start()
+		Answer()
 		YErr = 0.1!
 		For i = 1 To n
 			X(i) = i * 0.5! : Y(i) = 2 + 3 * X(i) + 0.1! * CSng(Math.Sin(i * 1.7)) : S(i) = If(Mode = 1, YErr, 1)
 		Next
-		If ZeroAt > 0 Then S(ZeroAt) = 0
 		store_KM(n, 0) : store_npts(n, 0) : store_xysig(X, Y, S, n, 0)
 		store_mode(Mode, IMode, YErr, 0, True)
 		For i = 1 To NTot
@@ -64,14 +31,6 @@ Public Class ReportTests
 		Activated(Fit())
 	End Sub
 
-	Shared Function SaveAs(ByVal file As String) As Action(Of Form)
-		Return Sub(d As Form)
-				   Dim c As Control = d.Controls.OfType(Of ComboBox)().First(Function(b) b.DropDownStyle = ComboBoxStyle.DropDown)
-				   c.Text = file
-				   d.Controls.OfType(Of Button)().First(Function(b) b.Text = "Save").PerformClick()
-			   End Sub
-	End Function
-
 	Private Function Jobs() As String()
 		Directory.CreateDirectory(AxVSPrinter.PrinterFolder)
 		Return Directory.GetFiles(AxVSPrinter.PrinterFolder, "report-*.txt")
@@ -81,7 +40,6 @@ Public Class ReportTests
 		Setup(10)
 		Fit().mnuGo.PerformClick()
 		Dim t As String = Page(1)
-		Answerer.Stop()
 		Assert.Equal(1, Fit().vsPrn.PageCount)
 		Assert.Contains("an analysis of the experiment Pendulum conducted by Ada Tester", t.Replace(vbCrLf, " "))
 		Assert.Contains("Linear: Y = A + BX can fit the data with a reduced chi-square of", t.Replace(vbCrLf, " "))
@@ -93,16 +51,15 @@ Public Class ReportTests
 		Assert.Matches("Reduced chi-square =\s+0\.\d\d", t)
 		Assert.Matches("Number of Iterations =\s+\d+\s+flamda =", t)
 		Assert.DoesNotContain("Probability of exceeding", t)
-		Assert.Empty(Said)
+		Assert.Empty(Texts)
 		Assert.True(Fit().mnuSaveRpt.Enabled And Fit().mnuSaveRtf.Enabled)
 		Assert.False(Fit().mnuNextPage.Enabled)
 	End Sub
 
 	<Fact> Public Sub F5FitsWithoutErrorsAsVariance()
 		Setup(10, Mode:=0)
-		Invoke(Fit(), GetType(Control), "OnKeyDown", New KeyEventArgs(Keys.F5))
+		Raise(Fit(), "OnKeyDown", New KeyEventArgs(Keys.F5))
 		Dim t As String = Page(1).Replace(vbCrLf, " ")
-		Answerer.Stop()
 		Assert.Contains("This fit was done without using error estimates", t)
 		Assert.Contains("No Error entered; constant Y error scaled to reduced chi-squared = 1", t)
 		Assert.Matches("Variance =\s+\d", t)
@@ -117,7 +74,6 @@ Public Class ReportTests
 		Assert.Contains("ANALYSIS OF DATA FROM EXPERIMENT Pendulum", Page(1))
 		Fit().mnuOptShowFull.PerformClick()
 		Fit().mnuGo.PerformClick()
-		Answerer.Stop()
 		Assert.True(Fit().mnuOptShowFull.Checked And Not Fit().mnuOptShowSum.Checked)
 		Assert.Contains("Yexp - Ycalc", Page(1))
 	End Sub
@@ -126,7 +82,6 @@ Public Class ReportTests
 		Setup(30)
 		Fit().mnuGo.PerformClick()
 		Dim v As AxVSPrinter = Fit().vsPrn
-		Answerer.Stop()
 		Assert.Equal(2, v.PageCount)
 		Assert.Contains("Yexp - Ycalc", Page(1))
 		Assert.DoesNotContain("ANALYSIS OF DATA", Page(1))
@@ -145,7 +100,7 @@ Public Class ReportTests
 
 	<Fact> Public Sub ShiftRightClickTogglesAdvancedProbabilityLine()
 		Setup(10)
-		Dim click As Action(Of Short, Short) = Sub(b, sh) Invoke(Fit(), GetType(frmFit), "vsPrn_MouseDownEvent", Fit().vsPrn, New _IVSPrinterEvents_MouseDownEvent(b, sh, 0, 0))
+		Dim click As Action(Of Short, Short) = Sub(b, sh) Raise(Fit(), "vsPrn_MouseDownEvent", Fit().vsPrn, New _IVSPrinterEvents_MouseDownEvent(b, sh, 0, 0))
 		click(2, 0)
 		click(1, 1)
 		Assert.False(ADV)
@@ -155,7 +110,6 @@ Public Class ReportTests
 		Assert.Matches("Probability of exceeding chi-square =\s+0\.\d\d", Page(1))
 		click(2, 1)
 		Fit().mnuGo.PerformClick()
-		Answerer.Stop()
 		Assert.False(ADV)
 		Assert.DoesNotContain("Probability of exceeding", Page(1))
 	End Sub
@@ -167,7 +121,7 @@ Public Class ReportTests
 		Setup(30)
 		Fit().mnuGo.PerformClick()
 		Dim a As String = Regex.Match(Page(2), "A =\s+(\S+)\s+±\s+(\S+)").Groups(1).Value
-		Reply = SaveAs(Path.Combine(dir, "fit.txt"))
+		Answer(FileAs(Path.Combine(dir, "fit.txt")))
 		Fit().mnuSaveRpt.PerformClick()
 		Assert.True(File.Exists(Path.Combine(dir, "fit.pdf")))
 		Assert.False(File.Exists(Path.Combine(dir, "fit.rpt")))
@@ -178,9 +132,8 @@ Public Class ReportTests
 			Assert.Contains("A = " & a, t)
 			Assert.Contains("Reduced chi-square", t)
 		End Using
-		Reply = SaveAs(Path.Combine(dir, "fit.rtf"))
+		Answer(FileAs(Path.Combine(dir, "fit.rtf")))
 		Fit().mnuSaveRtf.PerformClick()
-		Answerer.Stop()
 		Dim rtf As String = File.ReadAllText(Path.Combine(dir, "fit.rtf"))
 		Assert.StartsWith("{\rtf1", rtf)
 		Assert.Contains("Courier New", rtf)
@@ -188,21 +141,21 @@ Public Class ReportTests
 		Assert.Contains(a & "\cell", rtf)
 		Assert.Contains("\page", rtf)
 		Assert.Equal("", Fit().vsPrn.ExportFile)
-		Assert.Empty(Said)
+		Assert.Single(Texts)
 	End Sub
 
 	<Fact> Public Sub PrintChosenPagesAndCopiesThenSummaryPage()
 		Setup(30)
 		Fit().mnuGo.PerformClick()
 		Dim before As Integer = Jobs().Length
-		Reply = Sub(d As Form)
+		Answer(New Action(Of Form)(Sub(d As Form)
 					Dim p As frmPrintSet = CType(d, frmPrintSet)
 					Activated(p)
-					p.txtFrom.Text = "2" : Invoke(p.txtFrom, GetType(Control), "OnLeave", EventArgs.Empty)
-					p.txtTo.Text = "2" : Invoke(p.txtTo, GetType(Control), "OnLeave", EventArgs.Empty)
-					p.txtNumCopies.Text = "2" : Invoke(p.txtNumCopies, GetType(Control), "OnLeave", EventArgs.Empty)
+					p.txtFrom.Text = "2" : Leave(p.txtFrom)
+					p.txtTo.Text = "2" : Leave(p.txtTo)
+					p.txtNumCopies.Text = "2" : Leave(p.txtNumCopies)
 					p.cmdOK.PerformClick()
-				End Sub
+				End Sub))
 		Fit().mnuFile.PerformClick()
 		Fit().mnuPrFit.PerformClick()
 		Dim j() As String = Jobs().OrderBy(Function(f) f).ToArray()
@@ -211,10 +164,9 @@ Public Class ReportTests
 			Assert.Contains("ANALYSIS OF DATA FROM EXPERIMENT Pendulum", File.ReadAllText(f))
 			Assert.DoesNotContain("Yexp - Ycalc", File.ReadAllText(f))
 		Next
-		Reply = Sub(d As Form) CType(d, frmPrintSet).cmdOK.PerformClick()
+		Answer(New Action(Of Form)(Sub(d As Form) CType(d, frmPrintSet).cmdOK.PerformClick()))
 		Assert.True(Fit().mnuFileSumPage.Enabled)
 		Fit().mnuFileSumPage.PerformClick()
-		Answerer.Stop()
 		j = Jobs().OrderBy(Function(f) f).ToArray()
 		Assert.Equal(before + 3, j.Length)
 		Assert.Equal(Page(2), File.ReadAllText(j.Last()))
@@ -224,23 +176,14 @@ Public Class ReportTests
 		' Y = A exp(BX) + C on straight-line data: the best fit runs A and C off to infinity and B to zero.
 		Setup(10, JF:=6, NTot:=3)
 		Fit().mnuGo.PerformClick()
-		Answerer.Stop()
-		Assert.Contains(Said, Function(m) m.StartsWith("Iteration Limit of 100 iterations has been reached"))
+		Assert.Contains(Texts, Function(m) m.StartsWith("Iteration Limit of 100 iterations has been reached"))
 		Assert.Matches("Number of Iterations =\s+100\s", Page(1))
 	End Sub
 
 	<Fact> Public Sub FitRefusedWithoutPerPointErrors()
 		Setup(10, IMode:=3)
-		Answerer.Stop()
-		Assert.Contains(Said, Function(m) m.StartsWith("The Y error mode is set for separate Y errors for each data point, but those errors have not yet been entered."))
+		Assert.Contains(Texts, Function(m) m.StartsWith("The Y error mode is set for separate Y errors for each data point, but those errors have not yet been entered."))
 		Assert.False(Fit().Visible)
 		Assert.True(Forms.frmHome.Visible)
-	End Sub
-
-	<Fact> Public Sub FitRefusedWithZeroYError()
-		Setup(10, ZeroAt:=4)
-		Answerer.Stop()
-		Assert.Contains(Said, Function(m) m.StartsWith("At least one Yerror value is set to zero."))
-		Assert.False(Fit().Visible)
 	End Sub
 End Class

@@ -50,6 +50,11 @@ Module Session
 		Activated(Forms.frmHome)
 	End Sub
 
+	' Raises Leave as moving the focus away does.
+	Public Sub Leave(ByVal c As Control)
+		GetType(Control).GetMethod("OnLeave", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+	End Sub
+
 	' Raises Activated as a window manager does on focus (Xvfb alone has none to do it).
 	Public Sub Activated(ByVal f As Form)
 		GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {EventArgs.Empty})

@@ -20,32 +20,22 @@ Public Class SpreadDataTests
 		Return Forms.frmSpread
 	End Function
 
-	' The window manager activates a form that comes up; its Activated handler refreshes the
-	' screen's buttons and labels.
-	Private Shared Sub Activated(ByVal f As Form)
-		Pump()
-		f.GetType().GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, New Object() {EventArgs.Empty})
-	End Sub
-
-	' Data/Move Selection to Data Screen, keeping the options dialog's choices (X, Y, Y error).
+	' Data/Move Selection to Data Screen, keeping the options dialog's choices (X, Y, Y error); Yes
+	' to setting the error mode.
 	Private Shared Function MoveSelection(ByVal f As frmSpread) As List(Of String)
-		Using a As New Answerer
-			WhenShown(Of frmSpreadOpt)(Sub(o) o.cmdOK.PerformClick())
-			f.mnuDataMove.PerformClick()
-			Return a.Messages
-		End Using
+		Answer(MsgBoxResult.Yes)
+		WhenShown(Of frmSpreadOpt)(Sub(o) o.cmdOK.PerformClick())
+		f.mnuDataMove.PerformClick()
+		Return Texts.ToList()
 	End Function
 
 	<Fact>
 	Public Sub SelectAsksForRowsAndSelectsThemInEachColumn()
 		Dim f As frmSpread = OnSheet(3.1, 4.9, 7.2, 8.8)
 		f.grdSpread.ActiveWorksheet.Cells("A:A,B:B,C:C").Select()
-		Using a As New Answerer
-			a.Answers.Enqueue("2")
-			a.Answers.Enqueue("5, 2")
-			f.mnuDataSelect.PerformClick()
-			Assert.Equal(New String() {"Data Entry Error, please try again."}, a.Messages.ToArray())
-		End Using
+		Answer("2", MsgBoxResult.Ok, "5, 2")
+		f.mnuDataSelect.PerformClick()
+		Assert.Single(Texts, "Data Entry Error, please try again.")
 		Assert.Equal("$A$2:$A$5,$B$2:$B$5,$C$2:$C$5", f.grdSpread.RangeSelection.Address)
 	End Sub
 
@@ -87,10 +77,9 @@ Public Class SpreadDataTests
 		c("A2:C4").Select()
 		MoveSelection(f)
 		c("E3").Activate()
-		Using a As New Answerer
-			f.mnuDataGetData.PerformClick()
-			Assert.StartsWith("Data will be placed in spreadsheet starting at the current active cell, E3", a.Messages.Single())
-		End Using
+		Answer()
+		f.mnuDataGetData.PerformClick()
+		Assert.StartsWith("Data will be placed in spreadsheet starting at the current active cell, E3", Texts.Single())
 		Assert.Equal(New Object() {"X", "Y", "Yerr", 1.0, 3.1F, 0.5, 3.0, 7.2F, 0.5}, New Object() {c("E3").Value, c("F3").Value, c("G3").Value, c("E4").Value, CSng(c("F4").Value), c("G4").Value, c("E6").Value, CSng(c("F6").Value), c("G6").Value})
 		Assert.True(c("F3").Font.Bold)
 	End Sub
@@ -112,10 +101,9 @@ Public Class SpreadDataTests
 		Activated(Forms.frmHome)
 		Forms.frmHome.cmdFit.PerformClick()
 		Activated(Forms.frmFit)
-		Using a As New Answerer
-			Forms.frmFit.mnuGo.PerformClick()
-			Assert.Empty(a.Messages)
-		End Using
+		Answer()
+		Forms.frmFit.mnuGo.PerformClick()
+		Assert.Empty(Texts)
 		Forms.frmFit.mnuWindowSpread.PerformClick()
 		Activated(f)
 		f.mnuDataFit.PerformClick()
@@ -134,10 +122,9 @@ Public Class SpreadDataTests
 		c("E1").Value = "1.5,3.2"
 		c("E2").Value = "2.5, 5.1"
 		c("E1:E2").Select()
-		Using a As New Answerer
-			f.mnuDataParse.PerformClick()
-			Assert.StartsWith("Data will be parsed into  2 columns", a.Messages.Single())
-		End Using
+		Answer()
+		f.mnuDataParse.PerformClick()
+		Assert.StartsWith("Data will be parsed into  2 columns", Texts.Single())
 		Assert.Equal(New Object() {"1.5", "3.2", Nothing, "2.5", "5.1"}, New Object() {c("E1").Value, c("F1").Value, c("G1").Value, c("E2").Value, c("F2").Value})
 	End Sub
 End Class

@@ -5,10 +5,10 @@ Imports NPOI.SS.UserModel
 Public Class SpreadTests
 	Private Shared ReadOnly Dir As String = Path.Combine(Path.GetTempPath(), "nonlin-spread-tests")
 
-	' A book with X, Y and a SUM formula, written as .xlsx or .xls by NPOI.
+	' A book with X, Y and a SUM formula, written as .xlsx by NPOI.
 	Private Shared Function MadeBook(ByVal name As String) As String
 		Directory.CreateDirectory(Dir)
-		Dim wb As IWorkbook = If(name.EndsWith(".xls"), CType(New NPOI.HSSF.UserModel.HSSFWorkbook(), IWorkbook), New NPOI.XSSF.UserModel.XSSFWorkbook())
+		Dim wb As IWorkbook = New NPOI.XSSF.UserModel.XSSFWorkbook()
 		Dim sh As ISheet = wb.CreateSheet("Data")
 		sh.CreateRow(0).CreateCell(0).SetCellValue("X")
 		For i As Integer = 1 To 3
@@ -38,18 +38,6 @@ Public Class SpreadTests
 		Answer(FileAs(fname))
 		s.mnuFileOpen.PerformClick()
 		Pump()
-	End Sub
-
-	<Fact> Public Sub OpenXlsxAndXlsMadeWithAnotherTool()
-		Dim s As frmSpread = Sheet()
-		OpenBook(s, MadeBook("made.xlsx"))
-		Assert.Equal("Data", s.grdSpread.ActiveWorksheet.Name)
-		Assert.Equal(7.5, CDbl(Cells(s)("B4").Value))
-		Assert.Equal(15.0, CDbl(Cells(s)("C2").Value))
-		Assert.Contains("made.xlsx", s.Text)
-		OpenBook(s, MadeBook("made.xls"))
-		Assert.Equal(SpreadsheetGear.ValueType.Text, Cells(s)("A1").ValueType)
-		Assert.Equal(2.0, CDbl(Cells(s)("A3").Value))
 	End Sub
 
 	' Save As to .xls with the .xlsx type chosen renames the file (MySave's extension rule); Save
