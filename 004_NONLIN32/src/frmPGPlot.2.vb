@@ -512,7 +512,6 @@ Partial Friend Class frmPGPlot
         XNotePos = (lblNote.Left - lblPlot.Left) / lblPlot.Width
         YNotePos = 1 - (lblNote.Top - lblPlot.Top) / lblPlot.Height
         n = 0
-        n = n + 1 : c(n) = "device=" & IIf(IPlotOut = 2, "wv", "ps")
         n = n + 1 : c(n) = "psfile=" & IIf(IPlotOut = 1, PSFile, GetTempDir() & "pgtemp.ps")
         n = n + 1 : c(n) = "data=" & DataFile
         If (PlotSecDataSet) Then n = n + 1 : c(n) = "data2=" & DataFile2

@@ -17,12 +17,11 @@ Public Module fitnon32
 	Private src As String, pos As Integer, cur As Prog
 	Private UF(10) As Prog, mJf, mN As Integer, mX(), mY(), mW() As Double
 
-	' iputget 0 stores InString in slot ident (0 the equation, i the derivative by a_i), 1 gives it back in InString,
-	' 3 gives the explanation of the last failed fit in ErrString.
+	' iputget 0 stores InString in slot ident (0 the equation, i the derivative by a_i), 3 gives the explanation of
+	' the last failed fit in ErrString.
 	Public Sub holdstringbuf(ByRef InString As String, ByRef ErrString As String, ByRef iputget As Short, ByRef ident As Short)
 		Select Case iputget
 			Case 0 : Slots(ident) = Trim(Replace(InString & "", Chr(0), " "))
-			Case 1 : Fill(InString, Slots(ident) & "")
 			Case 3 : Fill(ErrString, LastErr)
 		End Select
 	End Sub
@@ -139,7 +138,7 @@ Public Module fitnon32
 		LastErr = ""
 	End Sub
 
-	' Value FUNCTN of function jf at Z and its derivatives dyda(1..NTOT) by each parameter; 0 where it can't be evaluated.
+	' Value FUNCTN of function jf at Z (dyda is left as it is); 0 where it can't be evaluated.
 	Public Sub Funcsnbuf(ByRef Z As Single, ByVal AA() As Single, ByRef FUNCTN As Single, ByVal dyda() As Single, ByRef jf As Short, ByRef NTOT As Short, ByRef KN As Short)
 		Dim a(NTOT) As Double, j As Integer, r As Double, msg As String = ""
 		mJf = jf
@@ -149,10 +148,6 @@ Public Module fitnon32
 		Try
 			If jf >= 11 Then UF(0) = Compile(Slots(0))
 			FUNCTN = CSng(If(Fv(Z, a, r, msg), r, 0))
-			For j = 1 To NTOT
-				If jf = 11 Then UF(j) = Compile(Slots(j))
-				dyda(j) = CSng(If(Dv(Z, a, j, r, msg), r, 0))
-			Next j
 		Catch e As FormatException
 			FUNCTN = 0
 		End Try
