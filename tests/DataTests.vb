@@ -74,6 +74,29 @@ Public Class DataTests
 		Assert.Equal(0.3!, S(2))
 	End Sub
 
+	' Points i, 2i (i = 1 to 4000) after a header padded so that the first block TextFile reads
+	' (32768 bytes) ends three bytes into a line.
+	Private Shared Function LongFile(ByVal name As String, ByVal eol As String) As String
+		Dim body As String = String.Concat(Enumerable.Range(1, 4000).Select(Function(i) i & " " & 2 * i & eol))
+		Dim text As String = "X Y" & eol & body
+		Dim pad As Integer = 32765 - (text.LastIndexOf(vbLf, 32764) + 1)
+		Directory.CreateDirectory(Dir)
+		File.WriteAllText(Path.Combine(Dir, name), "X " & Space(pad) & "Y" & eol & body)
+		Return Path.Combine(Dir, name)
+	End Function
+
+	' A line that crosses the block boundary of a file over 32 KB is read whole.
+	<Theory>
+	<InlineData(vbCrLf)>
+	<InlineData(vbLf)>
+	Public Sub FileLargerThanOneBlockLoadsEveryPoint(ByVal eol As String)
+		Dim X(), Y(), S() As Single
+		Dim d As frmData = DataScreen()
+		EnterFile(d, LongFile("long.dat", eol))
+		Assert.Equal(4000, Stored(X, Y, S))
+		Assert.Equal(Enumerable.Range(1, 4000).Select(Function(i) CSng(2 * i)).ToArray(), Y.Skip(1).Take(4000).ToArray())
+	End Sub
+
 	<Fact> Public Sub FileWithBadLineIsRefusedWithTheProgramsMessage()
 		Dim d As frmData = DataScreen()
 		EnterFile(d, DataFile("bad.dat", "1 2|2 x3|3 4|4 5"), MsgBoxResult.Ok)

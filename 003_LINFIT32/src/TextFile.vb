@@ -19,6 +19,9 @@ Friend Class TextFile
 
   Private szData() As String
   Private lLines As Integer
+  ' ProcessData's continuation flags, kept from one block to the next of the same Load.
+  Private lI As Boolean
+  Private lProc As Boolean
 
   Public Sub CreateNew(ByRef lLineCount As Integer)
     ErrorNum = 0
@@ -68,6 +71,12 @@ Friend Class TextFile
     Dim J As Integer
     Dim lFileHandle As Integer
 
+    ' A Binary open creates a missing file, so a missing name is reported before the open.
+    If Not System.IO.File.Exists(szFileName) Then
+      ErrorNum = vbObjectError + ERROR_BAD_FILENAME
+      ErrorMsg = "File Does Not Exist"
+      Exit Sub
+    End If
     lFileHandle = FreeFile()
     FileOpen(lFileHandle, szFileName, OpenMode.Binary, OpenAccess.Default, OpenShare.LockRead)
 
@@ -83,6 +92,7 @@ Friend Class TextFile
     End If
     Erase szData
     lLines = 0
+    lI = False : lProc = False
     If BlockSize = 0 Then
       BlockSize = 32768
     ElseIf BlockSize > 65535 Then
@@ -121,13 +131,12 @@ FileOpenError:
   ''' Splits at CR, CRLF or a bare LF and appends one line per break, growing szData by one slot
   ''' each time. CR is searched first, so while a CR remains, an earlier bare LF stays inside the
   ''' line: "a" &amp; vbLf &amp; "b" &amp; vbCr gives one line. Text after the last break becomes a
-  ''' line of its own, and a buffer ending on a break adds no empty line.
+  ''' line of its own, which the next block of the same Load continues, and a buffer ending on a
+  ''' break adds no empty line.
   ''' </summary>
   Public Sub ProcessData(ByRef szBuffer As String)
-    Dim lI As Boolean = False
     Dim iLFPos As Short
     Dim I As Integer
-    Dim lProc As Boolean = False
     Do
       I = InStr(szBuffer, vbCr)
       If I Then
@@ -165,11 +174,13 @@ FileOpenError:
       Else
         I = InStr(szBuffer, vbLf)
         If I Then
-          lLines = lLines + 1
-          'UPGRADE_WARNING: Couldn't resolve default property of object szData(). Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-          ReDim Preserve szData(lLines)
-
-          szData(lLines) = Left(szBuffer, I - 1)
+          If lProc = False Then
+            lLines = lLines + 1
+            'UPGRADE_WARNING: Couldn't resolve default property of object szData(). Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
+            ReDim Preserve szData(lLines)
+          End If
+          szData(lLines) = szData(lLines) & Left(szBuffer, I - 1)
+          lProc = False
           szBuffer = Mid(szBuffer, I + 1)
         Else
           If Len(szBuffer) Then
