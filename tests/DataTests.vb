@@ -11,11 +11,17 @@ Public Class DataTests
 	End Function
 
 	' The program started, the Y error mode set (mode 1 with imode 3: errors per point; 1/2: one
-	' constant error; 0: none), and Home's Data button pressed.
-	Private Shared Function DataScreen(Optional ByVal mode As Short = 0, Optional ByVal imode As Short = 0) As frmData
+	' constant error; 0: none), with modeX an XY fit with that X error mode (3: per point; Home's
+	' Error Type menu is Linfit's, Nonlin hides it), and Home's Data button pressed.
+	Private Shared Function DataScreen(Optional ByVal mode As Short = 0, Optional ByVal imode As Short = 0, Optional ByVal modeX As Short = 0) As frmData
 		StartProgram()
 		STOREDAT.store_mode(mode, imode, 0.5!, 0, True)
 		ModeSet = True
+		If modeX > 0 Then
+			Forms.frmHome.mnuXYFit.PerformClick()
+			STOREDAT.store_modeX(modeX, 0.05!, 0, True)
+			ModeXSet = True
+		End If
 		Forms.frmHome.cmdEnterData.PerformClick()
 		Pump()
 		Return Forms.frmData
@@ -95,6 +101,18 @@ Public Class DataTests
 		EnterFile(d, LongFile("long.dat", eol))
 		Assert.Equal(4000, Stored(X, Y, S))
 		Assert.Equal(Enumerable.Range(1, 4000).Select(Function(i) CSng(2 * i)).ToArray(), Y.Skip(1).Take(4000).ToArray())
+	End Sub
+
+	' A last line that is no point (a note, or a single number) ends the data and adds nothing.
+	<Theory>
+	<InlineData("1 2|2 4|3 6|end of run")>
+	<InlineData("1 2|2 4|3 6|7")>
+	Public Sub UnreadableLastLineAddsNoPoint(ByVal text As String)
+		Dim X(), Y(), S() As Single
+		Dim d As frmData = DataScreen()
+		EnterFile(d, DataFile("last.dat", text))
+		Assert.Equal(3, Stored(X, Y, S))
+		Assert.Equal("", Cell(d, 3, 0))
 	End Sub
 
 	<Fact> Public Sub FileWithBadLineIsRefusedWithTheProgramsMessage()
@@ -183,6 +201,46 @@ Public Class DataTests
 		Assert.True(d.cmdEnterData.Enabled)
 		EnterFile(d, DataFile("new.dat", "7 8|9 10"))
 		Assert.Equal(2, Stored(X, Y, S))
+	End Sub
+
+	' With X errors (XY fit, per-point X errors from a four-column file) deleted rows take their X
+	' errors with them.
+	<Fact> Public Sub DeleteRowsTakesTheirXErrors()
+		Dim d As frmData = DataScreen(1, 3, 3)
+		EnterFile(d, DataFile("delx.dat", "1 0.1 2 0.2|2 0.2 4 0.2|3 0.3 6 0.2|4 0.4 8 0.2|5 0.5 10 0.2"), MsgBoxResult.Ok)
+		d.grdData.ActiveWorksheet.Cells("A2:D2").Select()
+		Answer()
+		Raise(d.grdData, "OnKeyDown", New KeyEventArgs(Keys.Delete))
+		d.grdData.ActiveWorksheet.Cells("A2:D3").Select()
+		Answer()
+		Raise(d.grdData, "OnKeyDown", New KeyEventArgs(Keys.Delete))
+		Dim n, KM As Short, SX(), SXfile() As Single
+		STOREDAT.store_npts(n, 1)
+		STOREDAT.store_KM(KM, 1)
+		STOREDAT.store_sigX(SX, KM, 1)
+		STOREDAT.store_sigfileX(SXfile, KM, 1)
+		Assert.Equal(2S, n)
+		Assert.Equal(New Single() {0.1, 0.5}, SX.Skip(1).Take(2).ToArray())
+		Assert.Equal(New Single() {0.1, 0.5}, SXfile.Skip(1).Take(2).ToArray())
+		Assert.Equal("5.00", Cell(d, 1, 0).Trim())
+		Assert.Equal(0.5, CDbl(d.grdData.ActiveWorksheet.Cells(1, 1).Value), 3)
+	End Sub
+
+	' An X error mode set, then a Y fit chosen: points added past the first hundred (the arrays
+	' grow from 100 to 200) are taken.
+	<Theory>
+	<InlineData(99, 2)>
+	<InlineData(100, 1)>
+	Public Sub AddPointPastAHundredWithAnXErrorModeSet(ByVal Loaded As Integer, ByVal Added As Integer)
+		Dim X(), Y(), S() As Single
+		Dim d As frmData = DataScreen(1, 2, 1)
+		Forms.frmHome.mnuYFit.PerformClick()
+		EnterFile(d, DataFile("hundred.dat", String.Join("|", Enumerable.Range(1, Loaded).Select(Function(i) i & " " & 2 * i))))
+		Answer(Enumerable.Range(Loaded + 1, Added).Select(Function(i) CObj(i & "," & 2 * i)).Concat({"*"}).ToArray())
+		d.cmdAddPoint.PerformClick()
+		Pump()
+		Assert.Equal(101, Stored(X, Y, S))
+		Assert.Equal(202.0!, Y(101))
 	End Sub
 
 	<Fact> Public Sub SwitchAndClearData()

@@ -653,7 +653,7 @@ NextLine:
                         ' a file line but not a point index.
                         GoTo NextLine
                     ElseIf iLine = nLines Then
-                        Exit For 'error reading last line of file
+                        GoTo LastLine 'error reading last line of file: it adds no point
                     End If
                     msg = "Error in reading data file, please check file." & vbCrLf & vbCrLf
                     msg = msg & "One can sometimes find the source of file errors " & vbCrLf
@@ -727,6 +727,7 @@ NextLine:
 
             npoints += 1
         Next I
+LastLine:
 
         ' TooFew is set to 1 by SIG when it reports a missing or non-positive error.
         TooFew = 0 ' When it is 0, then no sigs were set equal to 0
@@ -855,7 +856,7 @@ NextLine:
             KM = KM + 100
             Keep = True
             MyReDim(KM, Keep)
-            If XYErr Then
+            If XYErr Or ModeXSet Then
                 ReDim Preserve SIGMAX(KM)
                 ReDim Preserve sigfileX(KM)
             End If
@@ -1068,7 +1069,7 @@ GetLine:    'last ans which wasn't accepted is presented again
                 KM = KM + 100
                 Keep = True
                 MyReDim(KM, Keep)
-                If XYErr Then
+                If XYErr Or ModeXSet Then
                     ReDim Preserve SIGMAX(KM)
                     ReDim Preserve sigfileX(KM)
                 End If
@@ -1284,7 +1285,7 @@ done:
         grdData.ReleaseLock()
 
         I = row + 1
-        If DataInProgram And (row <= npts) Then ' ONLY EDIT if Data has arrived from the file system or keyboard
+        If DataInProgram And (row < npts) Then ' ONLY EDIT if Data has arrived from the file system or keyboard
             If col = JColYerr Then
                 ' Y errors can be edited only in per-point mode. In other modes they are derived
                 ' and would be overwritten.
@@ -1498,6 +1499,8 @@ done2:
                         Y(J) = Y(J + 1)
                         SIGMAY(J) = SIGMAY(J + 1)
                         If UserYerrInProgram Then sigfile(J) = sigfile(J + 1)
+                        If XYErr Then SIGMAX(J) = SIGMAX(J + 1)
+                        If UserXerrInProgram Then sigfileX(J) = sigfileX(J + 1)
                     Next J
                     npts = npts - 1
                     MsgBox("npts " & npts)
@@ -1520,6 +1523,8 @@ done2:
                             Y(J) = Y(J + 1)
                             SIGMAY(J) = SIGMAY(J + 1)
                             If UserYerrInProgram Then sigfile(J) = sigfile(J + 1)
+                            If XYErr Then SIGMAX(J) = SIGMAX(J + 1)
+                            If UserXerrInProgram Then sigfileX(J) = sigfileX(J + 1)
                         Next J
                         npts = npts - 1
                     Next NDel
@@ -1545,6 +1550,8 @@ done2:
                     If UserYerrInProgram = True Then
                         STOREDAT.store_sigfile(sigfile, KM, 0)
                     End If
+                    If XYErr Then STOREDAT.store_sigX(SIGMAX, KM, 0)
+                    If UserXerrInProgram Then STOREDAT.store_sigfileX(sigfileX, KM, 0)
                     'Set ncols equal to the bigger of npts and ERow
                     grdData.GetLock()
                     ' The cell just below the larger of the old range end and the new point count
