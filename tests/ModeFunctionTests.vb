@@ -164,6 +164,31 @@ Public Class ModeFunctionTests
 		Assert.Equal(New Single() {1, 1, 0.05}, New Single() {m, t, e})
 	End Sub
 
+	' Home's X Error Type (button and XY fit menu are Linfit's; Nonlin hides them, so their
+	' handlers are run): the mode chosen is the one checked when the dialog opens again, also as a
+	' new dialog.
+	<Fact> Public Sub XErrorModeCheckedAgainOnANewDialog()
+		Dim h As frmHome = Home()
+		SetMode(1, "0.3")
+		h.mnuXYFit.PerformClick()
+		For Each Index As Short In {2, 1}
+			Answer("0.2")
+			WhenShown(Of frmXErrorMode)(Sub(f)
+				f.optErrorMode(Index).Checked = True
+				f.cmdOK.PerformClick()
+			End Sub)
+			Raise(h, "cmdXMode_Click", h, EventArgs.Empty)
+			Forms.frmXErrorMode = Nothing
+			Dim checkedIndex As Integer = -1
+			WhenShown(Of frmXErrorMode)(Sub(f)
+				checkedIndex = Enumerable.Range(0, 3).Where(Function(i) f.optErrorMode(i).Checked).DefaultIfEmpty(-1).First()
+				f.cmdCancel.PerformClick()
+			End Sub)
+			Raise(h, "cmdXMode_Click", h, EventArgs.Empty)
+			Assert.Equal(Index, checkedIndex)
+		Next
+	End Sub
+
 	<Theory>
 	<InlineData(0, 2, 120)>
 	<InlineData(4, 3, 120)>

@@ -60,10 +60,10 @@ Friend Class frmXErrorMode
     Dim OldIndex As Short
 	
 	''' <summary>
-	''' The Static old holds the one selected index for this form object across all calls. irw=0
-	''' stores Index and irw=1 returns it. -2 marks that no button is chosen.
+	''' The Static old holds the one selected index across all calls and all instances of the form
+	''' (the sub is Shared). irw=0 stores Index and irw=1 returns it. -2 marks that no button is chosen.
 	''' </summary>
-	Private Sub checkbutton(ByRef Index As Short, ByRef irw As Short)
+	Private Shared Sub checkbutton(ByRef Index As Short, ByRef irw As Short)
 		'RADIO BUTTON HANDLER--Allows removal of large numbers of
 		'  redundant code lines checking where Click is on radio button array
 		'  irw=0 to write value from "Index" into textbox; irw=1 to read textbox
