@@ -169,18 +169,31 @@ Public Class PGPlotTests
 		File.Copy(gs, "/gstools/gsview/gsview32.exe", True)
 	End Sub
 
+	' With one Ghostscript version folder, then with a second beside it (\gstools\gs9.00, \gstools\gs9.50).
 	<Fact> Public Sub PrintViaGhostScriptPrintsThePage()
 		InstallGS()
 		Dim pg As frmPGPlot = OpenPGPlot()
-		Dim t As Date = Date.Now
-		pg.cmdGS.PerformClick()
-		Dim f As String = Nothing
-		For i As Integer = 1 To 100
-			Pump()
-			f = Directory.GetFiles(winspool.PrinterFolder, "gswin32c-*.ps").FirstOrDefault(Function(x) File.GetLastWriteTime(x) >= t)
-			If f IsNot Nothing Then Exit For
-		Next
-		Assert.Equal(File.ReadAllText(Tmp & "pgtemp.ps"), WaitFile(f))
+		Try
+			For Each second As Boolean In {False, True}
+				If second Then
+					Directory.CreateDirectory("/gstools/gs9.50/bin")
+					File.Copy("/gstools/gs9.00/bin/gswin32c.exe", "/gstools/gs9.50/bin/gswin32c.exe", True)
+				End If
+				Dim t As Date = Date.Now
+				Answer()
+				pg.cmdGS.PerformClick()
+				Dim f As String = Nothing
+				For i As Integer = 1 To 100
+					Pump()
+					f = Directory.GetFiles(winspool.PrinterFolder, "gswin32c-*.ps").FirstOrDefault(Function(x) File.GetLastWriteTime(x) >= t)
+					If f IsNot Nothing Then Exit For
+				Next
+				Assert.Empty(Texts)
+				Assert.Equal(File.ReadAllText(Tmp & "pgtemp.ps"), WaitFile(f))
+			Next
+		Finally
+			If Directory.Exists("/gstools/gs9.50") Then Directory.Delete("/gstools/gs9.50", True)
+		End Try
 	End Sub
 
 	<Fact> Public Sub PrintViaGSViewOpensTheViewer()

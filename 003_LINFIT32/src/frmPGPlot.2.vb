@@ -310,6 +310,7 @@ Partial Friend Class frmPGPlot
 							f = FSO.GetFolder(GS)
 							fc = f.SubFolders
 							Dim fa As Scripting.Folder
+							DirB = GS
 							' Every subfolder named "gs..." with a dot is tried and overwrites GS,
 							' so the last match in enumeration order wins. In each, the folder
 							' itself is checked before its bin folder, and gswin32c.exe before
@@ -319,7 +320,7 @@ Partial Friend Class frmPGPlot
 								If (Microsoft.VisualBasic.Left(fa.Name, 2) = "gs" And _
 									InStr(fa.Name, ".") > 0) Then
 
-									GSFolder = GS & "\" & fa.Name
+									GSFolder = DirB & "\" & fa.Name
 									GS = GSFolder & "\gswin32c.exe"
 									Call myexist(GS, idummy)
 									If (idummy >= 0) Then

@@ -175,6 +175,7 @@ Partial Friend Class frmPGPlot
         Dim drivename As String
         Dim item As String
 
+        Dim gsmain As String
         Dim drives As Scripting.Folders
         Dim mainfolder As Scripting.Folder
         Dim subfolder As Scripting.Folder
@@ -259,13 +260,14 @@ Partial Friend Class frmPGPlot
                         If (itest < 0) Then
                             mainfolder = fso.GetFolder(gspath)
                             drives = mainfolder.SubFolders
+                            gsmain = gspath
                             ' Every gs*.* subfolder overwrites gsdir and gspath. The one kept is
                             ' the last match in FileSystemObject's enumeration order, not
                             ' necessarily the highest version.
                             For Each subfolder In drives
                                 item = item & subfolder.Name & vbCrLf
                                 If ((VB.Left(subfolder.Name, 2) = "gs") And (InStr(subfolder.Name, ".") > 0)) Then
-                                    gsdir = gspath & "\" & subfolder.Name
+                                    gsdir = gsmain & "\" & subfolder.Name
                                     gspath = gsdir & "\gswin32c.exe"
                                     Call myexist(gspath, itest)
 
