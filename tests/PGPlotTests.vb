@@ -131,6 +131,13 @@ Public Class PGPlotTests
 		Assert.Equal(Tmp & "pgtest.dat", c("data"))
 		Assert.Equal({"Decay", "t (s)", "rate", "12", "3", "0", "17", "2", "3"}, {c("title"), c("xlabel"), c("ylabel"), c("xmax"), c("linlog"), c("yebar"), c("point"), c("line"), c("font")})
 		Assert.Equal(" .5 " & Str(Yv(5, -0.3F, 1)) & "  0  0", File.ReadAllLines(Tmp & "pgtest.dat")(0))
+		' In a folder whose name holds a dot, the data file goes beside the configuration.
+		Dim d As String = Tmp & "pg.run" & Path.DirectorySeparatorChar
+		Directory.CreateDirectory(d)
+		Answer(FileAs(d & "lab.cfg"))
+		pg.mnuFileSaveConfig.PerformClick()
+		Assert.Equal(d & "lab.dat", File.ReadAllLines(d & "lab.cfg").Single(Function(l) l.StartsWith("data=")).Substring(5))
+		Assert.Equal(" .5 " & Str(Yv(5, -0.3F, 1)) & "  0  0", File.ReadAllLines(d & "lab.dat")(0))
 	End Sub
 
 	<Fact> Public Sub PostScriptFileHoldsTitlePointsAndCurve()

@@ -441,9 +441,9 @@ Partial Friend Class frmPGPlot
             Exit Sub
         End If
         ClName = cmDlgPGSave.FileName
-        ' The cut is made at the first dot anywhere in the full path. For example, C:\lab\run.cfg
-        ' gives C:\lab\run.dat.
-        dotpos = InStr(ClName, ".")
+        ' The cut is made at the first dot after the last folder separator. For example,
+        ' C:\lab.2\run.cfg gives C:\lab.2\run.dat.
+        dotpos = InStr(InStrRev(ClName, IO.Path.DirectorySeparatorChar) + 1, ClName, ".")
         Dim SCopy As String
         If dotpos Then
             SCopy = VB.Left(ClName, dotpos - 1)

@@ -510,7 +510,7 @@ Partial Friend Class frmPGPlot
 
 
 		' Extract XXX from FileName = XXX.cfg
-		Dim FileNameExt As Integer = InStr(FileName, ".")
+		Dim FileNameExt As Integer = InStr(InStrRev(FileName, IO.Path.DirectorySeparatorChar) + 1, FileName, ".")
 		Dim NameWithoutExtension As String
 		If FileNameExt Then
 			NameWithoutExtension = Microsoft.VisualBasic.Left(FileName, FileNameExt - 1)
