@@ -110,27 +110,28 @@ Partial Friend Class frmPGPlot
 			End If
 		End If
 
+		' The program and file paths are quoted, so a folder name with a space stays one argument.
 		If (IPlotOut = 2) Then
 
-			base_Renamed = PlotPath & "pgplot.exe wv " & LocCfg
+			base_Renamed = """" & PlotPath & "pgplot.exe"" wv """ & LocCfg & """"
 			IAns2 = Shell(base_Renamed, 1)
 
 
 		ElseIf (IPlotOut = 1) Then 
 
-			base_Renamed = PlotPath & "pgplot.exe ps " & LocCfg
+			base_Renamed = """" & PlotPath & "pgplot.exe"" ps """ & LocCfg & """"
 			' Shell returns at once; style 6 starts the plotter minimized without focus.
 			IAns2 = Shell(base_Renamed, 6)
 		ElseIf (IPlotOut = 3) Then 
 
-			base_Renamed = PlotPath & "pgplot.exe ps " & LocCfg
+			base_Renamed = """" & PlotPath & "pgplot.exe"" ps """ & LocCfg & """"
 			' Waits for the plotter so the PostScript output is complete before the print dialog
 			' opens.
 			ShellWait(base_Renamed)
 
 		ElseIf (IPlotOut = 4) Then 
 
-			base_Renamed = PlotPath & "pgplot.exe ps " & LocCfg
+			base_Renamed = """" & PlotPath & "pgplot.exe"" ps """ & LocCfg & """"
 			Call FindGS(GS, GSV)
 			If (Len(GS) = 0) Then
 
@@ -143,8 +144,8 @@ Partial Friend Class frmPGPlot
 
 			Else
 
-				GS = Trim(GS) & " " & Path & "pgtemp.ps"
-				base_Renamed = PlotPath & "pgplot.exe ps " & LocCfg
+				GS = """" & Trim(GS) & """ """ & Path & "pgtemp.ps"""
+				base_Renamed = """" & PlotPath & "pgplot.exe"" ps """ & LocCfg & """"
 				' The viewer is started only after the plotter has finished writing pgtemp.ps.
 				ShellWait(base_Renamed)
 
@@ -154,7 +155,7 @@ Partial Friend Class frmPGPlot
 
 
 		ElseIf (IPlotOut = 5) Then 
-			base_Renamed = PlotPath & "pgplot.exe ps " & LocCfg
+			base_Renamed = """" & PlotPath & "pgplot.exe"" ps """ & LocCfg & """"
 			Call FindGS(GS, GSV)
 			If (Len(GS) = 0) Then
 
@@ -169,9 +170,9 @@ Partial Friend Class frmPGPlot
 
 				' -I adds the Ghostscript folder to the search path; -dBATCH -dNOPAUSE make it
 				' print through mswinpr2 and exit without prompts.
-				GSV = " -I" & GSV & " -sDEVICE=mswinpr2 -dBATCH -dNOPAUSE " & Path & "pgtemp.ps"
-				GS = Trim(GS) & GSV
-				base_Renamed = PlotPath & "pgplot.exe ps " & LocCfg
+				GSV = " -I""" & GSV & """ -sDEVICE=mswinpr2 -dBATCH -dNOPAUSE """ & Path & "pgtemp.ps"""
+				GS = """" & Trim(GS) & """" & GSV
+				base_Renamed = """" & PlotPath & "pgplot.exe"" ps """ & LocCfg & """"
 				ShellWait(base_Renamed)
 
 				IAns2 = Shell(GS, vbHide)

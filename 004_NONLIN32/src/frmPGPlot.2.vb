@@ -84,21 +84,22 @@ Partial Friend Class frmPGPlot
             End If
         End If
 
+        ' The program and file paths are quoted, so a folder name with a space stays one argument.
         If (IPlotOut = 2) Then
-            myret = Shell(GS & "pgplot.exe wv " & CfgFile, AppWinStyle.NormalFocus)
+            myret = Shell("""" & GS & "pgplot.exe"" wv """ & CfgFile & """", AppWinStyle.NormalFocus)
         ElseIf (IPlotOut = 1) Then
             ' Mode 1 does not wait. This method returns while pgplot.exe may still be writing the
             ' file.
-            myret = Shell(GS & "pgplot.exe ps " & CfgFile, AppWinStyle.MinimizedNoFocus)
+            myret = Shell("""" & GS & "pgplot.exe"" ps """ & CfgFile & """", AppWinStyle.MinimizedNoFocus)
         ElseIf (IPlotOut = 3) Then
-            Call ShellWait(GS & "pgplot.exe ps " & CfgFile)
+            Call ShellWait("""" & GS & "pgplot.exe"" ps """ & CfgFile & """")
         ElseIf (IPlotOut = 4) Then
             Call FindGS(GSPath, GSDir)
             If (Len(GSPath) <> 0) Then
                 ' The viewer is pointed at pgtemp.ps in the temp folder. The "ps" run of
                 ' pgplot.exe is expected to write that file there.
-                GSPath = Trim(GSPath) & " " & VBPath & "pgtemp.ps"
-                Call ShellWait(GS & "pgplot.exe ps " & CfgFile)
+                GSPath = """" & Trim(GSPath) & """ """ & VBPath & "pgtemp.ps"""
+                Call ShellWait("""" & GS & "pgplot.exe"" ps """ & CfgFile & """")
                 myret = Shell(GSPath, AppWinStyle.NormalFocus)
             Else
                 If (Program = "LIN") Then
@@ -114,10 +115,10 @@ Partial Friend Class frmPGPlot
                 ' -I adds the Ghostscript folder to the search path. mswinpr2 sends output to a
                 ' Windows printer. -dBATCH -dNOPAUSE let Ghostscript print and exit without
                 ' waiting for input.
-                GSPath = Trim(GSPath) & " -I" & GSDir & " " & "-sDEVICE=mswinpr2 " & "-dBATCH -dNOPAUSE " & VBPath & "pgtemp.ps"
+                GSPath = """" & Trim(GSPath) & """ -I""" & GSDir & """ " & "-sDEVICE=mswinpr2 " & "-dBATCH -dNOPAUSE """ & VBPath & "pgtemp.ps"""
                 ' pgplot must finish writing pgtemp.ps before Ghostscript starts, so this call
                 ' waits.
-                Call ShellWait(GS & "pgplot.exe ps " & CfgFile)
+                Call ShellWait("""" & GS & "pgplot.exe"" ps """ & CfgFile & """")
                 myret = Shell(GSPath, AppWinStyle.Hide)
             Else
                 If (Program = "LIN") Then
