@@ -166,6 +166,12 @@ Public Class PGPlotTests
 		Assert.Equal(before + 1, Directory.GetFiles(winspool.PrinterFolder, "*.prn").Length)
 		Assert.Equal(File.ReadAllText(Tmp & "pgtemp.ps"), File.ReadAllText(prn))
 		Assert.StartsWith("Nonlin has sent your graph to the printer NonlinPrinter", Texts.Single())
+		' Without the graph's file the user is told so, and nothing is printed or said to be.
+		File.Delete(Tmp & "pgtemp.ps")
+		Answer()
+		Raise(Forms.frmPrintPS, "cmdOK_Click", Forms.frmPrintPS.cmdOK, EventArgs.Empty)
+		Assert.StartsWith("The graph's PostScript file " & Tmp & "pgtemp.ps could not be read.", Texts.Single())
+		Assert.Equal(before + 1, Directory.GetFiles(winspool.PrinterFolder, "*.prn").Length)
 	End Sub
 
 	' Ghostscript and GSView stand-ins go where FindGS looks: \gstools on a fixed drive.

@@ -8,12 +8,15 @@ Friend Class frmPrintPS
 	Private buffer As String, PrinterName As String
 	Private Sub GetFile(ByRef FileErr As Boolean)
 		Dim length, FileNum As Integer, TempName, TempPath As String
+		On Error GoTo GetFileErr
 		TempPath = Space(500)
 		' Keeps only as many characters of the 500-space buffer as the returned length.
 		length = GetTempPath(Len(TempPath), TempPath)
 		TempPath = Strings.Left(TempPath, length)
 		' The graph must already be saved under this fixed name in the temporary folder.
 		TempName = Trim(TempPath) & "pgtemp.ps"
+		' A missing file raises an error here; FileOpen in Binary mode would create an empty one.
+		length = FileLen(TempName)
 		FileNum = FreeFile()
 		FileOpen(FileNum, TempName, OpenMode.Binary, OpenAccess.Read)
 		length = LOF(FileNum)
@@ -21,6 +24,11 @@ Friend Class frmPrintPS
 		buffer = Space(length)
 		FileGet(FileNum, buffer)
 		FileClose(FileNum)
+		Exit Sub
+GetFileErr:
+		' The caller prints nothing when FileErr is set.
+		FileErr = True
+		MsgBox("The graph's PostScript file " & TempName & " could not be read." & vbCrLf & Err.Description)
 	End Sub
 	Private Sub PrintFile()
 		Dim ans As String, hPrinter, h, r As Integer, DocInfo As DOC_INFO_1, ErrMsg As String
