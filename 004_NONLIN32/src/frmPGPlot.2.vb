@@ -431,6 +431,7 @@ Partial Friend Class frmPGPlot
                     pgSecXEbarAuto = True
                     optSecXEbars(2).Checked = True
                 Else
+                    pgSecXEbarAuto = False
                     optSecXEbars(0).Checked = True
                 End If
             End If

@@ -30,7 +30,7 @@ GetFileErr:
 		FileErr = True
 		MsgBox("The graph's PostScript file " & TempName & " could not be read." & vbCrLf & Err.Description)
 	End Sub
-	Private Sub PrintFile()
+	Private Sub PrintFile(ByRef PrintErr As Boolean)
 		Dim ans As String, hPrinter, h, r As Integer, DocInfo As DOC_INFO_1, ErrMsg As String
 		' A zero return means no handle was obtained, so this path exits without calling
 		' ClosePrinter.
@@ -46,6 +46,7 @@ GetFileErr:
 						cboPr.Text
 				ErrMsg = ErrMsg & "Please inform the Physics Dept. if this problem persists."
 				MsgBox(ErrMsg)
+				PrintErr = True
 				Exit Sub
 		End Select
 		DocInfo.pDocName = "MyDoc"
@@ -100,6 +101,7 @@ ErrorInPrinting:
 		ErrMsg = ErrMsg & "Be sure the printer is turned on and operating properly."
 
 		MsgBox(ErrMsg)
+		PrintErr = True
 
 		' Closes the handle after a failed step so it is not left open.
 		ans = ClosePrinter(hPrinter)
@@ -134,7 +136,10 @@ ErrorHandler:
 		If FileErr Then
 			Exit Sub
 		End If
-		PrintFile()
+		PrintFile(FileErr)
+		If FileErr Then
+			Exit Sub
+		End If
 
 		If Program = "LIN" Then
 			ErrMsg = "Linfit "
