@@ -131,6 +131,13 @@ Public Class PGPlotTests
 		Assert.Equal(Tmp & "pgtest.dat", c("data"))
 		Assert.Equal({"Decay", "t (s)", "rate", "12", "3", "0", "17", "2", "3"}, {c("title"), c("xlabel"), c("ylabel"), c("xmax"), c("linlog"), c("yebar"), c("point"), c("line"), c("font")})
 		Assert.Equal(" .5 " & Str(Yv(5, -0.3F, 1)) & "  0  0", File.ReadAllLines(Tmp & "pgtest.dat")(0))
+		' In a folder whose name holds a dot, the data file goes beside the configuration.
+		Dim d As String = Tmp & "pg.run" & Path.DirectorySeparatorChar
+		Directory.CreateDirectory(d)
+		Answer(FileAs(d & "lab.cfg"))
+		pg.mnuFileSaveConfig.PerformClick()
+		Assert.Equal(d & "lab.dat", File.ReadAllLines(d & "lab.cfg").Single(Function(l) l.StartsWith("data=")).Substring(5))
+		Assert.Equal(" .5 " & Str(Yv(5, -0.3F, 1)) & "  0  0", File.ReadAllLines(d & "lab.dat")(0))
 	End Sub
 
 	<Fact> Public Sub PostScriptFileHoldsTitlePointsAndCurve()
@@ -159,6 +166,12 @@ Public Class PGPlotTests
 		Assert.Equal(before + 1, Directory.GetFiles(winspool.PrinterFolder, "*.prn").Length)
 		Assert.Equal(File.ReadAllText(Tmp & "pgtemp.ps"), File.ReadAllText(prn))
 		Assert.StartsWith("Nonlin has sent your graph to the printer NonlinPrinter", Texts.Single())
+		' Without the graph's file the user is told so, and nothing is printed or said to be.
+		File.Delete(Tmp & "pgtemp.ps")
+		Answer()
+		Raise(Forms.frmPrintPS, "cmdOK_Click", Forms.frmPrintPS.cmdOK, EventArgs.Empty)
+		Assert.StartsWith("The graph's PostScript file " & Tmp & "pgtemp.ps could not be read.", Texts.Single())
+		Assert.Equal(before + 1, Directory.GetFiles(winspool.PrinterFolder, "*.prn").Length)
 	End Sub
 
 	' Ghostscript and GSView stand-ins go where FindGS looks: \gstools on a fixed drive.
@@ -169,18 +182,31 @@ Public Class PGPlotTests
 		File.Copy(gs, "/gstools/gsview/gsview32.exe", True)
 	End Sub
 
+	' With one Ghostscript version folder, then with a second beside it (\gstools\gs9.00, \gstools\gs9.50).
 	<Fact> Public Sub PrintViaGhostScriptPrintsThePage()
 		InstallGS()
 		Dim pg As frmPGPlot = OpenPGPlot()
-		Dim t As Date = Date.Now
-		pg.cmdGS.PerformClick()
-		Dim f As String = Nothing
-		For i As Integer = 1 To 100
-			Pump()
-			f = Directory.GetFiles(winspool.PrinterFolder, "gswin32c-*.ps").FirstOrDefault(Function(x) File.GetLastWriteTime(x) >= t)
-			If f IsNot Nothing Then Exit For
-		Next
-		Assert.Equal(File.ReadAllText(Tmp & "pgtemp.ps"), WaitFile(f))
+		Try
+			For Each second As Boolean In {False, True}
+				If second Then
+					Directory.CreateDirectory("/gstools/gs9.50/bin")
+					File.Copy("/gstools/gs9.00/bin/gswin32c.exe", "/gstools/gs9.50/bin/gswin32c.exe", True)
+				End If
+				Dim t As Date = Date.Now
+				Answer()
+				pg.cmdGS.PerformClick()
+				Dim f As String = Nothing
+				For i As Integer = 1 To 100
+					Pump()
+					f = Directory.GetFiles(winspool.PrinterFolder, "gswin32c-*.ps").FirstOrDefault(Function(x) File.GetLastWriteTime(x) >= t)
+					If f IsNot Nothing Then Exit For
+				Next
+				Assert.Empty(Texts)
+				Assert.Equal(File.ReadAllText(Tmp & "pgtemp.ps"), WaitFile(f))
+			Next
+		Finally
+			If Directory.Exists("/gstools/gs9.50") Then Directory.Delete("/gstools/gs9.50", True)
+		End Try
 	End Sub
 
 	<Fact> Public Sub PrintViaGSViewOpensTheViewer()

@@ -84,21 +84,22 @@ Partial Friend Class frmPGPlot
             End If
         End If
 
+        ' The program and file paths are quoted, so a folder name with a space stays one argument.
         If (IPlotOut = 2) Then
-            myret = Shell(GS & "pgplot.exe wv " & CfgFile, AppWinStyle.NormalFocus)
+            myret = Shell("""" & GS & "pgplot.exe"" wv """ & CfgFile & """", AppWinStyle.NormalFocus)
         ElseIf (IPlotOut = 1) Then
             ' Mode 1 does not wait. This method returns while pgplot.exe may still be writing the
             ' file.
-            myret = Shell(GS & "pgplot.exe ps " & CfgFile, AppWinStyle.MinimizedNoFocus)
+            myret = Shell("""" & GS & "pgplot.exe"" ps """ & CfgFile & """", AppWinStyle.MinimizedNoFocus)
         ElseIf (IPlotOut = 3) Then
-            Call ShellWait(GS & "pgplot.exe ps " & CfgFile)
+            Call ShellWait("""" & GS & "pgplot.exe"" ps """ & CfgFile & """")
         ElseIf (IPlotOut = 4) Then
             Call FindGS(GSPath, GSDir)
             If (Len(GSPath) <> 0) Then
                 ' The viewer is pointed at pgtemp.ps in the temp folder. The "ps" run of
                 ' pgplot.exe is expected to write that file there.
-                GSPath = Trim(GSPath) & " " & VBPath & "pgtemp.ps"
-                Call ShellWait(GS & "pgplot.exe ps " & CfgFile)
+                GSPath = """" & Trim(GSPath) & """ """ & VBPath & "pgtemp.ps"""
+                Call ShellWait("""" & GS & "pgplot.exe"" ps """ & CfgFile & """")
                 myret = Shell(GSPath, AppWinStyle.NormalFocus)
             Else
                 If (Program = "LIN") Then
@@ -114,10 +115,10 @@ Partial Friend Class frmPGPlot
                 ' -I adds the Ghostscript folder to the search path. mswinpr2 sends output to a
                 ' Windows printer. -dBATCH -dNOPAUSE let Ghostscript print and exit without
                 ' waiting for input.
-                GSPath = Trim(GSPath) & " -I" & GSDir & " " & "-sDEVICE=mswinpr2 " & "-dBATCH -dNOPAUSE " & VBPath & "pgtemp.ps"
+                GSPath = """" & Trim(GSPath) & """ -I""" & GSDir & """ " & "-sDEVICE=mswinpr2 " & "-dBATCH -dNOPAUSE """ & VBPath & "pgtemp.ps"""
                 ' pgplot must finish writing pgtemp.ps before Ghostscript starts, so this call
                 ' waits.
-                Call ShellWait(GS & "pgplot.exe ps " & CfgFile)
+                Call ShellWait("""" & GS & "pgplot.exe"" ps """ & CfgFile & """")
                 myret = Shell(GSPath, AppWinStyle.Hide)
             Else
                 If (Program = "LIN") Then
@@ -175,6 +176,7 @@ Partial Friend Class frmPGPlot
         Dim drivename As String
         Dim item As String
 
+        Dim gsmain As String
         Dim drives As Scripting.Folders
         Dim mainfolder As Scripting.Folder
         Dim subfolder As Scripting.Folder
@@ -259,13 +261,14 @@ Partial Friend Class frmPGPlot
                         If (itest < 0) Then
                             mainfolder = fso.GetFolder(gspath)
                             drives = mainfolder.SubFolders
+                            gsmain = gspath
                             ' Every gs*.* subfolder overwrites gsdir and gspath. The one kept is
                             ' the last match in FileSystemObject's enumeration order, not
                             ' necessarily the highest version.
                             For Each subfolder In drives
                                 item = item & subfolder.Name & vbCrLf
                                 If ((VB.Left(subfolder.Name, 2) = "gs") And (InStr(subfolder.Name, ".") > 0)) Then
-                                    gsdir = gspath & "\" & subfolder.Name
+                                    gsdir = gsmain & "\" & subfolder.Name
                                     gspath = gsdir & "\gswin32c.exe"
                                     Call myexist(gspath, itest)
 
@@ -428,6 +431,7 @@ Partial Friend Class frmPGPlot
                     pgSecXEbarAuto = True
                     optSecXEbars(2).Checked = True
                 Else
+                    pgSecXEbarAuto = False
                     optSecXEbars(0).Checked = True
                 End If
             End If

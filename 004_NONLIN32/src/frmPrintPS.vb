@@ -8,12 +8,15 @@ Friend Class frmPrintPS
 	Private buffer As String, PrinterName As String
 	Private Sub GetFile(ByRef FileErr As Boolean)
 		Dim length, FileNum As Integer, TempName, TempPath As String
+		On Error GoTo GetFileErr
 		TempPath = Space(500)
 		' Keeps only as many characters of the 500-space buffer as the returned length.
 		length = GetTempPath(Len(TempPath), TempPath)
 		TempPath = Strings.Left(TempPath, length)
 		' The graph must already be saved under this fixed name in the temporary folder.
 		TempName = Trim(TempPath) & "pgtemp.ps"
+		' A missing file raises an error here; FileOpen in Binary mode would create an empty one.
+		length = FileLen(TempName)
 		FileNum = FreeFile()
 		FileOpen(FileNum, TempName, OpenMode.Binary, OpenAccess.Read)
 		length = LOF(FileNum)
@@ -21,8 +24,13 @@ Friend Class frmPrintPS
 		buffer = Space(length)
 		FileGet(FileNum, buffer)
 		FileClose(FileNum)
+		Exit Sub
+GetFileErr:
+		' The caller prints nothing when FileErr is set.
+		FileErr = True
+		MsgBox("The graph's PostScript file " & TempName & " could not be read." & vbCrLf & Err.Description)
 	End Sub
-	Private Sub PrintFile()
+	Private Sub PrintFile(ByRef PrintErr As Boolean)
 		Dim ans As String, hPrinter, h, r As Integer, DocInfo As DOC_INFO_1, ErrMsg As String
 		' A zero return means no handle was obtained, so this path exits without calling
 		' ClosePrinter.
@@ -38,6 +46,7 @@ Friend Class frmPrintPS
 						cboPr.Text
 				ErrMsg = ErrMsg & "Please inform the Physics Dept. if this problem persists."
 				MsgBox(ErrMsg)
+				PrintErr = True
 				Exit Sub
 		End Select
 		DocInfo.pDocName = "MyDoc"
@@ -92,6 +101,7 @@ ErrorInPrinting:
 		ErrMsg = ErrMsg & "Be sure the printer is turned on and operating properly."
 
 		MsgBox(ErrMsg)
+		PrintErr = True
 
 		' Closes the handle after a failed step so it is not left open.
 		ans = ClosePrinter(hPrinter)
@@ -126,7 +136,10 @@ ErrorHandler:
 		If FileErr Then
 			Exit Sub
 		End If
-		PrintFile()
+		PrintFile(FileErr)
+		If FileErr Then
+			Exit Sub
+		End If
 
 		If Program = "LIN" Then
 			ErrMsg = "Linfit "
