@@ -172,6 +172,35 @@ Public Class ReportTests
 		Assert.Equal(Page(2), File.ReadAllText(j.Last()))
 	End Sub
 
+	' Page 2 is refused as the start of a range ending at page 1, and 15 copies as more than the
+	' scroll bar's 10; Printer Setup then brings the dialog back with what was kept. No box on leaving
+	' the copies box.
+	<Fact> Public Sub PrintDialogKeepsPagesInOrderAndCopiesInRange()
+		Setup(30)
+		Fit().mnuGo.PerformClick()
+		Dim before As Integer = Jobs().Length
+		Dim shown As String = ""
+		Answer(New Action(Of Form)(Sub(d As Form)
+					Dim p As frmPrintSet = CType(d, frmPrintSet)
+					Activated(p)
+					p.txtTo.Text = "1" : Leave(p.txtTo)
+					p.txtFrom.Text = "2" : Leave(p.txtFrom)
+					p.txtNumCopies.Text = "15" : Leave(p.txtNumCopies)
+					p.cmdPrintSetUp.PerformClick()
+					WhenShown(Of frmPrintSet)(Sub(f)
+						shown = f.txtNumCopies.Text
+						f.cmdOK.PerformClick()
+					End Sub)
+				End Sub))
+		Fit().mnuPrFit.PerformClick()
+		Assert.DoesNotContain("here in txtNumCopies Leave event", Texts)
+		Assert.Equal("1", shown)
+		Dim j() As String = Jobs().OrderBy(Function(f) f).ToArray()
+		Assert.Equal(before + 1, j.Length)
+		Assert.Contains("Yexp - Ycalc", File.ReadAllText(j.Last()))
+		Assert.DoesNotContain("ANALYSIS OF DATA", File.ReadAllText(j.Last()))
+	End Sub
+
 	<Fact> Public Sub IterationLimitIsReported()
 		' Y = A exp(BX) + C on straight-line data: the best fit runs A and C off to infinity and B to zero.
 		Setup(10, JF:=6, NTot:=3)

@@ -94,7 +94,10 @@ Friend Class frmPrintSet
         ' Load writes txtFrom and txtTo, which raises TextChanged. Without the FormLoading guard,
         ' opening the form would clear PrintRangeAll. Activated clears FormLoading after the form
         ' is shown.
-        If Not FormLoading Then PrintRangeAll = False
+        If Not FormLoading Then
+            PrintRangeAll = False
+            optPrintRange1.Checked = True
+        End If
     End Sub
 
     Private Sub txtFrom_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtFrom.Click
@@ -108,10 +111,10 @@ Friend Class frmPrintSet
         Dim iStatus As Short
         S.Value = Trim(txtFrom.Text)
         Call trapint(S.Value, I, iStatus)
-        ' A page is kept only when trapint gives status 0 and the page lies in 1..IMax. Otherwise
-        ' the text goes back to the last accepted page and focus returns, so the user cannot leave
-        ' the box with a bad value.
-        If iStatus = 0 And I > 0 And I <= IMax Then
+        ' A page is kept only when trapint gives status 0 and the page lies in 1..IMax and is no
+        ' higher than IEnd. Otherwise the text goes back to the last accepted page and focus
+        ' returns, so the user cannot leave the box with a bad value.
+        If iStatus = 0 And I > 0 And I <= IMax And I <= IEnd Then
             IBegin = I
             txtFrom.Text = Trim(Str(IBegin))
         Else
@@ -135,12 +138,11 @@ Friend Class frmPrintSet
         Dim S As New VB6.FixedLengthString(20)
         Dim iStatus As Short
 
-        MsgBox("here in txtNumCopies Leave event")
-
         S.Value = Trim(txtNumCopies.Text)
         iStatus = 0
         Call trapint(S.Value, N, iStatus)
-        If iStatus = 0 And N > 0 And N <= 20 Then
+        ' The count is kept within the scroll bar's range of 1..10.
+        If iStatus = 0 And N > 0 And N <= 10 Then
             NumCopies = N
             txtNumCopies.Text = Trim(Str(NumCopies))
         Else
