@@ -144,6 +144,18 @@ Public Class ReportTests
 		Assert.Single(Texts)
 	End Sub
 
+	' The folder's dot is not the extension's: the PDF goes into the folder, named after the file.
+	<Fact> Public Sub SaveReportIntoFolderWithDot()
+		Dim dir As String = Path.Combine(Path.GetTempPath(), "nonlin.report-test")
+		If Directory.Exists(dir) Then Directory.Delete(dir, True)
+		Directory.CreateDirectory(dir)
+		Setup(10)
+		Fit().mnuGo.PerformClick()
+		Answer(FileAs(Path.Combine(dir, "fit.txt")))
+		Fit().mnuSaveRpt.PerformClick()
+		Assert.Equal({"fit.pdf"}, Directory.GetFiles(dir).Select(Function(f) Path.GetFileName(f)).ToArray())
+	End Sub
+
 	<Fact> Public Sub PrintChosenPagesAndCopiesThenSummaryPage()
 		Setup(30)
 		Fit().mnuGo.PerformClick()
