@@ -38,14 +38,17 @@ Friend Class frmParser
 			MsgBox(LastErr, MsgBoxStyle.Information, "TextFile Object Demo")
 		Else
 
-            For i = 1 To LSLIN.objTextFile.Lines
+            ' FuncStr holds at most 11 lines, as in SetEq, so any further lines are dropped. Lines
+            ' left from a longer equation are cleared.
+            ReDim FuncStr(11)
+            For i = 1 To System.Math.Min(LSLIN.objTextFile.Lines, 11)
                 n = i
                 FuncStr(n) = LSLIN.objTextFile(i)
             Next i
             '--- Load text box with file's contents.
             txtEquation.Text = ""
 
-            n = LSLIN.objTextFile.Lines
+            n = System.Math.Min(LSLIN.objTextFile.Lines, 11)
 
             For K = 1 To n
                 txtEquation.Text = txtEquation.Text + FuncStr(K) + vbCrLf
@@ -55,12 +58,13 @@ Friend Class frmParser
 	
 	''' <summary>
 	''' Splits the text into FuncStr(1), FuncStr(2) and so on, accepting CR, CRLF or LF as line
-	''' breaks. mLines returns the number of lines stored.
+	''' breaks. mLines returns the number of lines stored; the lines after them are cleared.
 	''' </summary>
 	Private Sub SetEq(ByRef bufstr As String, ByRef mLines As Short)
 		Dim i As Short
 
 		mLines = 0
+		ReDim FuncStr(11)
         Do While True
             i = InStr(bufstr, vbCr)
             If i <> 0 Then
@@ -307,6 +311,7 @@ mExit:
                 STOREDAT.store_AAUser(AAUser, 1)
 				
 				txtNterms.Text = Str(NTOT)
+				nterms = NTOT
 				For i = 1 To NTOT
 					' Zero and magnitudes between 0.01 and 100 use two decimals, so 12.3 shows as
 					' 12.30. Others use scientific form, so 250 shows as 2.50E+02.
