@@ -197,7 +197,7 @@ ErrorHandler:
 
             mnuAdvanced.Checked = False
 
-            cmdPGPlot.Visible = True
+            cmdPGPlot.Visible = False
 
 
         End If
@@ -439,7 +439,8 @@ ErrorHandler:
 
         eventArgs.Cancel = Cancel
 
-        Call MyUnload()
+        ' The other forms stay open when the quit is cancelled.
+        If Not Cancel Then Call MyUnload()
 
         ' CancelQuit is read after MyUnload has closed the other forms. It is reset so the next
         ' close attempt starts clear.
