@@ -144,6 +144,18 @@ Public Class ReportTests
 		Assert.Single(Texts)
 	End Sub
 
+	' The folder's dot is not the extension's: the PDF goes into the folder, named after the file.
+	<Fact> Public Sub SaveReportIntoFolderWithDot()
+		Dim dir As String = Path.Combine(Path.GetTempPath(), "nonlin.report-test")
+		If Directory.Exists(dir) Then Directory.Delete(dir, True)
+		Directory.CreateDirectory(dir)
+		Setup(10)
+		Fit().mnuGo.PerformClick()
+		Answer(FileAs(Path.Combine(dir, "fit.txt")))
+		Fit().mnuSaveRpt.PerformClick()
+		Assert.Equal({"fit.pdf"}, Directory.GetFiles(dir).Select(Function(f) Path.GetFileName(f)).ToArray())
+	End Sub
+
 	<Fact> Public Sub PrintChosenPagesAndCopiesThenSummaryPage()
 		Setup(30)
 		Fit().mnuGo.PerformClick()
@@ -170,6 +182,35 @@ Public Class ReportTests
 		j = Jobs().OrderBy(Function(f) f).ToArray()
 		Assert.Equal(before + 3, j.Length)
 		Assert.Equal(Page(2), File.ReadAllText(j.Last()))
+	End Sub
+
+	' Page 2 is refused as the start of a range ending at page 1, and 15 copies as more than the
+	' scroll bar's 10; Printer Setup then brings the dialog back with what was kept. No box on leaving
+	' the copies box.
+	<Fact> Public Sub PrintDialogKeepsPagesInOrderAndCopiesInRange()
+		Setup(30)
+		Fit().mnuGo.PerformClick()
+		Dim before As Integer = Jobs().Length
+		Dim shown As String = ""
+		Answer(New Action(Of Form)(Sub(d As Form)
+					Dim p As frmPrintSet = CType(d, frmPrintSet)
+					Activated(p)
+					p.txtTo.Text = "1" : Leave(p.txtTo)
+					p.txtFrom.Text = "2" : Leave(p.txtFrom)
+					p.txtNumCopies.Text = "15" : Leave(p.txtNumCopies)
+					p.cmdPrintSetUp.PerformClick()
+					WhenShown(Of frmPrintSet)(Sub(f)
+						shown = f.txtNumCopies.Text
+						f.cmdOK.PerformClick()
+					End Sub)
+				End Sub))
+		Fit().mnuPrFit.PerformClick()
+		Assert.DoesNotContain("here in txtNumCopies Leave event", Texts)
+		Assert.Equal("1", shown)
+		Dim j() As String = Jobs().OrderBy(Function(f) f).ToArray()
+		Assert.Equal(before + 1, j.Length)
+		Assert.Contains("Yexp - Ycalc", File.ReadAllText(j.Last()))
+		Assert.DoesNotContain("ANALYSIS OF DATA", File.ReadAllText(j.Last()))
 	End Sub
 
 	<Fact> Public Sub IterationLimitIsReported()
