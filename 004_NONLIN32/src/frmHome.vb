@@ -442,8 +442,8 @@ ErrorHandler:
         ' The other forms stay open when the quit is cancelled.
         If Not Cancel Then Call MyUnload()
 
-        ' CancelQuit is read after MyUnload has closed the other forms. It is reset so the next
-        ' close attempt starts clear.
+        ' CancelQuit is read after MyUnload has closed the other forms (a screen that keeps the
+        ' quit sets it there). It is reset so the next close attempt starts clear.
         If (CancelQuit) Then eventArgs.Cancel = True
         CancelQuit = False
 
