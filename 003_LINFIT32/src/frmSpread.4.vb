@@ -122,12 +122,14 @@ Partial Friend Class frmSpread
         Next k
         If ncols > 1 Then
             For k = 2 To ncols
-                If nn(k) = nn(1) Then
+                For j = 1 To k - 1
+                If nn(k) = nn(j) Then
                     C = "Cannot have more than one selection in the "
                     C = C & "same column.  Please check your selection."
                     MsgBox(C)
                     Exit Sub
                 End If
+                Next j
             Next k
         End If
 

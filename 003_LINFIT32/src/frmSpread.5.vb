@@ -125,13 +125,15 @@ Partial Friend Class frmSpread
 
 		If NumCols > 1 Then
 			For As_Short = 2 To NumCols
-				If ColNum(As_Short) = ColNum(1) Then
+				For Row = 1 To As_Short - 1
+				If ColNum(As_Short) = ColNum(Row) Then
 					Msg = "Cannot have more than one selection in the "
 					Msg = Msg & "same column.  Please check your selection."
 					MsgBox(Msg)
 
 					GoTo EDeselect
 				End If
+				Next Row
 			Next As_Short
 		End If
 
