@@ -40,6 +40,19 @@ Public Class SpreadTests
 		Pump()
 	End Sub
 
+	' Whether the grid is still redrawn when a job releases its lock: Clear empties the active
+	' cell, and the formula bar, which follows the grid's redraws, shows it empty.
+	Private Shared Function Redraws(ByVal s As frmSpread) As Boolean
+		s.grdSpread.Focus()
+		Cells(s)("A1").Activate()
+		Cells(s)("A1").Value = "shown"
+		s.grdSpread.Refresh()
+		Pump()
+		s.mnuEditClear.PerformClick()
+		Pump()
+		Return s.FormulaBar1.Controls.OfType(Of TextBox)().Single().Text = ""
+	End Function
+
 	' Keys typed into the grid, routed as Windows Forms does: the focused control's pre-processing
 	' (dialog keys, mnemonics) first, then its window procedure (a character; vbCr is Enter).
 	Friend Shared Sub Typed(ByVal s As frmSpread, ByVal keys As String)
@@ -58,7 +71,8 @@ Public Class SpreadTests
 		Assert.DoesNotContain(s.MainMenu1.Items.OfType(Of ToolStripMenuItem)(), Function(m) m.DropDown.Visible)
 	End Sub
 
-	' A file that is not a workbook: the bad-file message, then an empty workbook Format works on.
+	' A file that is not a workbook: the bad-file message, then an empty workbook the grid redraws
+	' and Format works on.
 	<Fact> Public Sub OpenBadFileLeavesAnEmptyWorkbook()
 		Dim s As frmSpread = Sheet()
 		Directory.CreateDirectory(Dir)
@@ -66,6 +80,7 @@ Public Class SpreadTests
 		OpenBook(s, Path.Combine(Dir, "bad.xlsx"))
 		Assert.Contains("incompatible file format", Texts(1))
 		Assert.Equal(5, s.grdSpread.ActiveWorkbook.Worksheets.Count)
+		Assert.True(Redraws(s))
 		s.mnuFormatNumber.PerformClick()
 		Application.OpenForms.OfType(Of SpreadsheetGear.Windows.Forms.RangeExplorer)().Single().Close()
 	End Sub
@@ -87,6 +102,21 @@ Public Class SpreadTests
 		Using fs As New FileStream(Path.Combine(Dir, "out.xlsx"), FileMode.Open)
 			Assert.Equal(42.0, New NPOI.XSSF.UserModel.XSSFWorkbook(fs).GetSheetAt(0).GetRow(0).GetCell(3).NumericCellValue)
 		End Using
+	End Sub
+
+	' Save writes back in place; when it cannot (the file's folder is gone) the user is told and
+	' the grid goes on redrawing.
+	<Fact> Public Sub FailedSaveIsReportedAndTheGridRedraws()
+		Dim s As frmSpread = Sheet()
+		Directory.CreateDirectory(Path.Combine(Dir, "gone"))
+		File.Copy(MadeBook("fs.xlsx"), Path.Combine(Dir, "gone", "fs.xlsx"), True)
+		OpenBook(s, Path.Combine(Dir, "gone", "fs.xlsx"))
+		Directory.Delete(Path.Combine(Dir, "gone"), True)
+		Cells(s)("D1").Value = 42.0
+		Answer(MsgBoxResult.Ok)
+		s.mnuFileSave.PerformClick()
+		Assert.Contains("Error Number", Texts(0))
+		Assert.True(Redraws(s))
 	End Sub
 
 	' New asks before erasing a changed book; Cancel keeps it.
@@ -167,6 +197,16 @@ Public Class SpreadTests
 		s.mnuSheetDelete.PerformClick()
 		Assert.Equal(n, book.Worksheets.Count)
 		Assert.DoesNotContain(book.Worksheets, Function(w) w.Name = "Results")
+	End Sub
+
+	' The last sheet cannot go: the user is told, the sheet stays and the grid goes on redrawing.
+	<Fact> Public Sub DeletingTheOnlySheetIsReported()
+		Dim s As frmSpread = Sheet()
+		Answer(MsgBoxResult.Ok, MsgBoxResult.Ok)
+		s.mnuSheetDelete.PerformClick()
+		Assert.Contains("at least one", Texts(1))
+		Assert.Equal(1, s.grdSpread.ActiveWorkbook.Worksheets.Count)
+		Assert.True(Redraws(s))
 	End Sub
 
 	' Alignment pictures, column width, row height (a wrong entry asked again), autofit, and the

@@ -194,6 +194,7 @@ Partial Friend Class frmSpread
         Exit Sub
 
 ErrHandler:
+        grdSpread.ReleaseLock()
         MsgBox("Error Number " & Str(Err.Number) & vbCrLf & Err.Description)
 
         imgCopy.BorderStyle = System.Windows.Forms.BorderStyle.None
@@ -238,6 +239,7 @@ ErrHandler:
         Exit Sub
 
 ErrHandler:
+        grdSpread.ReleaseLock()
         MsgBox("Error Number " & Str(Err.Number) & vbCrLf & Err.Description)
 
         imgCut.BorderStyle = System.Windows.Forms.BorderStyle.None
@@ -373,6 +375,7 @@ ErrHandler:
         Exit Sub
 
 ErrHandler:
+        grdSpread.ReleaseLock()
         MsgBox("Error Number " & Str(Err.Number) & vbCrLf & Err.Description)
 
         imgPaste.BorderStyle = System.Windows.Forms.BorderStyle.None

@@ -283,6 +283,7 @@ ErrHandler:
 
 		Exit Sub
 ErrHandler:
+		grdSpread.ReleaseLock()
 
 		MsgBox("Error Number " & Str(Err.Number) & vbCrLf & Err.Description)
 	End Sub
@@ -297,6 +298,7 @@ ErrHandler:
 
 		Exit Sub
 ErrHandler:
+		grdSpread.ReleaseLock()
 		MsgBox("Error Number " & Str(Err.Number) & vbCrLf & Err.Description)
 	End Sub
 
@@ -500,6 +502,7 @@ ErrHandler:
 
 		Exit Sub
 ErrHandler:
+		grdSpread.ReleaseLock()
 		MsgBox("Error Number " & Str(Err.Number) & vbCrLf & Err.Description)
 	End Sub
 
@@ -514,6 +517,7 @@ ErrHandler:
 
 		Exit Sub
 ErrHandler:
+		grdSpread.ReleaseLock()
 		MsgBox("Error Number " & Str(Err.Number) & vbCrLf & Err.Description)
 	End Sub
 
@@ -732,12 +736,17 @@ ErrHandler:
 			Exit Sub
 		Else
 			grdSpread.GetLock()
+			On Error GoTo ErrHandler
 
 			Dim workbook As SpreadsheetGear.IWorkbook = grdSpread.ActiveWorkbook
 			workbook.ActiveWorksheet.Delete()
 
 			grdSpread.ReleaseLock()
 		End If
+		Exit Sub
+ErrHandler:
+		grdSpread.ReleaseLock()
+		MsgBox("Error Number " & Str(Err.Number) & vbCrLf & Err.Description)
 	End Sub
 
 	Public Sub mnuSheetInsert_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuSheetInsert.Click
@@ -755,12 +764,13 @@ ErrHandler:
 		Dim SheetName, NewSheetName As String
 
 		grdSpread.GetLock()
+		On Error GoTo ErrHandler
 		Dim myIWorkbook As SpreadsheetGear.IWorkbook = grdSpread.ActiveWorkbook
 		SheetName = myIWorkbook.ActiveWorksheet.Name
 		NewSheetName = InputBox("Please enter new Sheet name:", "Rename Worksheet", SheetName)
 
-		' An empty answer, including Cancel, keeps the old name. Both paths reach PleaseReturn, so
-		' the lock is always released.
+		' An empty answer, including Cancel, keeps the old name. Both paths reach PleaseReturn, and
+		' a name the workbook refuses reaches ErrHandler, so the lock is always released.
 		If NewSheetName = "" Then
 			GoTo PleaseReturn
 		Else
@@ -769,6 +779,10 @@ ErrHandler:
 PleaseReturn:
 		grdSpread.ReleaseLock()
 
+		Exit Sub
+ErrHandler:
+		grdSpread.ReleaseLock()
+		MsgBox("Error Number " & Str(Err.Number) & vbCrLf & Err.Description)
 	End Sub
 
 	Public Sub mnuSpreadHelp_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuSpreadHelp.Click

@@ -156,6 +156,7 @@ Partial Friend Class frmSpread
         Dim I As Short
         Dim FileTypeTemp As Short
         Dim dr As DialogResult
+        Dim OldFileName As String
 
         If grdSpread.ActiveWorkbook.IsModified Then
             Msg = "The Contents of the entire workbook (all sheets) will be erased."
@@ -166,21 +167,23 @@ Partial Friend Class frmSpread
             Response = MsgBox(Msg, DefaultButton, "New File")
             If Response = vbCancel Then Exit Sub
         End If
+        OldFileName = FileName
         FileName = Space(256)
         On Error GoTo cdlgSprdOpenErr
         CMDlgSprdOpen.Filter = "Excel Files (*.xlsx; *.xls)|*.xlsx; *.xls|All Files (*.*)|*.*"
         CMDlgSprdOpen.FilterIndex = 1
         dr = CMDlgSprdOpen.ShowDialog()
         If dr = System.Windows.Forms.DialogResult.Cancel Then
+            FileName = OldFileName
             Exit Sub
         End If
         Dim TempFileName As String
         TempFileName = CMDlgSprdOpen.FileName
         grdSpread.GetLock()
-        ' The current workbook is closed before the new file is read. If reading fails, control
-        ' jumps to the error handler with no workbook left open.
-        grdSpread.ActiveWorkbook.Close()
+        ' The current workbook is closed only after the new file is read. If reading fails,
+        ' control jumps to the error handler with the current workbook still open.
         Dim theWorkbook As IWorkbook = SpreadsheetGear.Factory.GetWorkbook(TempFileName, System.Globalization.CultureInfo.CurrentCulture)
+        grdSpread.ActiveWorkbook.Close()
         ' The first sheet and cell A1 are made active so the view starts at the top left of the
         ' loaded file.
         grdSpread.ActiveWorkbook = theWorkbook
@@ -210,11 +213,14 @@ cdlgSprdOpenErr:
             emsg = emsg & "either text or Excel format (version 7 or earlier)." & vbCrLf & vbCrLf
             emsg = emsg & "There may also be a sharing violation; please be sure the file is not being" & vbCrLf
             emsg = emsg & "used in another program."
+            grdSpread.ReleaseLock()
             MsgBox(emsg)
             WorkbookChanged = False
             MyNew()
             Exit Sub
         Else  'unknown error
+            grdSpread.ReleaseLock()
+            FileName = OldFileName
             MsgBox("Error Number " & Str(Err.Number) & " " & Err.Description)
         End If
     End Sub
@@ -280,6 +286,7 @@ cdlgSprdOpenErr:
 cdlgSprdSaveErr:
         If Err.Number = 32755 Then  'cancel was pressed
         Else
+            grdSpread.ReleaseLock()
             MsgBox("Error Number " & Str(Err.Number) & Err.Description)
         End If
     End Sub
