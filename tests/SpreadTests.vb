@@ -119,6 +119,21 @@ Public Class SpreadTests
 		Assert.True(Redraws(s))
 	End Sub
 
+	' Save as text: the name picked in the save dialog is taken; Cancel keeps the name.
+	<Fact> Public Sub SaveAsTextTakesThePickedNameOrCancel()
+		Dim s As frmSpread = Sheet()
+		Directory.CreateDirectory(Dir)
+		Answer(DialogResult.Cancel)
+		Raise(s, "mnuFileSaveAsText_Click")
+		Assert.DoesNotContain("Error", Texts(0))
+		Activated(s)
+		Assert.Contains("[Untitled]", s.Text)
+		Answer(FileAs(Path.Combine(Dir, "table.txt")))
+		Raise(s, "mnuFileSaveAsText_Click")
+		Activated(s)
+		Assert.Contains("table.txt", s.Text)
+	End Sub
+
 	' New asks before erasing a changed book; Cancel keeps it.
 	<Fact> Public Sub NewAsksBeforeErasingChanges()
 		Dim s As frmSpread = Sheet()

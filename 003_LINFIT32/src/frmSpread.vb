@@ -334,15 +334,15 @@ cdlgSprdSaveErr:
         CMDlgSprdSave.DefaultExt = "txt"
         CMDlgSprdOpen.FileName = TextFileName
         CMDlgSprdSave.FileName = TextFileName
-        CMDlgSprdOpen.Filter = "Text format (*.txt)|*.txt|All Files (*.*)|*.*|"
-        CMDlgSprdSave.Filter = "Text format (*.txt)|*.txt|All Files (*.*)|*.*|"
+        CMDlgSprdOpen.Filter = "Text format (*.txt)|*.txt|All Files (*.*)|*.*"
+        CMDlgSprdSave.Filter = "Text format (*.txt)|*.txt|All Files (*.*)|*.*"
         CMDlgSprdOpen.FilterIndex = 1
         CMDlgSprdSave.FilterIndex = 1
-        CMDlgSprdSave.ShowDialog()
-        TempFileName = CMDlgSprdOpen.FileName
+        If CMDlgSprdSave.ShowDialog() = System.Windows.Forms.DialogResult.Cancel Then Exit Sub
+        TempFileName = CMDlgSprdSave.FileName
 
 
-        TempFileName = CMDlgSprdOpen.FileName
+        TempFileName = CMDlgSprdSave.FileName
         FileName = TempFileName
         FileType = TempType
         TextFileName = TempFileName
