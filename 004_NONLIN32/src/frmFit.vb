@@ -873,11 +873,11 @@ ErrorHandler:
 		Dim iprn As Integer
 		'retrieve file name
 		jfilen = Trim(jfilen)
-		' Everything from the last "." of the file name onward is dropped; a "." in a folder name
-		' stays. The document is saved as base.rpt, converted to base.pdf, and the .rpt file is
-		' then deleted.
-		iprn = InStrRev(jfilen, ".")
-		If iprn <= InStrRev(jfilen, "\") Or iprn <= InStrRev(jfilen, "/") Then
+		' Everything from the first "." after the last folder separator onward is dropped; a "."
+		' in a folder name stays. The document is saved as base.rpt, converted to base.pdf, and
+		' the .rpt file is then deleted.
+		iprn = InStr(InStrRev(jfilen, IO.Path.DirectorySeparatorChar) + 1, jfilen, ".")
+		If iprn = 0 Then
 			PName = jfilen
 		Else
 			PName = Mid(jfilen, 1, iprn - 1)
