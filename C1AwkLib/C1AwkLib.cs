@@ -4,7 +4,7 @@ namespace C1AwkLib {
     using System.Runtime.CompilerServices;
 
     [ComImport()]
-    [TypeLibType(((System.Int16)(4160)))]
+    [TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable)]
     [Guid("C6EBD990-AE07-40E7-964D-CFDFD8E344A8")]
     public interface IC1Awk {
         /// <summary>
@@ -76,7 +76,7 @@ namespace C1AwkLib {
     [ComImport()]
     [ClassInterface(ClassInterfaceType.None)]
     [ComSourceInterfaces(typeof(C1AwkLib._C1AwkEvents))]
-    [TypeLibType(((System.Int16)(2)))]
+    [TypeLibType(TypeLibTypeFlags.FCanCreate)]
     [Guid("938B19C8-E6D1-4940-875A-B5216D8C9556")]
     public class C1AwkClass
        : IC1Awk, C1Awk, _C1AwkEvents_Event {
@@ -122,11 +122,11 @@ namespace C1AwkLib {
     }
     
     /// <summary>
-    /// Dispatch-only source interface; the value 2 is the InterfaceType for dispatch.
+    /// Dispatch-only source interface.
     /// </summary>
     [ComImport()]
-    [TypeLibType(((System.Int16)(4096)))]
-    [InterfaceType(((System.Int16)(2)))]
+    [TypeLibType(TypeLibTypeFlags.FDispatchable)]
+    [InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
     [Guid("667716B8-5579-4BEC-826D-8D59ABCEF3A3")]
     public interface _C1AwkEvents {
         /// <summary>
@@ -316,9 +316,9 @@ namespace C1AwkLib {
         /// All three parameters are by reference, so the handler's changes to the name, value and
         /// accept flag go back to the component. With no handler set, they return unchanged.
         /// </summary>
-        public void Variable(ref string a, ref double b, ref short c) {
+        public void Variable(ref string variable, ref double value, ref short accept) {
             if ((this.m_VariableDelegate != null)) {
-                this.m_VariableDelegate(ref a, ref b, ref c);
+                this.m_VariableDelegate(ref variable, ref value, ref accept);
             }
         }
     }
