@@ -11,7 +11,6 @@ namespace AxC1AwkLib
 	public class AxC1Awk : Control, ISupportInitialize
 	{
 		private C1AwkLib.IC1Awk ocx = new C1AwkEngine.Engine();
-		private AxHost.State ocxState;
 
 		public event EventHandler Begin;
 		public event EventHandler Scan;
@@ -25,7 +24,7 @@ namespace AxC1AwkLib
 		public void EndInit() { }
 
 		[Browsable(false), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
-		public AxHost.State OcxState { get { return ocxState; } set { ocxState = value; } }
+		public AxHost.State OcxState { get; set; }
 
 		public string FS { get { return ocx.FS; } set { ocx.FS = value; } }
 		public string L { get { return ocx.L; } set { ocx.L = value; } }

@@ -17,26 +17,22 @@ namespace AxC1AwkLib
 		
 		public virtual void Begin()
 		{
-			EventArgs e = new EventArgs();
-			parent.RaiseOnBegin(parent, e);
+			parent.RaiseOnBegin(parent, EventArgs.Empty);
 		}
 		
 		public virtual void Scan()
 		{
-			EventArgs e = new EventArgs();
-			parent.RaiseOnScan(parent, e);
+			parent.RaiseOnScan(parent, EventArgs.Empty);
 		}
 		
 		public virtual void End()
 		{
-			EventArgs e = new EventArgs();
-			parent.RaiseOnEnd(parent, e);
+			parent.RaiseOnEnd(parent, EventArgs.Empty);
 		}
 		
 		public virtual void Error()
 		{
-			EventArgs e = new EventArgs();
-			parent.RaiseOnErrorEvent(parent, e);
+			parent.RaiseOnErrorEvent(parent, EventArgs.Empty);
 		}
 		
 		public virtual void Variable(ref string variable, ref double value, ref short accept)
