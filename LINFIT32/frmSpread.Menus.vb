@@ -1,11 +1,6 @@
 Partial Friend Class frmSpread
 	Inherits System.Windows.Forms.Form
 
-#Region "Dynamic-pop items for injecting into frmSpread"
-
-#End Region
-
-
 	Public Sub mnuDataSelect_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuDataSelect.Click
 		Dim CellSelection As SpreadsheetGear.IRange
 		Dim NoAreas As Integer
