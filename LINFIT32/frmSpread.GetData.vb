@@ -50,12 +50,8 @@ Partial Friend Class frmSpread
         '
         '     Get YERR/MODE from STOREDAT
         '
-        Dim tempRefX As Boolean
-        tempRefX = False
-        STOREDAT.store_mode(MODE, imode, Yerr, 1, tempRefX)
-        Dim tempRefX2 As Boolean
-        tempRefX2 = False
-        STOREDAT.store_modeX(imodeX, Xerr, 1, tempRefX2)
+        STOREDAT.store_mode(MODE, imode, Yerr, 1, False)
+        STOREDAT.store_modeX(imodeX, Xerr, 1, False)
         '
         '     Store sigX if it is in program now
         '

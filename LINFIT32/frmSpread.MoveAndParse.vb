@@ -15,7 +15,7 @@ Partial Friend Class frmSpread
         Dim ichk As Integer
         Dim nmax As Short
         Dim nsel As Short
-        Dim nx, ny, nxerr, nyerr, k1, k2 As Short
+        Dim nx, ny, nxerr, nyerr, k1 As Short
 
         ReDim nn(4), ndum(4), nr(4), slabel(4)
         ' One data column each for X, Y and Y error, plus X error when XYErr is set. No more
@@ -290,11 +290,9 @@ Iloop:
                 ' CheckNumber reports through ichk, and anything other than 1 stops at the first
                 ' bad cell. The stored X and Y data are only written at the end, but sigfile and
                 ' mode changes below are stored as soon as they are made.
-                ichk = k2
                 CheckNumber(i, icol, ichk)
-                k2 = ichk
                 r1 = i - irow + 1
-                If k2 <> 1 Then
+                If ichk <> 1 Then
                     CellErr(i, icol)
                     Exit Sub
                 Else
@@ -311,11 +309,9 @@ Iloop:
             irow = ndum(ny)
             r2 = nsel - 1
             For i = irow To irow + r2
-                ichk = k2
                 CheckNumber(i, icol, ichk)
-                k2 = ichk
                 r1 = i - irow + 1
-                If k2 <> 1 Then
+                If ichk <> 1 Then
                     CellErr(i, icol)
                     Exit Sub
                 Else
@@ -338,11 +334,9 @@ Iloop:
             irow = ndum(nyerr)
             r2 = nsel - 1
             For i = irow To irow + r2
-                ichk = k2
                 CheckNumber(i, icol, ichk)
-                k2 = ichk
                 r1 = i - irow + 1
-                If k2 <> 1 Then
+                If ichk <> 1 Then
                     CellErr(i, icol)
                     Exit Sub
                 Else
@@ -429,11 +423,9 @@ Iloop:
             irow = ndum(nxerr)
             r2 = nsel - 1
             For i = irow To irow + r2
-                ichk = k2
                 CheckNumber(i, icol, ichk)
-                k2 = ichk
                 r1 = i - irow + 1
-                If k2 <> 1 Then
+                If ichk <> 1 Then
                     CellErr(i, icol)
                     Exit Sub
                 Else

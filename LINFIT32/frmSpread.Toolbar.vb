@@ -523,7 +523,6 @@ ErrHandler:
         Dim response As Short
         Dim ParamErr() As Single
         Dim chisq As Single
-        Dim ChiPresent As Boolean
         Dim mode_Renamed, imode_Renamed, NumPoints As Integer
         Dim Paramo() As Single
         ' ReDim (10) gives indices 0 to 10, and the output loop reads indices 1 to NumParO, so
@@ -535,7 +534,6 @@ ErrHandler:
         Dim ReOrderO(10) As Short
         Dim Mrqcof As Short
         Dim FuncNamO As String
-        Dim NewFlag As Short
         Dim startX, startY As Single
         Dim size1, size2 As Single
         Dim Book As SpreadsheetGear.IWorkbook
@@ -544,20 +542,12 @@ ErrHandler:
         Dim c As SpreadsheetGear.IRange
 
         'store data from the modified worksheet before making change
-        NewFlag = 1
-        ' NewFlag is set to 1 before every store call, so each call is given 1 whatever an earlier
-        ' call left in it.
-        STOREDAT.store_FitParam(Paramo, ParamErr, NewFlag)
-        NewFlag = 1
-        STOREDAT.store_FitFunc(Mrqcof, NumParO, NumPoinO, ReOrderO, NewFlag)
-        NewFlag = 1
-        STOREDAT.store_chisq(chisq, NewFlag)
-        NewFlag = 1
-        ' ChiPresent starts False before store_mode sees it.
-        ChiPresent = False
+        STOREDAT.store_FitParam(Paramo, ParamErr, 1)
+        STOREDAT.store_FitFunc(Mrqcof, NumParO, NumPoinO, ReOrderO, 1)
+        STOREDAT.store_chisq(chisq, 1)
         ' MODE, imode and Yerr are form fields. The MODE value held after this call decides below
         ' whether chi-squared is written.
-        STOREDAT.store_mode(MODE, imode, Yerr, NewFlag, ChiPresent)
+        STOREDAT.store_mode(MODE, imode, Yerr, 1, False)
 
         'add new sheet
         grdSpread.GetLock()
