@@ -39,26 +39,26 @@ Partial Friend Class frmSpread
         '
         '     Get XY_DATA for read/write (every #incr data pts)
         '
-        STOREDAT.store_KM(KM, 1)
+        STOREDAT.store_KM(KM, iget)
         '
         '     Get Xs Ys for write (setup XY_DATA)
         '
         '     Note: slightly different dims, X,Y small 1:NPTS
         '
-        STOREDAT.store_xysig(X, Y, SIGMAY, KM, 1)
-        STOREDAT.store_npts(NPTS, 1)
+        STOREDAT.store_xysig(X, Y, SIGMAY, KM, iget)
+        STOREDAT.store_npts(NPTS, iget)
         '
         '     Get YERR/MODE from STOREDAT
         '
-        STOREDAT.store_mode(MODE, imode, Yerr, 1, False)
-        STOREDAT.store_modeX(imodeX, Xerr, 1, False)
+        STOREDAT.store_mode(MODE, imode, Yerr, iget, False)
+        STOREDAT.store_modeX(imodeX, Xerr, iget, False)
         '
         '     Store sigX if it is in program now
         '
         If LSLIN.XYErr And LSLIN.UserXerrInProgram And imodeX = 3 Then
             ' These are the same three conditions that gate the Xerr column below, so SIGMAX is
             ' loaded whenever it is written.
-            STOREDAT.store_sigX(SIGMAX, KM, 1)
+            STOREDAT.store_sigX(SIGMAX, KM, iget)
         End If
         '
         '     Set up flags for putting Yerr and Xerr in spreadsheet

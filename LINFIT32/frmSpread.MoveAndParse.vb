@@ -30,19 +30,19 @@ Partial Friend Class frmSpread
 
         '   Save mode so that it can be restored if no data
         '    transferred to program
-        store_mode(MODE, imode, Yerr, 1, False)
-        ' With flag 1 these calls read the stored values into the locals, which are checked
-        ' further down. With flag 0 they write the locals back.
-        store_modeX(imodeX, Xerr, 1, False)
+        store_mode(MODE, imode, Yerr, iget, False)
+        ' With iget these calls read the stored values into the locals, which are checked
+        ' further down. With iput they write the locals back.
+        store_modeX(imodeX, Xerr, iget, False)
 
         If DataInProgram Then
             ' Loading the current data first means a column the user does not choose keeps its
             ' existing values. For example, moving only a Y column keeps the stored X.
-            store_KM(KM, 1)
-            store_npts(npts, 1)
-            store_xysig(X, Y, SIGMAY, KM, 1)
+            store_KM(KM, iget)
+            store_npts(npts, iget)
+            store_xysig(X, Y, SIGMAY, KM, iget)
             If XYErr Then
-                store_sigX(SIGMAX, KM, 1)
+                store_sigX(SIGMAX, KM, iget)
             End If
         Else
             ' KM = 0 makes the size check below always resize, because at least three points are
@@ -242,14 +242,14 @@ Iloop:
         '    Transfer data along with up to four sets of spreadsheet-
         '       defined errors in X, Y, X error, and Y error to program and Excel screen
 
-        store_spreadcols(slabel, nx, ny, nyerr, nxerr, ncols, nsel, 0)
+        store_spreadcols(slabel, nx, ny, nyerr, nxerr, ncols, nsel, iput)
 
         ReturnToSpreadFromModal = True
         frmSpreadOpt.ShowDialog()
 
         ' Reads back the dialog's choices. nx, ny, nyerr and nxerr are positions in nn, 0 means
         ' not used, and a negative ncols means the user stopped.
-        store_spreadcols(slabel, nx, ny, nyerr, nxerr, ncols, nsel, 1)
+        store_spreadcols(slabel, nx, ny, nyerr, nxerr, ncols, nsel, iget)
         '    Make sure that spreadsheet moving procedure is not terminated by the user
         If ncols < 0 Then
             MsgBox("No data transferred to Data Screen")
@@ -346,11 +346,11 @@ Iloop:
                 End If
             Next i
             ' Fix KM and ModeSet = true
-            store_sigfile(sigfile, KM, 0)
+            store_sigfile(sigfile, KM, iput)
             UserYerrInProgram = True
 
             If ModeSet Then
-                store_mode(MODE, imode, Yerr, 1, False)
+                store_mode(MODE, imode, Yerr, iget, False)
                 ' Per-point errors are MODE 1 with imode 3. Percent (imode 1), constant (imode 2),
                 ' autoscale (MODE 0) and SQRT(Y) (MODE -1) ask before switching.
                 If (MODE <= 0 Or (MODE = 1 And imode < 3)) Then
@@ -377,7 +377,7 @@ Iloop:
                     If sel = MsgBoxResult.Yes Then
                         ' Sets MODE 1 and imode 3, per-point Y errors. Only the first nsel errors
                         ' are copied into SIGMAY.
-                        store_mode(1, 3, 0, 0, False)
+                        store_mode(1, 3, 0, iput, False)
                         For k = 1 To nsel
                             SIGMAY(k) = sigfile(k)
                         Next k
@@ -401,7 +401,7 @@ Iloop:
 
                     sel = MsgBox(C, CType(vbOKCancel + vbQuestion + vbAbortRetryIgnore, MsgBoxStyle), "Set Y Error Mode?")
                     If sel = MsgBoxResult.Yes Then
-                        store_mode(1, 3, 0, 0, False)
+                        store_mode(1, 3, 0, iput, False)
                         For k = 1 To nsel
                             SIGMAY(k) = sigfile(k)
                         Next k
@@ -435,11 +435,11 @@ Iloop:
                 End If
             Next i
             ' Fix KM and ModeXSet = true
-            store_sigfileX(sigfileX, KM, 0)
+            store_sigfileX(sigfileX, KM, iput)
             UserXerrInProgram = True
 
             If ModeXSet Then
-                store_modeX(imodeX, Xerr, 1, False)
+                store_modeX(imodeX, Xerr, iget, False)
                 ' imodeX 3 is per-point X errors and is copied without asking. Lower modes ask
                 ' first, and the dialog uses the same Yes/No/Cancel buttons.
                 If imodeX < 3 Then
@@ -457,7 +457,7 @@ Iloop:
 
                     sel = MsgBox(C, CType(vbOKCancel + vbQuestion + vbAbortRetryIgnore, MsgBoxStyle), "Reset X Error Mode?")
                     If sel = MsgBoxResult.Yes Then
-                        store_modeX(3, 0, 0, False)
+                        store_modeX(3, 0, iput, False)
                         For k = 1 To nsel
                             SIGMAX(k) = sigfileX(k)
                         Next k
@@ -481,7 +481,7 @@ Iloop:
 
                     sel = MsgBox(C, CType(vbOKCancel + vbQuestion + vbAbortRetryIgnore, MsgBoxStyle), "Set X Error Mode?")
                     If sel = MsgBoxResult.Yes Then
-                        store_modeX(3, 0, 0, False)
+                        store_modeX(3, 0, iput, False)
                         For k = 1 To nsel
                             SIGMAX(k) = sigfileX(k)
                         Next k
@@ -501,7 +501,7 @@ Iloop:
             ' The mode is read again because the prompts above may have changed it. SIG is skipped
             ' for per-point errors so the copied SIGMAY values are kept.
             If ModeSet Then
-                store_mode(MODE, imode, Yerr, 1, False)
+                store_mode(MODE, imode, Yerr, iget, False)
                 If MODE <> 1 Or imode <> 3 Then
                     SIG(nsel, Yerr, MODE, imode, Y, SIGMAY, KM, k1)
                 End If
@@ -516,7 +516,7 @@ Iloop:
                 ' X errors are only derived when XYErr is set and the X error mode is not
                 ' per-point.
                 If ModeXSet Then
-                    store_modeX(imodeX, Xerr, 1, False)
+                    store_modeX(imodeX, Xerr, iget, False)
                     If imodeX <> 3 Then
                         SIG(nsel, Xerr, 1, imode, X, SIGMAX, KM, k1)
                     End If
@@ -529,23 +529,23 @@ Iloop:
         ' First load: stores everything and enables the menus that need data.
         If Not DataInProgram Then
             npts = nsel
-            store_KM(KM, 0)
-            store_npts(npts, 0)
-            store_xysig(X, Y, SIGMAY, KM, 0)
-            If XYErr Then store_sigX(SIGMAX, KM, 0)
+            store_KM(KM, iput)
+            store_npts(npts, iput)
+            store_xysig(X, Y, SIGMAY, KM, iput)
+            If XYErr Then store_sigX(SIGMAX, KM, iput)
             DataInProgram = True
             mnuWindowPGPlot.Enabled = True
             mnuDataGetData.Enabled = True
             If EnableFit() Then mnuWindowFit.Enabled = True
         ElseIf DataInProgram Then
-            store_KM(KM, 0)
-            store_xysig(X, Y, SIGMAY, KM, 0)
-            If XYErr Then store_sigX(SIGMAX, KM, 0)
+            store_KM(KM, iput)
+            store_xysig(X, Y, SIGMAY, KM, iput)
+            If XYErr Then store_sigX(SIGMAX, KM, iput)
             ' npts is written only when the selection size differs. FitDone is cleared because the
             ' data behind any earlier fit have changed.
             If nsel <> npts Then
                 npts = nsel
-                store_npts(npts, 0)
+                store_npts(npts, iput)
             End If
 
             FitDone = 0

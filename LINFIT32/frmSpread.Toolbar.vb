@@ -542,12 +542,12 @@ ErrHandler:
         Dim c As SpreadsheetGear.IRange
 
         'store data from the modified worksheet before making change
-        STOREDAT.store_FitParam(Paramo, ParamErr, 1)
-        STOREDAT.store_FitFunc(Mrqcof, NumParO, NumPoinO, ReOrderO, 1)
-        STOREDAT.store_chisq(chisq, 1)
+        STOREDAT.store_FitParam(Paramo, ParamErr, iget)
+        STOREDAT.store_FitFunc(Mrqcof, NumParO, NumPoinO, ReOrderO, iget)
+        STOREDAT.store_chisq(chisq, iget)
         ' MODE, imode and Yerr are form fields. The MODE value held after this call decides below
         ' whether chi-squared is written.
-        STOREDAT.store_mode(MODE, imode, Yerr, 1, False)
+        STOREDAT.store_mode(MODE, imode, Yerr, iget, False)
 
         'add new sheet
         grdSpread.GetLock()
