@@ -784,7 +784,7 @@ ErrHandler:
 
 		Dim success As Short
 
-		success = WinHelp(frmHome.Handle.ToInt32(), VBFitPath & "fithelp.hlp", 1, 900)
+		success = WinHelp(frmHome.Handle.ToInt32(), VBFitPath & "fithelp.hlp", HELP_CONTEXT, 900)
 
 	End Sub
 

@@ -177,8 +177,8 @@ Iloop:
         ' Arrays only grow here, never shrink, and KM is at least 100. For example, 40 rows with
         ' KM = 0 give KM = 100, and 250 rows give 250.
         If nsel > KM Then
-            If nsel > 16000 Then
-                C = "A maximum of " & Str(16000) & " data points are allowed in the program "
+            If nsel > KMMax Then
+                C = "A maximum of " & Str(KMMax) & " data points are allowed in the program "
                 C = C & vbCrLf
                 C = C & "but " & Str(nsel) & " points are selected in the spreadsheet."
                 C = C & vbCrLf
