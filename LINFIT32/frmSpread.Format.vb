@@ -192,10 +192,10 @@ Partial Friend Class frmSpread
 		
     With Me.grdSpread.ActiveWorksheet.Cells
 
-      Dim haleft As SpreadsheetGear.HAlign
-      haleft = SpreadsheetGear.HAlign.CenterAcrossSelection
+      Dim haCenterAcross As SpreadsheetGear.HAlign
+      haCenterAcross = SpreadsheetGear.HAlign.CenterAcrossSelection
 
-      .Cells(StartRow, StartCol, EndRow, EndCol).HorizontalAlignment = haleft
+      .Cells(StartRow, StartCol, EndRow, EndCol).HorizontalAlignment = haCenterAcross
 
     End With
 		
