@@ -5,11 +5,11 @@ Partial Friend Class frmSpread
 		Dim CellSelection As SpreadsheetGear.IRange
 		Dim NoAreas As Integer
 		Dim Areas As Short
-		Dim As_Short, ErrorFlag As Short
+		Dim N, ErrorFlag As Short
 		Dim Area, NumCols, Row, OutLimit As Short
 		Dim DataCol As Integer
 		Dim Msg, Cancel, Title As String
-		Dim NoColumns, SelCols As Integer
+		Dim NoRows, SelCols As Integer
 		Dim StartDataRow, EndDataRow As Integer
 		Dim StartCol, EndCol, Temp As Integer
 		Dim FirstRow, LastRow As Integer
@@ -40,9 +40,8 @@ Partial Friend Class frmSpread
 		' SpreadsheetGear rows and columns are zero-based. The +1 turns them into the one-based
 		' numbers the user sees and types, so row index 0 becomes row 1.
 		StartDataRow = CellSelection.Cells.Row + 1
-		' NoColumns holds the row count of the selection, not a column count.
-		NoColumns = CellSelection.Cells.RowCount
-		EndDataRow = StartDataRow + NoColumns - 1
+		NoRows = CellSelection.Cells.RowCount
+		EndDataRow = StartDataRow + NoRows - 1
 		SelCols = CellSelection.Cells.ColumnCount
 		grdSpread.ReleaseLock()
 
@@ -86,14 +85,14 @@ Partial Friend Class frmSpread
 		Area = 1
 		' Each area may cover several columns, and every column in it counts toward OutLimit.
 		' ColNum is filled from index 1, and Area is reused here as the next free slot.
-		For As_Short = 1 To Areas
+		For N = 1 To Areas
 
-			Row = As_Short - 1
+			Row = N - 1
 
 			grdSpread.GetLock()
 			StartDataRow = CellSelection.GetArea(Row).Row + 1
-			NoColumns = CellSelection.GetArea(Row).RowCount
-			EndDataRow = StartDataRow + NoColumns - 1
+			NoRows = CellSelection.GetArea(Row).RowCount
+			EndDataRow = StartDataRow + NoRows - 1
 			StartCol = CellSelection.GetArea(Row).Column + 1
 			SelCols = CellSelection.GetArea(Row).ColumnCount
 			EndCol = StartCol + SelCols - 1
@@ -115,13 +114,13 @@ Partial Friend Class frmSpread
 					Area = Area + 1
 				End If
 			Next DataCol
-		Next As_Short
+		Next N
 
 
 		If NumCols > 1 Then
-			For As_Short = 2 To NumCols
-				For Row = 1 To As_Short - 1
-				If ColNum(As_Short) = ColNum(Row) Then
+			For N = 2 To NumCols
+				For Row = 1 To N - 1
+				If ColNum(N) = ColNum(Row) Then
 					Msg = "Cannot have more than one selection in the "
 					Msg = Msg & "same column.  Please check your selection."
 					MsgBox(Msg)
@@ -129,7 +128,7 @@ Partial Friend Class frmSpread
 					GoTo EDeselect
 				End If
 				Next Row
-			Next As_Short
+			Next N
 		End If
 
 		' move on to ask user for range of desired data rows
@@ -164,10 +163,10 @@ Partial Friend Class frmSpread
 						' FixedLengthString pads its value with spaces to 50 characters, so the
 						' value must be trimmed before trapint reads it.
 						LetterNumber2.Value = Trim(LetterNumber2.Value)
-						trapint(LetterNumber2.Value, As_Short, ErrorFlag)
+						trapint(LetterNumber2.Value, N, ErrorFlag)
 						' A number that fails to parse, or one that is zero or negative, is
 						' refused. Continue Do leaves the For loop and shows the prompt again.
-						If ErrorFlag = 1 Or As_Short <= 0 Then
+						If ErrorFlag = 1 Or N <= 0 Then
 							MsgBox("Data Entry Error, please try again.")
 
 							DefaultString = ResultString
@@ -176,9 +175,9 @@ Partial Friend Class frmSpread
 							Continue Do
 						Else
 							If Row = 1 Then
-								FirstRow = As_Short
+								FirstRow = N
 							ElseIf Row = 2 Then
-								LastRow = As_Short
+								LastRow = N
 							End If
 						End If
 					Next Row
