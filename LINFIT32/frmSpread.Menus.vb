@@ -841,7 +841,7 @@ ErrHandler:
 
 
 	Private Sub mnuFormatColsAuto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFormatColsAuto.Click
-		Dim startCol, endCol, startRow, endRow, Rows, Cols As Integer
+		Dim startCol, numCols, startRow, numRows, endRow, endCol As Integer
 		Dim myRange As SpreadsheetGear.IRange
 
 
@@ -850,14 +850,13 @@ ErrHandler:
 		Dim mySelectedRange As SpreadsheetGear.IRange = grdSpread.RangeSelection.Cells
 
 		startCol = mySelectedRange.Column
-		' endCol and endRow hold counts, not end indexes. The last index is start + count - 1, so
-		' 3 rows starting at index 2 end at index 4.
-		endCol = mySelectedRange.ColumnCount
+		' The last index is start + count - 1, so 3 rows starting at index 2 end at index 4.
+		numCols = mySelectedRange.ColumnCount
 		startRow = mySelectedRange.Row
-		endRow = mySelectedRange.RowCount
+		numRows = mySelectedRange.RowCount
 
-		Rows = startRow + endRow - 1
-		Cols = startCol + endCol - 1
+		endRow = startRow + numRows - 1
+		endCol = startCol + numCols - 1
 
 		grdSpread.ReleaseLock()
 
@@ -865,7 +864,7 @@ ErrHandler:
 
 		Dim myActiveCells As SpreadsheetGear.IRange = grdSpread.ActiveWorksheet.Cells
 		' Both corners are zero-based indexes, matching Row and Column of the selection.
-		myRange = myActiveCells.Cells(startRow, startCol, Rows, Cols)
+		myRange = myActiveCells.Cells(startRow, startCol, endRow, endCol)
 
 		myRange.Columns.AutoFit()
 
