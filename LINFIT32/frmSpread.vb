@@ -30,19 +30,19 @@ Partial Friend Class frmSpread
 #End Region
 
     ''' <summary>
-    ''' temp1 and pCol1 are 1-based row and column numbers, while Cells takes 0-based indexes, so
-    ''' each is reduced by one. For example, temp1 = 3 and pCol1 = 2 select Cells(2, 1), which is
+    ''' pRow1 and pCol1 are 1-based row and column numbers, while Cells takes 0-based indexes, so
+    ''' each is reduced by one. For example, pRow1 = 3 and pCol1 = 2 select Cells(2, 1), which is
     ''' cell B3.
     ''' </summary>
-    Private Sub CellErr(ByRef temp1 As Integer, ByRef pCol1 As Integer)
+    Private Sub CellErr(ByRef pRow1 As Integer, ByRef pCol1 As Integer)
         Dim pMsg As String
-        MsgBox(CStr(temp1) + "  " + CStr(pCol1))
+        MsgBox(CStr(pRow1) + "  " + CStr(pCol1))
         ' The workbook is read only while the view's lock is held, and the lock is released before
         ' the message box is shown.
         grdSpread.GetLock()
         Dim TempcellRow As IRange
         Dim TempCellName As String
-        TempcellRow = grdSpread.ActiveWorksheet.Cells(temp1 - 1, pCol1 - 1)
+        TempcellRow = grdSpread.ActiveWorksheet.Cells(pRow1 - 1, pCol1 - 1)
         TempCellName = TempcellRow.Address
         ParseCellRef(TempCellName)
         grdSpread.ReleaseLock()
