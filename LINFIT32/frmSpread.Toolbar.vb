@@ -107,7 +107,7 @@ Partial Friend Class frmSpread
 
 
         With grdSpread.ActiveWorksheet.Cells
-            .Cells(StartRow, StartCol, EndRow, EndCol).HorizontalAlignment = 2
+            .Cells(StartRow, StartCol, EndRow, EndCol).HorizontalAlignment = SpreadsheetGear.HAlign.Center
 
         End With
 
@@ -460,7 +460,7 @@ ErrHandler:
 
 
         With grdSpread.ActiveWorksheet.Cells
-            .Cells(StartRow, StartCol, EndRow, EndCol).HorizontalAlignment = 3
+            .Cells(StartRow, StartCol, EndRow, EndCol).HorizontalAlignment = SpreadsheetGear.HAlign.Right
 
         End With
 
@@ -576,8 +576,7 @@ ErrHandler:
                 .Item(Row, Col + 1).Value = Paramo(i)
 
                 .Item(Row, Col + 2).Value = "+-"
-                ' 2 is the value the Align center button applies, so "+-" is centered.
-                .Item(Row, Col + 2).HorizontalAlignment = 2
+                .Item(Row, Col + 2).HorizontalAlignment = SpreadsheetGear.HAlign.Center
 
                 .Item(Row, Col + 3).Value = ParamErr(i)
                 Row = Row + 1
