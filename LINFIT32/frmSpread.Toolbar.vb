@@ -46,16 +46,12 @@ Partial Friend Class frmSpread
     End Sub
 
     Private Sub frmSpread_FormClosed(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
-        Dim hwndvb6 As Integer
-        Dim dumm As String
         Dim response As Integer
 
 
         ' HELP_QUIT tells Windows Help that this window no longer needs it. The call is keyed to
         ' the form's window handle.
-        hwndvb6 = Me.Handle.ToInt32
-        dumm = "dummy"
-        response = WinHelp(hwndvb6, dumm, LSLIN.HELP_QUIT, 0)
+        response = WinHelp(Me.Handle.ToInt32, "dummy", LSLIN.HELP_QUIT, 0)
 
         ' Closing this form brings the home screen back.
         frmHome.Show()
