@@ -46,16 +46,12 @@ Partial Friend Class frmSpread
     End Sub
 
     Private Sub frmSpread_FormClosed(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
-        Dim hwndvb6 As Integer
-        Dim dumm As String
         Dim response As Integer
 
 
         ' HELP_QUIT tells Windows Help that this window no longer needs it. The call is keyed to
         ' the form's window handle.
-        hwndvb6 = Me.Handle.ToInt32
-        dumm = "dummy"
-        response = WinHelp(hwndvb6, dumm, LSLIN.HELP_QUIT, 0)
+        response = WinHelp(Me.Handle.ToInt32, "dummy", LSLIN.HELP_QUIT, 0)
 
         ' Closing this form brings the home screen back.
         frmHome.Show()
@@ -107,7 +103,7 @@ Partial Friend Class frmSpread
 
 
         With grdSpread.ActiveWorksheet.Cells
-            .Cells(StartRow, StartCol, EndRow, EndCol).HorizontalAlignment = 2
+            .Cells(StartRow, StartCol, EndRow, EndCol).HorizontalAlignment = SpreadsheetGear.HAlign.Center
 
         End With
 
@@ -460,7 +456,7 @@ ErrHandler:
 
 
         With grdSpread.ActiveWorksheet.Cells
-            .Cells(StartRow, StartCol, EndRow, EndCol).HorizontalAlignment = 3
+            .Cells(StartRow, StartCol, EndRow, EndCol).HorizontalAlignment = SpreadsheetGear.HAlign.Right
 
         End With
 
@@ -523,7 +519,6 @@ ErrHandler:
         Dim response As Short
         Dim ParamErr() As Single
         Dim chisq As Single
-        Dim ChiPresent As Boolean
         Dim mode_Renamed, imode_Renamed, NumPoints As Integer
         Dim Paramo() As Single
         ' ReDim (10) gives indices 0 to 10, and the output loop reads indices 1 to NumParO, so
@@ -535,7 +530,6 @@ ErrHandler:
         Dim ReOrderO(10) As Short
         Dim Mrqcof As Short
         Dim FuncNamO As String
-        Dim NewFlag As Short
         Dim startX, startY As Single
         Dim size1, size2 As Single
         Dim Book As SpreadsheetGear.IWorkbook
@@ -544,20 +538,12 @@ ErrHandler:
         Dim c As SpreadsheetGear.IRange
 
         'store data from the modified worksheet before making change
-        NewFlag = 1
-        ' NewFlag is set to 1 before every store call, so each call is given 1 whatever an earlier
-        ' call left in it.
-        STOREDAT.store_FitParam(Paramo, ParamErr, NewFlag)
-        NewFlag = 1
-        STOREDAT.store_FitFunc(Mrqcof, NumParO, NumPoinO, ReOrderO, NewFlag)
-        NewFlag = 1
-        STOREDAT.store_chisq(chisq, NewFlag)
-        NewFlag = 1
-        ' ChiPresent starts False before store_mode sees it.
-        ChiPresent = False
+        STOREDAT.store_FitParam(Paramo, ParamErr, iget)
+        STOREDAT.store_FitFunc(Mrqcof, NumParO, NumPoinO, ReOrderO, iget)
+        STOREDAT.store_chisq(chisq, iget)
         ' MODE, imode and Yerr are form fields. The MODE value held after this call decides below
         ' whether chi-squared is written.
-        STOREDAT.store_mode(MODE, imode, Yerr, NewFlag, ChiPresent)
+        STOREDAT.store_mode(MODE, imode, Yerr, iget, False)
 
         'add new sheet
         grdSpread.GetLock()
@@ -586,8 +572,7 @@ ErrHandler:
                 .Item(Row, Col + 1).Value = Paramo(i)
 
                 .Item(Row, Col + 2).Value = "+-"
-                ' 2 is the value the Align center button applies, so "+-" is centered.
-                .Item(Row, Col + 2).HorizontalAlignment = 2
+                .Item(Row, Col + 2).HorizontalAlignment = SpreadsheetGear.HAlign.Center
 
                 .Item(Row, Col + 3).Value = ParamErr(i)
                 Row = Row + 1
