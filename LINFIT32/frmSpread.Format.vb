@@ -149,10 +149,7 @@ Partial Friend Class frmSpread
 
     With Me.grdSpread.ActiveWorksheet.Cells
 
-      Dim haleft As SpreadsheetGear.HAlign
-      haleft = SpreadsheetGear.HAlign.Left
-
-      .Cells(StartRow, StartCol, EndRow, EndCol).HorizontalAlignment = haleft
+      .Cells(StartRow, StartCol, EndRow, EndCol).HorizontalAlignment = SpreadsheetGear.HAlign.Left
 
     End With
 
@@ -192,10 +189,7 @@ Partial Friend Class frmSpread
 		
     With Me.grdSpread.ActiveWorksheet.Cells
 
-      Dim haCenterAcross As SpreadsheetGear.HAlign
-      haCenterAcross = SpreadsheetGear.HAlign.CenterAcrossSelection
-
-      .Cells(StartRow, StartCol, EndRow, EndCol).HorizontalAlignment = haCenterAcross
+      .Cells(StartRow, StartCol, EndRow, EndCol).HorizontalAlignment = SpreadsheetGear.HAlign.CenterAcrossSelection
 
     End With
 		
