@@ -841,8 +841,8 @@ LastLine:
         Error_Renamed = 0
         ' After any start the capacity is KM. It grows by 100 when npts reaches it: after the
         ' 100th point, KM goes from 100 to 200.
-        If npts > 16000 Then
-            MsgBox("too many data points; maximum number is " & Str(16000))
+        If npts > KMMax Then
+            MsgBox("too many data points; maximum number is " & Str(KMMax))
             Exit Sub
         ElseIf npts = 0 Then
             KM = 100
@@ -864,7 +864,7 @@ LastLine:
 
         ' K starts after the existing points, so the same routine serves both new entry (npts 0)
         ' and Add Point.
-        For K = npts + 1 To 16000
+        For K = npts + 1 To KMMax
             If XYErr Then
                 If TypeX = 3 Then
                     If Sigtype = 1 And Errortype = 3 Then
@@ -1059,8 +1059,8 @@ GetLine:    'last ans which wasn't accepted is presented again
             End If
             grdData.ReleaseLock()
             npts = npts + 1
-            ' 16000 is the hard limit on points; KM never needs to grow past it.
-            If npts >= 16000 Then
+            ' KMMax is the hard limit on points; KM never needs to grow past it.
+            If npts >= KMMax Then
                 Prompt = "maximum number of " & Str(KM) & "data" & vbCrLf
                 Prompt = Prompt & "points has been reached."
                 MsgBox(Prompt)
