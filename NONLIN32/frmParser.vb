@@ -338,8 +338,8 @@ mExit:
 	Private Sub frmParser_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
 		Dim ret As Short
 
-		' WinHelp command 2 closes help opened for this window.
-		ret = WinHelp(Handle.ToInt32, "dummy", 2, 0)
+		' HELP_QUIT closes help opened for this window.
+		ret = WinHelp(Handle.ToInt32, "dummy", HELP_QUIT, 0)
 	End Sub
 	
 	Private Sub optAnalyDeriv_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles optAnalyDeriv.CheckedChanged

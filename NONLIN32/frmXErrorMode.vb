@@ -287,7 +287,7 @@ ReQstinp2:
 		Dim hwnd As Integer
         Dim ison As Short
         hwnd = Me.Handle.ToInt32
-        ison = WinHelp(hwnd, "dummy", 2, 0)
+        ison = WinHelp(hwnd, "dummy", HELP_QUIT, 0)
 
     End Sub
 	
