@@ -126,7 +126,7 @@ Friend Class frmParser
 		
 		If NTOT > 0 Then
 			InString.Value = FuncStr(1)
-            chkparm(InString.Value, nterms, 10, ErrString.Value, ErrFlag)
+            chkparm(InString.Value, nterms, KN, ErrString.Value, ErrFlag)
             If ErrFlag <> 0 Then
                 MsgBox(ErrString.Value)
                 Exit Sub
@@ -256,7 +256,7 @@ mError:
         ' skipped.
         If txtEquation.SelectionLength = 0 Then
             InString.Value = FuncStr(1)
-            chkparm(InString.Value, nterms, 10, ErrString.Value, ErrFlag)
+            chkparm(InString.Value, nterms, KN, ErrString.Value, ErrFlag)
             If ErrFlag <> 0 Then
                 MsgBox(ErrString.Value)
                 Exit Sub
@@ -266,7 +266,7 @@ mError:
             txtEquation.SelectionLength = 0
         End If
 
-        tparsebuf(InString.Value, AAUser, Z, 10, nterms, funcVal, ErrString.Value, ErrFlag)
+        tparsebuf(InString.Value, AAUser, Z, KN, nterms, funcVal, ErrString.Value, ErrFlag)
 
         If ErrFlag <> 0 Then
             MsgBox(ErrString.Value)
