@@ -675,9 +675,9 @@ NextLine:
 
                     Ndum = MsgBox(msg, MsgBoxStyle.OkCancel Or MsgBoxStyle.Question, "Four column data file")
 
-                    ' A return of 2 is Cancel. The load stops with the arrays already reallocated
+                    ' On Cancel the load stops with the arrays already reallocated
                     ' but nothing written to STOREDAT, and DataInProgram left unchanged.
-                    If Ndum = 2 Then
+                    If Ndum = MsgBoxResult.Cancel Then
                         Exit Sub
                     Else
                         TwoCol = True
@@ -1484,14 +1484,14 @@ done2:
                 If SRow = 1 And ERow = npts Then
                     ' all data will be deleted
                     retval = MsgBox("All data will be deleted", MsgBoxStyle.Question + MsgBoxStyle.OkCancel, "Delete")
-                    If retval = 2 Then GoTo done2
+                    If retval = MsgBoxResult.Cancel Then GoTo done2
                     cleargrid()
                     cleardata(npts)
                 ElseIf SRow = ERow Then
                     'one point is selected
                     myrange = "Data point " & Str(ERow) & " will be deleted"
                     retval = MsgBox(myrange, MsgBoxStyle.Question + MsgBoxStyle.OkCancel, "Delete")
-                    If retval = 2 Then GoTo done2
+                    If retval = MsgBoxResult.Cancel Then GoTo done2
                     ' Shifts later points down by one over the deleted point. The last old slot
                     ' keeps its value but is beyond npts.
                     For J = SRow To npts - 1
@@ -1509,7 +1509,7 @@ done2:
                     myrange = "Data points " & Str(SRow) & " to " & Str(ERow) & " will be deleted"
                     'Ask if the user wants to delete the range
                     retval = MsgBox(myrange, MsgBoxStyle.Question + MsgBoxStyle.OkCancel, "Delete")
-                    If retval = 2 Then GoTo done2
+                    If retval = MsgBoxResult.Cancel Then GoTo done2
                     '
                     ' remove the range one point at a time
                     '

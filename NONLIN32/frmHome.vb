@@ -538,9 +538,8 @@ ErrorHandler:
                 message = message & "  -- Cancel to retain the current (use Y Errors only) setting."
 
                 Response = MsgBox(message, MsgBoxStyle.Information + MsgBoxStyle.OkCancel, "Inconsistent error mode settings")
-                ' MsgBoxResult.Ok is 1 and Cancel is 2. Cancel leaves XYERR and the menu checks
-                ' unchanged.
-                If Response = 1 Then
+                ' Cancel leaves XYERR and the menu checks unchanged.
+                If Response = MsgBoxResult.Ok Then
                     ModeSet = False
 
                     ' ModeY = -2 is written with preset 0, unlike the reads in this form, which
@@ -552,7 +551,7 @@ ErrorHandler:
                     store_mode(ModeY, lastmode, acc, preset, dataFlag)
 
                     lblErrorMode.Text = "Y Error Type not set"
-                ElseIf Response = 2 Then
+                ElseIf Response = MsgBoxResult.Cancel Then
                     Exit Sub
                 End If
             End If
