@@ -288,14 +288,13 @@ ErrorHandler:
             ' Str pads positive numbers with a space, so 25 points shows " 25 data points".
             lblDataInProgram.Text = Str(button) & " data points"
 
-            ' OLE colours are &HBBGGRR, so &HC000 is RGB(0,192,0) and &HFF is RGB(255,0,0).
-            cmdPGPlot.BackColor = System.Drawing.ColorTranslator.FromOle(&HC000) 'Green
+            cmdPGPlot.BackColor = System.Drawing.ColorTranslator.FromOle(Green)
             cmdPGPlot.Enabled = True
 
         Else
 
             lblDataInProgram.Text = "No data in program"
-            cmdPGPlot.BackColor = System.Drawing.ColorTranslator.FromOle(&HFF) 'Red
+            cmdPGPlot.BackColor = System.Drawing.ColorTranslator.FromOle(Red)
             cmdPGPlot.Enabled = False
 
 
@@ -313,12 +312,12 @@ ErrorHandler:
 
 
             cmdFit.Enabled = True
-            cmdFit.BackColor = System.Drawing.ColorTranslator.FromOle(&HC000)  'Green
+            cmdFit.BackColor = System.Drawing.ColorTranslator.FromOle(Green)
 
         Else
 
             cmdFit.Enabled = False
-            cmdFit.BackColor = System.Drawing.ColorTranslator.FromOle(&HFF) 'Red
+            cmdFit.BackColor = System.Drawing.ColorTranslator.FromOle(Red)
 
         End If
 
@@ -622,12 +621,12 @@ ErrorHandler:
 
 
             cmdFit.Enabled = True
-            cmdFit.BackColor = System.Drawing.ColorTranslator.FromOle(&HC000)  'Green
+            cmdFit.BackColor = System.Drawing.ColorTranslator.FromOle(Green)
 
         Else
 
             cmdFit.Enabled = False
-            cmdFit.BackColor = System.Drawing.ColorTranslator.FromOle(&HFF) 'Red
+            cmdFit.BackColor = System.Drawing.ColorTranslator.FromOle(Red)
 
         End If
 
@@ -654,12 +653,12 @@ ErrorHandler:
 
 
             cmdFit.Enabled = True
-            cmdFit.BackColor = System.Drawing.ColorTranslator.FromOle(&HC000)  'Green
+            cmdFit.BackColor = System.Drawing.ColorTranslator.FromOle(Green)
 
         Else
 
             cmdFit.Enabled = False
-            cmdFit.BackColor = System.Drawing.ColorTranslator.FromOle(&HFF) 'Red
+            cmdFit.BackColor = System.Drawing.ColorTranslator.FromOle(Red)
 
         End If
 
