@@ -153,17 +153,15 @@ ErrorHandler:
 
     Private Sub frmHome_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Activated
         ' Static, so the 11-element array (0 to 10) keeps its contents between activations.
-        Static FitFunc(10) As Short
+        Static IA(10) As Short
 
-        Dim button As Short
+        Dim npts As Short
         Dim mode As Short
-        Dim NumPts, ModeX, preset As Short
+        Dim ModeY, ModeX As Short
         Dim Yerr, xerror As Single
-        Dim acc As Short
-        Dim nParams As Short
-        Dim dataFlag As Boolean
-        Dim response As String
-        Dim retcode As Short
+        Dim JFitFunc As Short
+        Dim NCON As Short
+        Dim NTOT As Short
 
         Me.Cursor = System.Windows.Forms.Cursors.Default
 
@@ -208,10 +206,7 @@ ErrorHandler:
 
             If (ModeXSet) Then
 
-                preset = 1
-                dataFlag = False
-
-                store_modeX(ModeX, xerror, preset, dataFlag)
+                store_modeX(ModeX, xerror, iget, False)
 
                 If (ModeX = 1) Then
 
@@ -241,20 +236,17 @@ ErrorHandler:
             ToolTip1.SetToolTip(cmdFit, "Fits using only Y Errors ")
         End If
 
-        ' Fills acc, which LoadEqPic needs below, so this call must stay ahead of it.
-        store_FitFunc(acc, retcode, nParams, FitFunc, 1)
+        ' Fills JFitFunc, which LoadEqPic needs below, so this call must stay ahead of it.
+        store_FitFunc(JFitFunc, NTOT, NCON, IA, iget)
 
         txtName.Text = eNAME
         txtExp.Text = EXPNAME
 
-        preset = 1
-        dataFlag = False
+        store_mode(ModeY, mode, Yerr, iget, False)
 
-        store_mode(NumPts, mode, Yerr, preset, dataFlag)
-
-        ' NumPts holds the first value returned by store_mode: 1 means a set error, -1 means
+        ' ModeY is the Y error mode: 1 means a set error, -1 means
         ' sqrt(y), and 0 with ModeSet means autoscale. Any other value leaves the label as it was.
-        If (NumPts = 1) Then
+        If (ModeY = 1) Then
 
             If mode = 1 Then
 
@@ -270,23 +262,21 @@ ErrorHandler:
 
             End If
 
-        ElseIf (NumPts = -1) Then
+        ElseIf (ModeY = -1) Then
 
             lblErrorMode.Text = "Error = SQRT(y)"
 
-        ElseIf (NumPts = 0 And ModeSet) Then
+        ElseIf (ModeY = 0 And ModeSet) Then
 
             lblErrorMode.Text = "no error entered; program scales to chisq = 1"
 
         End If
 
         If (DataInProgram <> 0) Then
-            preset = 1
-
-            store_npts(button, preset)
+            store_npts(npts, iget)
 
             ' Str pads positive numbers with a space, so 25 points shows " 25 data points".
-            lblDataInProgram.Text = Str(button) & " data points"
+            lblDataInProgram.Text = Str(npts) & " data points"
 
             cmdPGPlot.BackColor = System.Drawing.ColorTranslator.FromOle(Green)
             cmdPGPlot.Enabled = True
@@ -303,9 +293,7 @@ ErrorHandler:
         End If
 
 
-        response = "frmHome"
-
-        LoadEqPic(response, acc)
+        LoadEqPic("frmHome", JFitFunc)
 
 
         If (EnableFit()) Then
@@ -328,7 +316,7 @@ ErrorHandler:
         If (DataInProgram <> 0) Then
 
             ' FName must be set before LoadHomeCaption, which puts it in the title.
-            store_DataFileName(FName, 1)
+            store_DataFileName(FName, iget)
 
         Else
 
@@ -510,23 +498,18 @@ ErrorHandler:
 
     Public Sub mnuXYFit_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuXYFit.Click
         Dim ModeY As Short
-        Dim lastmode, button, ModeX As Short
-        Dim acc, xerror As Single
-        Dim preset As Short
+        Dim lastmode, KM, ModeX As Short
+        Dim Yerr, xerror As Single
         Dim message As String
         Dim Response As Short
         Dim xerr() As Single
-        Dim dataFlag As Boolean
-        Dim retcode As Short
 
 
         ' Changing the error type resets FitDone, so an earlier fit no longer counts.
         FitDone = 0
 
         If (ModeSet) Then
-            preset = 1
-            dataFlag = False
-            store_mode(ModeY, lastmode, acc, preset, dataFlag)
+            store_mode(ModeY, lastmode, Yerr, iget, False)
 
             ' A Y mode of 0 means autoscale to reduced chi-squared = 1, which cannot be combined
             ' with X errors.
@@ -541,13 +524,9 @@ ErrorHandler:
                 If Response = MsgBoxResult.Ok Then
                     ModeSet = False
 
-                    ' ModeY = -2 is written with preset 0, unlike the reads in this form, which
-                    ' pass preset 1.
                     ModeY = -2
-                    preset = 0
-                    dataFlag = False
     
-                    store_mode(ModeY, lastmode, acc, preset, dataFlag)
+                    store_mode(ModeY, lastmode, Yerr, iput, False)
 
                     lblErrorMode.Text = "Y Error Type not set"
                 ElseIf Response = MsgBoxResult.Cancel Then
@@ -575,23 +554,18 @@ ErrorHandler:
 
 
 
-            store_KM(button, 1)
+            store_KM(KM, iget)
 
 
-            preset = -2
-
-
-            ' Runs only when data is loaded, using the count that store_KM returned in button.
-            store_sigX(xerr, button, preset)
+            ' Runs only when data is loaded, using the count that store_KM returned in KM.
+            store_sigX(xerr, KM, -2)
 
 
         End If
 
         If (ModeXSet) Then
 
-            dataFlag = False
-
-            store_modeX(ModeX, xerror, 1, dataFlag)
+            store_modeX(ModeX, xerror, iget, False)
 
 
             If (ModeX = 1) Then
