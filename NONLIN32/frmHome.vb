@@ -1,7 +1,5 @@
 Option Strict Off
 Option Explicit On
-#Region "UpgradeSupportWarning"
-#End Region 
 Imports C1.Win.C1Command
 Friend Class frmHome
     Inherits System.Windows.Forms.Form
@@ -28,7 +26,6 @@ Friend Class frmHome
 
     Private Sub SaveData()
         Dim Response As DialogResult
-        Dim tempval As Object
 
         On Error GoTo ErrorHandler
 
@@ -44,7 +41,7 @@ Friend Class frmHome
         Response = CMDialog1Save.ShowDialog
 
         If Response = DialogResult.Cancel Then
-            tempval = MsgBox("here")
+            MsgBox("here")
             Exit Sub
         End If
 
