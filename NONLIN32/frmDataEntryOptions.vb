@@ -1,10 +1,7 @@
-#Region "Imports"
 Imports System
 Imports Microsoft.VisualBasic.Compatibility
-#End Region
 
 
-#Region "frmDataEntryOptions"
 Friend Class frmDataEntryOptions
     Inherits System.Windows.Forms.Form
 	
@@ -50,4 +47,3 @@ Friend Class frmDataEntryOptions
         End If
     End Sub
 End Class
-#End Region
