@@ -5,7 +5,7 @@ Imports Microsoft.VisualBasic.Compatibility
 Friend Class frmDataEntryOptions
     Inherits System.Windows.Forms.Form
 	
-    Private Sub Command1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdOK.Click
+    Private Sub cmdOK_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdOK.Click
 
 
         If optDataFrFile.Checked = False And optDataFrKeyboard.Checked = False Then
