@@ -7,12 +7,10 @@ Module modSpread
     Public Sub CheckNumber(ByRef IRow As Integer, ByRef ICol As Integer, ByRef IType As Integer)
         ' Returns IType = 1 if spreadsheet value is a number and IType = 0 if
         ' it is not (text, empty or an error); the Move handler refuses a cell with IType <> 1.
-        Dim tempvar As SpreadsheetGear.ValueType
         frmSpread.grdSpread.GetLock()
-        tempvar = SpreadsheetGear.ValueType.Number
         ' Row and column are 1-based; grid cells are 0-based. Cells that are not numbers, even empty
         ' ones, give IType = 0.
-        If tempvar = frmSpread.grdSpread.ActiveWorksheet.Cells.Cells(IRow - 1, ICol - 1).ValueType Then
+        If frmSpread.grdSpread.ActiveWorksheet.Cells.Cells(IRow - 1, ICol - 1).ValueType = SpreadsheetGear.ValueType.Number Then
             IType = 1
         Else
             IType = 0
