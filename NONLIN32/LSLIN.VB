@@ -129,10 +129,10 @@ Module LSLIN
         Form5A = VB6.Format(Z, " 0.00000E+00;-0.00000E+00")
     End Function
     Public Sub LoadEqPic(ByRef EqForm As String, ByRef JFitFunc As Short)
-        Static h(10) As Short
+        Static IA(10) As Short
         Dim eqpic As String
-        Dim EqUnit As Short
-        Call store_FitFunc(JFitFunc, EqUnit, 0, h, 1)
+        Dim NTOT As Short
+        Call store_FitFunc(JFitFunc, NTOT, 0, IA, iget)
         Select Case Program
             Case "LIN"
                 If Not FitFuncInProgram Then
@@ -210,18 +210,12 @@ Module LSLIN
         Dim StoreUserModeX As Short
         Dim StoreSIGMAY As Single
         Dim StoreSIGMAX As Single
-        Dim ipkup2 As Short
-        Dim myyUnit As Boolean
         StoreUserMode = 0
         StoreUserModeX = -2
         StoreSIGMAY = 0
         StoreSIGMAX = 0
-        ipkup2 = 0
-        myyUnit = False
-        Call store_mode(-2, StoreUserMode, StoreSIGMAY, ipkup2, myyUnit)
-        ipkup2 = 0
-        myyUnit = False
-        Call store_modeX(StoreUserModeX, StoreSIGMAX, ipkup2, myyUnit)
+        Call store_mode(-2, StoreUserMode, StoreSIGMAY, iput, False)
+        Call store_modeX(StoreUserModeX, StoreSIGMAX, iput, False)
         crlf = Chr(13) & Chr(10)
         PGPlotAlreadyShown = False
         DataFromFile = 0
@@ -298,14 +292,14 @@ Module LSLIN
         Dim npts, KM, mode, imode, typeX, I, FileNum As Short
         Dim Yerr, Xerr As Single
         Dim XCols, YCols As Boolean
-        STOREDAT.store_npts(npts, 1)
-        STOREDAT.store_KM(KM, 1)
-        STOREDAT.store_xysig(X, Y, SIGMAY, KM, 1)
-        STOREDAT.store_mode(mode, imode, Yerr, 1, False)
-        If XYErr Then STOREDAT.store_modeX(typeX, Xerr, 1, False)
+        STOREDAT.store_npts(npts, iget)
+        STOREDAT.store_KM(KM, iget)
+        STOREDAT.store_xysig(X, Y, SIGMAY, KM, iget)
+        STOREDAT.store_mode(mode, imode, Yerr, iget, False)
+        If XYErr Then STOREDAT.store_modeX(typeX, Xerr, iget, False)
         XCols = XYErr And typeX = 3 And UserXerrInProgram
         YCols = mode = 1 And imode = 3
-        If XCols Then STOREDAT.store_sigX(SIGMAX, KM, 1)
+        If XCols Then STOREDAT.store_sigX(SIGMAX, KM, iget)
         FileNum = FreeFile()
         FileOpen(FileNum, FName, OpenMode.Output)
         For I = 1 To npts
@@ -320,7 +314,7 @@ Module LSLIN
         FileClose(FileNum)
         ' The other screens now see saved data under this file name.
         CurrentDataSaved = True
-        STOREDAT.store_DataFileName(FName, 0)
+        STOREDAT.store_DataFileName(FName, iput)
         SetButton()
     End Sub
     Public Function Max(ByRef Int1 As Short, ByRef Int2 As Short) As Short
