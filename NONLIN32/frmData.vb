@@ -76,14 +76,14 @@ Friend Class frmData
         Erase sigfileX
         npts = 0
         KM = 0
-        ' In this form, STOREDAT calls with a final 0 follow changes to the local variables, and
-        ' calls with 1 come before they are used.
-        STOREDAT.store_npts(npts, 0)
-        STOREDAT.store_KM(KM, 0)
-        STOREDAT.store_xysig(X, Y, SIGMAY, KM, 0)
-        STOREDAT.store_sigfile(sigfile, KM, 0)
-        STOREDAT.store_sigX(SIGMAX, KM, 0)
-        STOREDAT.store_sigfileX(sigfileX, KM, 0)
+        ' In this form, STOREDAT calls with iput follow changes to the local variables, and
+        ' calls with iget come before they are used.
+        STOREDAT.store_npts(npts, iput)
+        STOREDAT.store_KM(KM, iput)
+        STOREDAT.store_xysig(X, Y, SIGMAY, KM, iput)
+        STOREDAT.store_sigfile(sigfile, KM, iput)
+        STOREDAT.store_sigX(SIGMAX, KM, iput)
+        STOREDAT.store_sigfileX(sigfileX, KM, iput)
         DataInProgram = False
         mnuWindowPGPlot.Enabled = False
         mnuWindowFit.Enabled = False
@@ -126,7 +126,7 @@ Friend Class frmData
         Dim npts As Short
         ' Points can only be added to existing data; the first entry goes through Enter Data.
         If Not DataInProgram = 0 Then
-            STOREDAT.store_npts(npts, 1)
+            STOREDAT.store_npts(npts, iget)
             readxy(npts)
         End If
     End Sub
@@ -137,7 +137,7 @@ Friend Class frmData
         '----------------------------------------------------------------------------------------------------------
         Dim npts As Short
         If Not DataInProgram Then Exit Sub
-        STOREDAT.store_npts(npts, 1)
+        STOREDAT.store_npts(npts, iget)
         cleargrid()
         ' npts is read first only so cleardata can zero the caller's copy.
         cleardata(npts)
@@ -162,7 +162,7 @@ Friend Class frmData
         'this function returns to the home screen; it saves the data file name value in DataFileName in
         'store dat
         '----------------------------------------------------------------------------------------------------------
-        STOREDAT.store_DataFileName(FName, 0)
+        STOREDAT.store_DataFileName(FName, iput)
         ' Cleared so the next activation refreshes from STOREDAT.
         frmDataActive = False
         Me.Hide()
@@ -278,9 +278,9 @@ Done:
         If DataInProgram = 0 Then Exit Sub
 
 
-        STOREDAT.store_npts(npts, 1)
-        STOREDAT.store_mode(mode, modeX, error_Renamed, 1, False)
-        If XYErr = True Then STOREDAT.store_modeX(typeX, errorX, 1, False)
+        STOREDAT.store_npts(npts, iget)
+        STOREDAT.store_mode(mode, modeX, error_Renamed, iget, False)
+        If XYErr = True Then STOREDAT.store_modeX(typeX, errorX, iget, False)
 
         For I = 1 To npts
             Temp = X(I)
@@ -293,12 +293,12 @@ Done:
         Else
             SIG(npts, error_Renamed, mode, modeX, Y, SIGMAY, KM, Ndum)
         End If
-        STOREDAT.store_xysig(X, Y, SIGMAY, KM, 0)
+        STOREDAT.store_xysig(X, Y, SIGMAY, KM, iput)
         If XYErr = True Then
             ' Typed X errors (type 3) stay as stored. Types 1 and 2 are rederived from the new X
             ' values.
             If typeX <> 3 Then SIG(npts, errorX, 1, typeX, X, SIGMAX, KM, Ndum)
-            STOREDAT.store_sigX(SIGMAX, KM, 0)
+            STOREDAT.store_sigX(SIGMAX, KM, iput)
         End If
         cleargrid()
         data2grid()
@@ -317,9 +317,9 @@ Done:
         Dim E As Short
         Dim errorX, error_Renamed As Single
 
-        STOREDAT.store_npts(npts, 1)
-        STOREDAT.store_mode(mode, modeX, error_Renamed, 1, False)
-        If XYErr Then STOREDAT.store_modeX(typeX, errorX, 1, False)
+        STOREDAT.store_npts(npts, iget)
+        STOREDAT.store_mode(mode, modeX, error_Renamed, iget, False)
+        If XYErr Then STOREDAT.store_modeX(typeX, errorX, iget, False)
         cleargrid()
         'set up cell "containers"
         grdData.GetLock()
@@ -367,7 +367,7 @@ Done:
 
         Me.Cursor = Cursors.Default
 
-        STOREDAT.store_mode(mode, modeX, error_Renamed, 1, False)
+        STOREDAT.store_mode(mode, modeX, error_Renamed, iget, False)
         If mode = 1 Then
             If modeX = 1 Then
 
@@ -385,7 +385,7 @@ Done:
             lblErrorMode.Text = "no error entered; program scales to chisq = 1"
         End If
         ' The name may have changed on Home (Save Data), which stores it as this screen's Continue does.
-        If DataInProgram Then STOREDAT.store_DataFileName(FName, 1)
+        If DataInProgram Then STOREDAT.store_DataFileName(FName, iget)
         LoadDataCaption()
 
         If ADV Then
@@ -417,22 +417,22 @@ Done:
             ' changed 4 june 07, to fix problem with having old XYsignals (during multiple entries to datsscreen)
             ' for a file with errors added to one with no errors
 
-            STOREDAT.store_KM(KM, 1)
-            STOREDAT.store_KM(KM, 1)
-            STOREDAT.store_xysig(X, Y, SIGMAY, KM, 1)
+            STOREDAT.store_KM(KM, iget)
+            STOREDAT.store_KM(KM, iget)
+            STOREDAT.store_xysig(X, Y, SIGMAY, KM, iget)
             If UserYerrInProgram Then
-                STOREDAT.store_sigfile(sigfile, KM, 1)
+                STOREDAT.store_sigfile(sigfile, KM, iget)
             Else
                 ' Without typed Y errors, sigfile is only resized to the current KM, keeping what
                 ' it held.
                 ReDim Preserve sigfile(KM)
             End If
-            STOREDAT.store_npts(npts, 1)
+            STOREDAT.store_npts(npts, iget)
             If XYErr Then
-                STOREDAT.store_modeX(typeX, errorX, 1, False)
-                STOREDAT.store_sigX(SIGMAX, KM, 1)
+                STOREDAT.store_modeX(typeX, errorX, iget, False)
+                STOREDAT.store_sigX(SIGMAX, KM, iget)
                 If UserXerrInProgram Then
-                    STOREDAT.store_sigfileX(sigfileX, KM, 1)
+                    STOREDAT.store_sigfileX(sigfileX, KM, iget)
                 Else
                     ' Without typed X errors, sigfileX is reallocated empty at the current KM.
                     ReDim sigfileX(KM)
@@ -586,9 +586,9 @@ Done:
         Dim error_Renamed, errorX As Single
 
         'Reads the Y error mode and, when needed, the X error mode
-        STOREDAT.store_mode(mode, modeX, error_Renamed, 1, False)
+        STOREDAT.store_mode(mode, modeX, error_Renamed, iget, False)
 
-        If XYErr Or ModeXSet Then STOREDAT.store_modeX(typeX, errorX, 1, False)
+        If XYErr Or ModeXSet Then STOREDAT.store_modeX(typeX, errorX, iget, False)
 
         objTextFile.Load(FName)
         'check for file open error
@@ -784,20 +784,20 @@ LastLine:
             End If
         End If
 
-        STOREDAT.store_npts(npoints, 0)
-        STOREDAT.store_KM(KM, 0)
-        STOREDAT.store_xysig(X, Y, SIGMAY, KM, 0)
+        STOREDAT.store_npts(npoints, iput)
+        STOREDAT.store_KM(KM, iput)
+        STOREDAT.store_xysig(X, Y, SIGMAY, KM, iput)
         If (XYErr Or ModeXSet) Then
-            STOREDAT.store_sigX(SIGMAX, KM, 0)
+            STOREDAT.store_sigX(SIGMAX, KM, iput)
         End If
         ' The "user errors present" flags are set only when the file had error columns. A
         ' two-column file leaves them as they were.
         If Col = 3 Then
-            STOREDAT.store_sigfile(sigfile, KM, 0)
+            STOREDAT.store_sigfile(sigfile, KM, iput)
             UserYerrInProgram = True
         ElseIf Col = 4 Then
-            STOREDAT.store_sigfile(sigfile, KM, 0)
-            STOREDAT.store_sigfileX(sigfileX, KM, 0)
+            STOREDAT.store_sigfile(sigfile, KM, iput)
+            STOREDAT.store_sigfileX(sigfileX, KM, iput)
             UserYerrInProgram = True
             UserXerrInProgram = True
         End If
@@ -835,8 +835,8 @@ LastLine:
         Dim xcoll As IRange
 
         'Reads the error mode into Sigtype and Errortype and the error value into sigY
-        STOREDAT.store_mode(Sigtype, Errortype, sigY, 1, False)
-        If XYErr Or ModeXSet Then STOREDAT.store_modeX(TypeX, sigX, 1, False)
+        STOREDAT.store_mode(Sigtype, Errortype, sigY, iget, False)
+        If XYErr Or ModeXSet Then STOREDAT.store_modeX(TypeX, sigX, iget, False)
 
         Error_Renamed = 0
         ' After any start the capacity is KM. It grows by 100 when npts reaches it: after the
@@ -1080,15 +1080,15 @@ GetLine:    'last ans which wasn't accepted is presented again
 ' Reached from "*" or a blank answer with at least 3 points, and also when the loop runs out.
 done:
 
-        STOREDAT.store_npts(npts, 0)
-        STOREDAT.store_KM(KM, 0)
-        STOREDAT.store_xysig(X, Y, SIGMAY, KM, 0)
+        STOREDAT.store_npts(npts, iput)
+        STOREDAT.store_KM(KM, iput)
+        STOREDAT.store_xysig(X, Y, SIGMAY, KM, iput)
         If Sigtype = 1 And Errortype = 3 Then
-            STOREDAT.store_sigfile(sigfile, KM, 0)
+            STOREDAT.store_sigfile(sigfile, KM, iput)
         End If
         If XYErr Or ModeXSet Then
-            STOREDAT.store_sigX(SIGMAX, KM, 0)
-            If TypeX = 3 Then STOREDAT.store_sigfileX(sigfileX, KM, 0)
+            STOREDAT.store_sigX(SIGMAX, KM, iput)
+            If TypeX = 3 Then STOREDAT.store_sigfileX(sigfileX, KM, iput)
         End If
 
         cmdEnterData.Enabled = False
@@ -1262,16 +1262,16 @@ done:
         Dim Ans, Prompt As String
 
         'just give the current title information
-        STOREDAT.store_mode(mode, modeX, error_Renamed, 1, False)
+        STOREDAT.store_mode(mode, modeX, error_Renamed, iget, False)
 
         If XYErr Then
             '
             ' a separate sigma is stored for X and also one for Y when XYErr is true
             '
-            STOREDAT.store_modeX(typeX, errorX, 1, False)
+            STOREDAT.store_modeX(typeX, errorX, iget, False)
         End If
 
-        STOREDAT.store_npts(npts, 1)
+        STOREDAT.store_npts(npts, iget)
         'figure out which cell was pressed------------------
 
         grdData.GetLock()
@@ -1365,12 +1365,12 @@ RetryGet:   Prompt = "Please edit point."
                 data2grid()
 
                 ' Reads the current KM before the arrays are written back with that bound.
-                STOREDAT.store_KM(KM, 1)
-                STOREDAT.store_xysig(X, Y, SIGMAY, KM, 0)
-                STOREDAT.store_sigfile(sigfile, KM, 0)
+                STOREDAT.store_KM(KM, iget)
+                STOREDAT.store_xysig(X, Y, SIGMAY, KM, iput)
+                STOREDAT.store_sigfile(sigfile, KM, iput)
                 If XYErr Then
-                    STOREDAT.store_sigX(SIGMAX, KM, 0)
-                    STOREDAT.store_sigfileX(sigfileX, KM, 0)
+                    STOREDAT.store_sigX(SIGMAX, KM, iput)
+                    STOREDAT.store_sigfileX(sigfileX, KM, iput)
                 End If
                 CurrentDataSaved = 0
                 FitDone = 0
@@ -1428,7 +1428,7 @@ done2:
             '
             ' begin processing the event for a delete
             '
-            STOREDAT.store_npts(npts, 1)
+            STOREDAT.store_npts(npts, iget)
             Nptsold = npts
 
             grdData.GetLock()
@@ -1545,13 +1545,13 @@ done2:
                 Else
                     'If there is data then store the new npts and data
                     MsgBox("here")
-                    STOREDAT.store_npts(npts, 0)
-                    STOREDAT.store_xysig(X, Y, SIGMAY, KM, 0)
+                    STOREDAT.store_npts(npts, iput)
+                    STOREDAT.store_xysig(X, Y, SIGMAY, KM, iput)
                     If UserYerrInProgram = True Then
-                        STOREDAT.store_sigfile(sigfile, KM, 0)
+                        STOREDAT.store_sigfile(sigfile, KM, iput)
                     End If
-                    If XYErr Then STOREDAT.store_sigX(SIGMAX, KM, 0)
-                    If UserXerrInProgram Then STOREDAT.store_sigfileX(sigfileX, KM, 0)
+                    If XYErr Then STOREDAT.store_sigX(SIGMAX, KM, iput)
+                    If UserXerrInProgram Then STOREDAT.store_sigfileX(sigfileX, KM, iput)
                     'Set ncols equal to the bigger of npts and ERow
                     grdData.GetLock()
                     ' The cell just below the larger of the old range end and the new point count
