@@ -150,27 +150,27 @@ Friend Class frmErrorMode
 		
 		ModeSetHere = True
 		
-		irw = 0
+		irw = iput
 		store_mode(NewErrorMode, NewErrorType, errtypesngl, irw, ModeSetHere)
 		LSLIN.ModeSet = True
 		If LSLIN.DataInProgram <> 0 Then
-			irw = 1
+			irw = iget
 			' errmode is reused here to hold the point count read back, not an error mode.
 			Call store_npts(errmode, irw)
-			irw = 1
+			irw = iget
 			Call store_KM(KM, irw)
-			irw = 1
+			irw = iget
 			Call store_xysig(X, Y, SIGMAY, KM, irw)
 			If NewErrorMode = 1 And NewErrorType = 3 Then
 				If LSLIN.UserYerrInProgram Then
-					irw = 1
+					irw = iget
 					Call store_sigfile(sigfile, KM, irw)
 					' Arrays are 1-based; points 1 to the count are replaced by the stored
 					' per-point errors.
 					For i = 1 To errmode
 						SIGMAY(i) = sigfile(i)
 					Next i
-					irw = 0
+					irw = iput
 					Call store_xysig(X, Y, SIGMAY, KM, irw)
 					MsgBox("Please check your Y Errors on the Data Screen")
 				Else
@@ -180,7 +180,7 @@ Friend Class frmErrorMode
 				' All other modes have their Y errors recomputed from the new mode, type and
 				' value, then written back.
 				SIG(errmode, errtypesngl, NewErrorMode, NewErrorType, Y, SIGMAY, KM, NewErrorFlag)
-				irw = 0
+				irw = iput
 				Call store_xysig(X, Y, SIGMAY, KM, irw)
 			End If
 		End If
@@ -207,7 +207,7 @@ Friend Class frmErrorMode
 		Dim errmode As Short
 		Dim errtype As Short
 		If LSLIN.ModeSet Then
-			irw = 1
+			irw = iget
 			Call store_mode(errmode, errtype, 0.0!, irw, ModeSetHere)
 			
 			If ModeSetHere Then

@@ -155,27 +155,27 @@ Friend Class frmParser
             For i = 1 To NTOT
                 If txtParamVal(i - 1).Text <> "" Then
                     LSLIN.AAUserInProgram = True
-                    STOREDAT.store_AAUser(AAUser, 0)
+                    STOREDAT.store_AAUser(AAUser, iput)
                     Exit For
                 End If
             Next i
 
             If JFitFunc > 0 Then
-                STOREDAT.store_FitFunc(JFitFunc, NTOT, NCON, IA, 0)
+                STOREDAT.store_FitFunc(JFitFunc, NTOT, NCON, IA, iput)
                 LSLIN.FitFuncInProgram = True
             End If
 
             LSLIN.UserFuncInProg = True
 
             bufstr = txtEquation.Text
-            STOREDAT.store_UserFunc(bufstr, 0)
+            STOREDAT.store_UserFunc(bufstr, iput)
 
             ' 11 is analytic and 12 numerical derivatives. Slot 0 receives the equation line in
             ' both cases.
             If JFitFunc = 11 Or JFitFunc = 12 Then
                 InString.Value = FuncStr(1)
                 n = 0
-                holdstringbuf(InString.Value, ErrString.Value, 0, n)
+                holdstringbuf(InString.Value, ErrString.Value, iput, n)
             End If
 
             ' For analytic derivatives, slot i gets the line after the equation for parameter i.
@@ -184,7 +184,7 @@ Friend Class frmParser
                 For i = 1 To NTOT
                     InString.Value = FuncStr(i + 1)
                     n = i
-                    holdstringbuf(InString.Value, ErrString.Value, 0, n)
+                    holdstringbuf(InString.Value, ErrString.Value, iput, n)
                 Next i
             End If
 
@@ -291,8 +291,7 @@ mExit:
 			optAnalyDeriv.Checked = True
 			JFitFunc = 11
 		Else
-            ' The last argument is 1 when reading stored values back and 0 when storing them.
-            STOREDAT.store_FitFunc(JFitFunc, NTOT, NCON, IA, 1)
+            STOREDAT.store_FitFunc(JFitFunc, NTOT, NCON, IA, iget)
 			
 			If JFitFunc = 11 Then
 				optAnalyDeriv.Checked = True
@@ -303,12 +302,12 @@ mExit:
 			' The equation and values are restored only if values were stored. Otherwise only the
 			' fit type, count and holds come back.
 			If LSLIN.AAUserInProgram Then
-                STOREDAT.store_UserFunc(bufstr, 1)
+                STOREDAT.store_UserFunc(bufstr, iget)
                 
                 txtEquation.Text = bufstr
 				SetEq(bufstr, n)
 				
-                STOREDAT.store_AAUser(AAUser, 1)
+                STOREDAT.store_AAUser(AAUser, iget)
 				
 				txtNterms.Text = Str(NTOT)
 				nterms = NTOT

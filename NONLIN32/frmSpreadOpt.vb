@@ -13,7 +13,7 @@ Friend Class frmSpreadOpt
 	Private Sub cmdCancel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdCancel.Click
 		' On cancel, -2 is stored in place of the column count.
 		NoCols = - 2
-		STOREDAT.store_spreadcols(ColStr, IColX, IColY, IColYerr, IColXerr, NoCols, NumPoints, 0)
+		STOREDAT.store_spreadcols(ColStr, IColX, IColY, IColYerr, IColXerr, NoCols, NumPoints, iput)
 		Me.Close()
 		Me.Dispose()
 	End Sub
@@ -122,7 +122,7 @@ Friend Class frmSpreadOpt
 			End Select
 		Next Jcol
 		
-		STOREDAT.store_spreadcols(ColStr, IColX, IColY, IColYerr, IColXerr, NoCols, NumPoints, 0)
+		STOREDAT.store_spreadcols(ColStr, IColX, IColY, IColYerr, IColXerr, NoCols, NumPoints, iput)
 		
 		Me.Close()
 		Me.Dispose()
@@ -132,9 +132,9 @@ Friend Class frmSpreadOpt
 		Dim Ict, Jct As Short
 		Dim SprdString As String
 		
-		' Called with 1 before ColStr, NoCols and NumPoints are used below, so this fills them; OK
-		' and Cancel pass 0.
-		STOREDAT.store_spreadcols(ColStr, IColX, IColY, IColYerr, IColXerr, NoCols, NumPoints, 1)
+		' Called with iget before ColStr, NoCols and NumPoints are used below, so this fills them; OK
+		' and Cancel pass iput.
+		STOREDAT.store_spreadcols(ColStr, IColX, IColY, IColYerr, IColXerr, NoCols, NumPoints, iget)
 		
 		If LSLIN.XYErr = False Then 'No X or Y errors are present
 			optCol1(3).Visible = False

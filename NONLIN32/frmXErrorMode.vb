@@ -191,7 +191,7 @@ ReQstinp2:
 		
 		XModeSetHere = True
 		' In mode 3 no value is read, so XERRORVALUE is still its default of 0 when stored.
-		irw = 0
+		irw = iput
 		store_modeX(mode, XERRORVALUE, irw, XModeSetHere) 'mode flag and XERRORVALUES are stored in files
 		''''''''''''DESCRIPTIONS OF X UNCERTAINTY MODES'''''''''''''
 		'''This code moved from Sub Dat bassically so if the mode pulldown
@@ -223,13 +223,13 @@ ReQstinp2:
 		
 		LSLIN.ModeXSet = True
 		If DataInProgram Then
-			irw = 1
+			irw = iget
 			store_npts(NPT, irw)
-			irw = 1
+			irw = iget
 			' KM must be fetched before SIGMAX is sized with it.
 			store_KM(KM, irw)
 			ReDim SIGMAX(KM)
-			irw = 1
+			irw = iget
 			store_xysig(X, Y, SIGMAY, KM, irw)
 			If mode = 3 Then
 				If UserXerrInProgram Then
@@ -239,7 +239,7 @@ ReQstinp2:
 					' entered a new value it is in sigfilex() array,
 					' else the old values are there
 					'store the user value for Xerr
-					irw = 1
+					irw = iget
 					store_sigfileX(sigfileX, KM, irw)
 					'fill in sigX array again
 					For i = 1 To NPT
@@ -247,7 +247,7 @@ ReQstinp2:
 						' not exceed KM.
 						SIGMAX(i) = sigfileX(i)
 					Next i
-					irw = 0
+					irw = iput
 					store_sigX(SIGMAX, KM, irw)
 					MsgBox("Please check your X Errors on the Data Screen")
 					
@@ -264,7 +264,7 @@ ReQstinp2:
 				' and set in their corresponding resource FORTRAN PAS files.
 				Call SIG(NPT, XERRORVALUE, irw, mode, X, SIGMAX, KM, IOK)
 				' SIGMAX is written back after SIG has filled it from the mode and value.
-				irw = 0
+				irw = iput
 				store_sigX(SIGMAX, KM, irw)
 			End If
 		End If
@@ -313,7 +313,7 @@ ReQstinp2:
             'backreference program to point to the mode setting that generated the X error
             'This is either from this calculation (if XanalX) or from the reading in from
             'the input file.
-            irw = 1
+            irw = iget
             store_modeX(mode, XERRORVALUE, irw, XModeSetHere)
             If XModeSetHere Then 'These are flags set here and passed to X SIG and XANAL 
                 'as well that tell where the ModeX choice was set.
