@@ -48,14 +48,10 @@
 		Me.cmdCancel.DialogResult = System.Windows.Forms.DialogResult.Cancel
 		Me.cmdCancel.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
 		Me.cmdCancel.ForeColor = System.Drawing.SystemColors.ControlText
-		Dim tmp As System.Windows.Forms.Button = Me.cmdCancel
-		Dim loc As System.Drawing.Point = New System.Drawing.Point(176, 224)
-		tmp.Location = loc
+		Me.cmdCancel.Location = New System.Drawing.Point(176, 224)
 		Me.cmdCancel.Name = "cmdCancel"
 		Me.cmdCancel.RightToLeft = System.Windows.Forms.RightToLeft.No
-		Dim tmp2 As System.Windows.Forms.Button = Me.cmdCancel
-		Dim siz As System.Drawing.Size = New System.Drawing.Size(57, 33)
-		tmp2.Size = siz
+		Me.cmdCancel.Size = New System.Drawing.Size(57, 33)
 		Me.cmdCancel.TabIndex = 0
 		Me.cmdCancel.Text = "Cancel"
 		Me.cmdCancel.UseVisualStyleBackColor = False
@@ -63,14 +59,10 @@
 		Me.cmdOK.Cursor = System.Windows.Forms.Cursors.Default
 		Me.cmdOK.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
 		Me.cmdOK.ForeColor = System.Drawing.SystemColors.ControlText
-		Dim tmp3 As System.Windows.Forms.Button = Me.cmdOK
-		loc = New System.Drawing.Point(56, 228)
-		tmp3.Location = loc
+		Me.cmdOK.Location = New System.Drawing.Point(56, 228)
 		Me.cmdOK.Name = "cmdOK"
 		Me.cmdOK.RightToLeft = System.Windows.Forms.RightToLeft.No
-		Dim tmp4 As System.Windows.Forms.Button = Me.cmdOK
-		siz = New System.Drawing.Size(57, 33)
-		tmp4.Size = siz
+		Me.cmdOK.Size = New System.Drawing.Size(57, 33)
 		Me.cmdOK.TabIndex = 5
 		Me.cmdOK.Text = "OK"
 		Me.cmdOK.UseVisualStyleBackColor = False
@@ -79,14 +71,10 @@
 		Me._optErrorMode_4.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
 		Me._optErrorMode_4.ForeColor = System.Drawing.SystemColors.WindowText
 		Me.optErrorMode.SetIndex(Me._optErrorMode_4, CType(4, Short))
-		Dim tmp5 As System.Windows.Forms.RadioButton = Me._optErrorMode_4
-		loc = New System.Drawing.Point(24, 188)
-		tmp5.Location = loc
+		Me._optErrorMode_4.Location = New System.Drawing.Point(24, 188)
 		Me._optErrorMode_4.Name = "_optErrorMode_4"
 		Me._optErrorMode_4.RightToLeft = System.Windows.Forms.RightToLeft.No
-		Dim tmp6 As System.Windows.Forms.RadioButton = Me._optErrorMode_4
-		siz = New System.Drawing.Size(297, 25)
-		tmp6.Size = siz
+		Me._optErrorMode_4.Size = New System.Drawing.Size(297, 25)
 		Me._optErrorMode_4.TabIndex = 4
 		Me._optErrorMode_4.TabStop = True
 		Me._optErrorMode_4.Text = " None; errors autoscaled assuming chi-sq = 1"
@@ -96,14 +84,10 @@
 		Me._optErrorMode_3.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
 		Me._optErrorMode_3.ForeColor = System.Drawing.SystemColors.WindowText
 		Me.optErrorMode.SetIndex(Me._optErrorMode_3, CType(3, Short))
-		Dim tmp7 As System.Windows.Forms.RadioButton = Me._optErrorMode_3
-		loc = New System.Drawing.Point(24, 152)
-		tmp7.Location = loc
+		Me._optErrorMode_3.Location = New System.Drawing.Point(24, 152)
 		Me._optErrorMode_3.Name = "_optErrorMode_3"
 		Me._optErrorMode_3.RightToLeft = System.Windows.Forms.RightToLeft.No
-		Dim tmp8 As System.Windows.Forms.RadioButton = Me._optErrorMode_3
-		siz = New System.Drawing.Size(217, 25)
-		tmp8.Size = siz
+		Me._optErrorMode_3.Size = New System.Drawing.Size(217, 25)
 		Me._optErrorMode_3.TabIndex = 3
 		Me._optErrorMode_3.TabStop = True
 		Me._optErrorMode_3.Text = " Error = Square Root of Y value"
@@ -113,14 +97,10 @@
 		Me._optErrorMode_2.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
 		Me._optErrorMode_2.ForeColor = System.Drawing.SystemColors.WindowText
 		Me.optErrorMode.SetIndex(Me._optErrorMode_2, CType(2, Short))
-		Dim tmp9 As System.Windows.Forms.RadioButton = Me._optErrorMode_2
-		loc = New System.Drawing.Point(24, 116)
-		tmp9.Location = loc
+		Me._optErrorMode_2.Location = New System.Drawing.Point(24, 116)
 		Me._optErrorMode_2.Name = "_optErrorMode_2"
 		Me._optErrorMode_2.RightToLeft = System.Windows.Forms.RightToLeft.No
-		Dim tmp10 As System.Windows.Forms.RadioButton = Me._optErrorMode_2
-		siz = New System.Drawing.Size(217, 25)
-		tmp10.Size = siz
+		Me._optErrorMode_2.Size = New System.Drawing.Size(217, 25)
 		Me._optErrorMode_2.TabIndex = 2
 		Me._optErrorMode_2.TabStop = True
 		Me._optErrorMode_2.Text = " Enter each Y error individually"
@@ -130,14 +110,10 @@
 		Me._optErrorMode_1.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
 		Me._optErrorMode_1.ForeColor = System.Drawing.SystemColors.WindowText
 		Me.optErrorMode.SetIndex(Me._optErrorMode_1, CType(1, Short))
-		Dim tmp11 As System.Windows.Forms.RadioButton = Me._optErrorMode_1
-		loc = New System.Drawing.Point(24, 80)
-		tmp11.Location = loc
+		Me._optErrorMode_1.Location = New System.Drawing.Point(24, 80)
 		Me._optErrorMode_1.Name = "_optErrorMode_1"
 		Me._optErrorMode_1.RightToLeft = System.Windows.Forms.RightToLeft.No
-		Dim tmp12 As System.Windows.Forms.RadioButton = Me._optErrorMode_1
-		siz = New System.Drawing.Size(241, 25)
-		tmp12.Size = siz
+		Me._optErrorMode_1.Size = New System.Drawing.Size(241, 25)
 		Me._optErrorMode_1.TabIndex = 1
 		Me._optErrorMode_1.TabStop = True
 		Me._optErrorMode_1.Text = " Same (constant) error for each Y"
@@ -147,14 +123,10 @@
 		Me._optErrorMode_0.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
 		Me._optErrorMode_0.ForeColor = System.Drawing.SystemColors.WindowText
 		Me.optErrorMode.SetIndex(Me._optErrorMode_0, CType(0, Short))
-		Dim tmp13 As System.Windows.Forms.RadioButton = Me._optErrorMode_0
-		loc = New System.Drawing.Point(24, 48)
-		tmp13.Location = loc
+		Me._optErrorMode_0.Location = New System.Drawing.Point(24, 48)
 		Me._optErrorMode_0.Name = "_optErrorMode_0"
 		Me._optErrorMode_0.RightToLeft = System.Windows.Forms.RightToLeft.No
-		Dim tmp14 As System.Windows.Forms.RadioButton = Me._optErrorMode_0
-		siz = New System.Drawing.Size(193, 25)
-		tmp14.Size = siz
+		Me._optErrorMode_0.Size = New System.Drawing.Size(193, 25)
 		Me._optErrorMode_0.TabIndex = 0
 		Me._optErrorMode_0.TabStop = True
 		Me._optErrorMode_0.Text = " Y Error as percentage of Y"
@@ -163,28 +135,18 @@
 		Me.Label1.Cursor = System.Windows.Forms.Cursors.Default
 		Me.Label1.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
 		Me.Label1.ForeColor = System.Drawing.SystemColors.WindowText
-		Dim tmp15 As System.Windows.Forms.Label = Me.Label1
-		loc = New System.Drawing.Point(24, 8)
-		tmp15.Location = loc
+		Me.Label1.Location = New System.Drawing.Point(24, 8)
 		Me.Label1.Name = "Label1"
 		Me.Label1.RightToLeft = System.Windows.Forms.RightToLeft.No
-		Dim tmp16 As System.Windows.Forms.Label = Me.Label1
-		siz = New System.Drawing.Size(241, 25)
-		tmp16.Size = siz
+		Me.Label1.Size = New System.Drawing.Size(241, 25)
 		Me.Label1.TabIndex = 7
 		Me.Label1.Text = "Please choose Y error mode; click on OK or hit Enter key to continue"
 		Me.AcceptButton = Me.cmdOK
-		Dim tmp17 As System.Windows.Forms.Form = Me
-		Dim ssize As System.Drawing.SizeF
-		ssize.Width = 6.0!
-		ssize.Height = 12.0!
-		tmp17.AutoScaleDimensions = ssize
+		Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
 		Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
 		Me.BackColor = System.Drawing.SystemColors.Window
 		Me.CancelButton = Me.cmdCancel
-		Dim tmp18 As System.Windows.Forms.Form = Me
-		siz = New System.Drawing.Size(318, 275)
-		tmp18.ClientSize = siz
+		Me.ClientSize = New System.Drawing.Size(318, 275)
 		Me.ControlBox = False
 		Me.Controls.Add(Me.cmdCancel)
 		Me.Controls.Add(Me.cmdOK)
@@ -197,9 +159,7 @@
 		Me.Cursor = System.Windows.Forms.Cursors.Default
 		Me.Font = New System.Drawing.Font("Arial", 7.5!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
 		Me.ForeColor = System.Drawing.SystemColors.WindowText
-		Dim tmp19 As System.Windows.Forms.Form = Me
-		loc = New System.Drawing.Point(179, 73)
-		tmp19.Location = loc
+		Me.Location = New System.Drawing.Point(179, 73)
 		Me.MaximizeBox = False
 		Me.MinimizeBox = False
 		Me.Name = "frmErrorMode"
