@@ -556,9 +556,8 @@ Done:
         '   to close the help screen
         '----------------------------------------------------------------------------------------------------------
         Dim ret As Short
-        Dim MyHelpFile As String = "dummy"
         ' Asks Windows Help to close when this form closes. The file name is a dummy.
-        ret = WinHelp(Me.Handle.ToInt32, MyHelpFile, HELP_QUIT, 0&)
+        ret = WinHelp(Me.Handle.ToInt32, "dummy", HELP_QUIT, 0&)
     End Sub
 
     Private Sub OpenFile(ByRef FName As String)
