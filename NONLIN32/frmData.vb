@@ -269,7 +269,7 @@ Done:
         Dim Temp As Single
         Dim I, npts As Short
         Dim Ndum As Short
-        Dim modeX As Short
+        Dim imode As Short
         Dim typeX As Short
         Dim errorX As Single
         Dim mode As Short
@@ -279,7 +279,7 @@ Done:
 
 
         STOREDAT.store_npts(npts, iget)
-        STOREDAT.store_mode(mode, modeX, error_Renamed, iget, False)
+        STOREDAT.store_mode(mode, imode, error_Renamed, iget, False)
         If XYErr = True Then STOREDAT.store_modeX(typeX, errorX, iget, False)
 
         For I = 1 To npts
@@ -288,10 +288,10 @@ Done:
             Y(I) = Temp
         Next I
         'never corrected these for switched xy sigmas for the special cases
-        If mode = 1 And modeX = 3 Then
+        If mode = 1 And imode = 3 Then
             'do nothing--we assume the errors has already been switched manually by the user
         Else
-            SIG(npts, error_Renamed, mode, modeX, Y, SIGMAY, KM, Ndum)
+            SIG(npts, error_Renamed, mode, imode, Y, SIGMAY, KM, Ndum)
         End If
         STOREDAT.store_xysig(X, Y, SIGMAY, KM, iput)
         If XYErr = True Then
@@ -311,14 +311,14 @@ Done:
         '----------------------------------------------------------------------------------------------------------
         'copy data in X,Y, sigmaY and sigma X arrays to the xdata screen
         '----------------------------------------------------------------------------------------------------------
-        Dim I, npts, mode, modeX, typeX As Short
+        Dim I, npts, mode, imode, typeX As Short
         Dim RangeSel As IRange
         Dim xcoll As IRange
         Dim E As Short
         Dim errorX, error_Renamed As Single
 
         STOREDAT.store_npts(npts, iget)
-        STOREDAT.store_mode(mode, modeX, error_Renamed, iget, False)
+        STOREDAT.store_mode(mode, imode, error_Renamed, iget, False)
         If XYErr Then STOREDAT.store_modeX(typeX, errorX, iget, False)
         cleargrid()
         'set up cell "containers"
@@ -329,10 +329,10 @@ Done:
         For I = 1 To npts
             xcoll(I - 1, JColX).Value = Form5(X(I))
             xcoll(I - 1, JColY).Value = Form5(Y(I))
-            ' The Y error column is filled only in modes 1 and -1. In per-point mode (modeX 3) it
+            ' The Y error column is filled only in modes 1 and -1. In per-point mode (imode 3) it
             ' stays blank until the user has supplied errors, so no derived values are shown as if
             ' typed.
-            If (mode = 1 Or mode = -1) AndAlso ((modeX = 3 And UserYerrInProgram) Or Not (modeX = 3)) Then xcoll(I - 1, JColYerr).Value = Form5(SIGMAY(I))
+            If (mode = 1 Or mode = -1) AndAlso ((imode = 3 And UserYerrInProgram) Or Not (imode = 3)) Then xcoll(I - 1, JColYerr).Value = Form5(SIGMAY(I))
             ' The X error column likewise shows typed errors only once they exist, and derived
             ' ones (types 1, 2) always.
             If XYErr And ((typeX = 3 And UserXerrInProgram) Or (typeX > 0 And typeX < 3)) Then xcoll(I - 1, JColXErr).Value = Form5(SIGMAX(I))
@@ -346,7 +346,7 @@ Done:
         '   refreshes the error mode label, the menus and the grid each time the screen is activated;
         '   frmDataActive prevents it from being run twice
         '----------------------------------------------------------------------------------------------------------
-        Dim mode, modeX, typeX, npts As Short
+        Dim mode, imode, typeX, npts As Short
         Dim error_Renamed, errorX, SYX As Single
         Dim S, msg As String
 
@@ -367,16 +367,16 @@ Done:
 
         Me.Cursor = Cursors.Default
 
-        STOREDAT.store_mode(mode, modeX, error_Renamed, iget, False)
+        STOREDAT.store_mode(mode, imode, error_Renamed, iget, False)
         If mode = 1 Then
-            If modeX = 1 Then
+            If imode = 1 Then
 
                 ' VB6 "0.00%" multiplies by 100: an error of 0.05 shows as "5.00%Error".
                 lblErrorMode.Text = VB6.Format(error_Renamed, "0.00%") & "Error"
-            ElseIf modeX = 2 Then
+            ElseIf imode = 2 Then
                 ' Scientific format: 0.002 shows as "2.00E-03Error".
                 lblErrorMode.Text = VB6.Format(error_Renamed, "0.00E+00") & "Error"
-            ElseIf modeX = 3 Then
+            ElseIf imode = 3 Then
                 lblErrorMode.Text = "Separate error" & crlf & "for each point"
             End If
         ElseIf mode = -1 Then
@@ -447,7 +447,7 @@ Done:
         End If
 
 
-        If modeX = 3 And UserYerrInProgram = False And DataInProgram Then
+        If imode = 3 And UserYerrInProgram = False And DataInProgram Then
             S = "Y Error Mode is set to individual errors for each point " & vbCrLf
             S = S & "but those errors have not yet been entered.  Please " & vbCrLf
             S = S & "either enter them here, or enter them on the spreadsheet " & vbCrLf
@@ -579,13 +579,13 @@ Done:
         npoints = 0
         ReadErr = 0
 
-        ' mode and modeX will determine if errors are specified in the input file: if it is not a
+        ' mode and imode will determine if errors are specified in the input file: if it is not a
         ' separate sigma mode then the errors are specified in the input file, otherwise they are not
-        Dim modeX, mode, typeX As Short
+        Dim imode, mode, typeX As Short
         Dim error_Renamed, errorX As Single
 
         'Reads the Y error mode and, when needed, the X error mode
-        STOREDAT.store_mode(mode, modeX, error_Renamed, iget, False)
+        STOREDAT.store_mode(mode, imode, error_Renamed, iget, False)
 
         If XYErr Or ModeXSet Then STOREDAT.store_modeX(typeX, errorX, iget, False)
 
@@ -738,9 +738,9 @@ LastLine:
         msg = msg & " not allowed, and negative errors make no sense."
         msg = msg & "  Please either edit your data or reset the error type"
         msg = msg & " before trying to do a fit."
-        ' File errors are used as the Y errors only in per-point mode (mode 1, modeX 3). In any
+        ' File errors are used as the Y errors only in per-point mode (mode 1, imode 3). In any
         ' other mode SIGMAY is derived by SIG, and file errors are kept in sigfile only.
-        If mode = 1 And modeX = 3 Then
+        If mode = 1 And imode = 3 Then
             For I = 1 To npoints
                 SIGMAY(I) = sigfile(I) 'I placed the signals back into the signals array
                 If SIGMAY(I) <= 0 Then
@@ -752,7 +752,7 @@ LastLine:
             Next I
         ElseIf mode >= -1 Then
             'set the sig according to the error mode
-            SIG(npoints, error_Renamed, mode, modeX, Y, SIGMAY, KM, TooFew)
+            SIG(npoints, error_Renamed, mode, imode, Y, SIGMAY, KM, TooFew)
             If TooFew = 1 Then MsgBox(msg)
         End If
 
@@ -1256,12 +1256,12 @@ done:
         Dim row, col As Integer
         Dim xcoll As IRange
         Dim temp As New VB6.FixedLengthString(50)
-        Dim mode, modeX, typeX, Ndum, SigFlag, npts As Short
+        Dim mode, imode, typeX, Ndum, SigFlag, npts As Short
         Dim error_Renamed, errorX, tempy As Single
         Dim Ans, Prompt As String
 
         'just give the current title information
-        STOREDAT.store_mode(mode, modeX, error_Renamed, iget, False)
+        STOREDAT.store_mode(mode, imode, error_Renamed, iget, False)
 
         If XYErr Then
             '
@@ -1288,7 +1288,7 @@ done:
             If col = JColYerr Then
                 ' Y errors can be edited only in per-point mode. In other modes they are derived
                 ' and would be overwritten.
-                If (mode <> 1) Or (mode = 1 And modeX <> 3) Then
+                If (mode <> 1) Or (mode = 1 And imode <> 3) Then
                     MsgBox("Y Error can't be edited in current error mode")
                     GoTo done2
                 End If
@@ -1323,7 +1323,7 @@ RetryGet:   Prompt = "Please edit point."
                     If XYErr And typeX <> 3 Then SIG(npts, errorX, 1, typeX, X, SIGMAX, KM, SigFlag)
                 ElseIf col = JColY Then
                     Y(I) = tempy
-                    If mode <> 1 Or (mode = 1 And modeX <> 3) Then SIG(npts, error_Renamed, mode, modeX, Y, SIGMAY, KM, SigFlag)
+                    If mode <> 1 Or (mode = 1 And imode <> 3) Then SIG(npts, error_Renamed, mode, imode, Y, SIGMAY, KM, SigFlag)
                 ElseIf col = JColYerr Then
                     If tempy <= 0 Then
                         Prompt = "The Y error cannot be zero or negative; The program divides"
