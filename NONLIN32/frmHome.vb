@@ -153,7 +153,7 @@ ErrorHandler:
         Static IA(10) As Short
 
         Dim npts As Short
-        Dim mode As Short
+        Dim imode As Short
         Dim ModeY, ModeX As Short
         Dim Yerr, xerror As Single
         Dim JFitFunc As Short
@@ -239,21 +239,21 @@ ErrorHandler:
         txtName.Text = eNAME
         txtExp.Text = EXPNAME
 
-        store_mode(ModeY, mode, Yerr, iget, False)
+        store_mode(ModeY, imode, Yerr, iget, False)
 
         ' ModeY is the Y error mode: 1 means a set error, -1 means
         ' sqrt(y), and 0 with ModeSet means autoscale. Any other value leaves the label as it was.
         If (ModeY = 1) Then
 
-            If mode = 1 Then
+            If imode = 1 Then
 
                 lblErrorMode.Text = Microsoft.VisualBasic.Compatibility.VB6.Format(Yerr, "0.00%") & "Error"
 
-            ElseIf mode = 2 Then
+            ElseIf imode = 2 Then
 
                 lblErrorMode.Text = Microsoft.VisualBasic.Compatibility.VB6.Format(Yerr, "0.00E+00") & "Error"
 
-            ElseIf mode = 3 Then
+            ElseIf imode = 3 Then
 
                 lblErrorMode.Text = "Separate error" & crlf & "for each point"
 
