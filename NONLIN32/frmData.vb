@@ -76,14 +76,14 @@ Friend Class frmData
         Erase sigfileX
         npts = 0
         KM = 0
-        ' In this form, STOREDAT calls with a final 0 follow changes to the local variables, and
-        ' calls with 1 come before they are used.
-        STOREDAT.store_npts(npts, 0)
-        STOREDAT.store_KM(KM, 0)
-        STOREDAT.store_xysig(X, Y, SIGMAY, KM, 0)
-        STOREDAT.store_sigfile(sigfile, KM, 0)
-        STOREDAT.store_sigX(SIGMAX, KM, 0)
-        STOREDAT.store_sigfileX(sigfileX, KM, 0)
+        ' In this form, STOREDAT calls with iput follow changes to the local variables, and
+        ' calls with iget come before they are used.
+        STOREDAT.store_npts(npts, iput)
+        STOREDAT.store_KM(KM, iput)
+        STOREDAT.store_xysig(X, Y, SIGMAY, KM, iput)
+        STOREDAT.store_sigfile(sigfile, KM, iput)
+        STOREDAT.store_sigX(SIGMAX, KM, iput)
+        STOREDAT.store_sigfileX(sigfileX, KM, iput)
         DataInProgram = False
         mnuWindowPGPlot.Enabled = False
         mnuWindowFit.Enabled = False
@@ -126,7 +126,7 @@ Friend Class frmData
         Dim npts As Short
         ' Points can only be added to existing data; the first entry goes through Enter Data.
         If Not DataInProgram = 0 Then
-            STOREDAT.store_npts(npts, 1)
+            STOREDAT.store_npts(npts, iget)
             readxy(npts)
         End If
     End Sub
@@ -137,7 +137,7 @@ Friend Class frmData
         '----------------------------------------------------------------------------------------------------------
         Dim npts As Short
         If Not DataInProgram Then Exit Sub
-        STOREDAT.store_npts(npts, 1)
+        STOREDAT.store_npts(npts, iget)
         cleargrid()
         ' npts is read first only so cleardata can zero the caller's copy.
         cleardata(npts)
@@ -162,7 +162,7 @@ Friend Class frmData
         'this function returns to the home screen; it saves the data file name value in DataFileName in
         'store dat
         '----------------------------------------------------------------------------------------------------------
-        STOREDAT.store_DataFileName(FName, 0)
+        STOREDAT.store_DataFileName(FName, iput)
         ' Cleared so the next activation refreshes from STOREDAT.
         frmDataActive = False
         Me.Hide()
@@ -269,7 +269,7 @@ Done:
         Dim Temp As Single
         Dim I, npts As Short
         Dim Ndum As Short
-        Dim modeX As Short
+        Dim imode As Short
         Dim typeX As Short
         Dim errorX As Single
         Dim mode As Short
@@ -278,9 +278,9 @@ Done:
         If DataInProgram = 0 Then Exit Sub
 
 
-        STOREDAT.store_npts(npts, 1)
-        STOREDAT.store_mode(mode, modeX, error_Renamed, 1, False)
-        If XYErr = True Then STOREDAT.store_modeX(typeX, errorX, 1, False)
+        STOREDAT.store_npts(npts, iget)
+        STOREDAT.store_mode(mode, imode, error_Renamed, iget, False)
+        If XYErr = True Then STOREDAT.store_modeX(typeX, errorX, iget, False)
 
         For I = 1 To npts
             Temp = X(I)
@@ -288,17 +288,17 @@ Done:
             Y(I) = Temp
         Next I
         'never corrected these for switched xy sigmas for the special cases
-        If mode = 1 And modeX = 3 Then
+        If mode = 1 And imode = 3 Then
             'do nothing--we assume the errors has already been switched manually by the user
         Else
-            SIG(npts, error_Renamed, mode, modeX, Y, SIGMAY, KM, Ndum)
+            SIG(npts, error_Renamed, mode, imode, Y, SIGMAY, KM, Ndum)
         End If
-        STOREDAT.store_xysig(X, Y, SIGMAY, KM, 0)
+        STOREDAT.store_xysig(X, Y, SIGMAY, KM, iput)
         If XYErr = True Then
             ' Typed X errors (type 3) stay as stored. Types 1 and 2 are rederived from the new X
             ' values.
             If typeX <> 3 Then SIG(npts, errorX, 1, typeX, X, SIGMAX, KM, Ndum)
-            STOREDAT.store_sigX(SIGMAX, KM, 0)
+            STOREDAT.store_sigX(SIGMAX, KM, iput)
         End If
         cleargrid()
         data2grid()
@@ -311,15 +311,15 @@ Done:
         '----------------------------------------------------------------------------------------------------------
         'copy data in X,Y, sigmaY and sigma X arrays to the xdata screen
         '----------------------------------------------------------------------------------------------------------
-        Dim I, npts, mode, modeX, typeX As Short
+        Dim I, npts, mode, imode, typeX As Short
         Dim RangeSel As IRange
         Dim xcoll As IRange
         Dim E As Short
         Dim errorX, error_Renamed As Single
 
-        STOREDAT.store_npts(npts, 1)
-        STOREDAT.store_mode(mode, modeX, error_Renamed, 1, False)
-        If XYErr Then STOREDAT.store_modeX(typeX, errorX, 1, False)
+        STOREDAT.store_npts(npts, iget)
+        STOREDAT.store_mode(mode, imode, error_Renamed, iget, False)
+        If XYErr Then STOREDAT.store_modeX(typeX, errorX, iget, False)
         cleargrid()
         'set up cell "containers"
         grdData.GetLock()
@@ -329,10 +329,10 @@ Done:
         For I = 1 To npts
             xcoll(I - 1, JColX).Value = Form5(X(I))
             xcoll(I - 1, JColY).Value = Form5(Y(I))
-            ' The Y error column is filled only in modes 1 and -1. In per-point mode (modeX 3) it
+            ' The Y error column is filled only in modes 1 and -1. In per-point mode (imode 3) it
             ' stays blank until the user has supplied errors, so no derived values are shown as if
             ' typed.
-            If (mode = 1 Or mode = -1) AndAlso ((modeX = 3 And UserYerrInProgram) Or Not (modeX = 3)) Then xcoll(I - 1, JColYerr).Value = Form5(SIGMAY(I))
+            If (mode = 1 Or mode = -1) AndAlso ((imode = 3 And UserYerrInProgram) Or Not (imode = 3)) Then xcoll(I - 1, JColYerr).Value = Form5(SIGMAY(I))
             ' The X error column likewise shows typed errors only once they exist, and derived
             ' ones (types 1, 2) always.
             If XYErr And ((typeX = 3 And UserXerrInProgram) Or (typeX > 0 And typeX < 3)) Then xcoll(I - 1, JColXErr).Value = Form5(SIGMAX(I))
@@ -346,7 +346,7 @@ Done:
         '   refreshes the error mode label, the menus and the grid each time the screen is activated;
         '   frmDataActive prevents it from being run twice
         '----------------------------------------------------------------------------------------------------------
-        Dim mode, modeX, typeX, npts As Short
+        Dim mode, imode, typeX, npts As Short
         Dim error_Renamed, errorX, SYX As Single
         Dim S, msg As String
 
@@ -367,16 +367,16 @@ Done:
 
         Me.Cursor = Cursors.Default
 
-        STOREDAT.store_mode(mode, modeX, error_Renamed, 1, False)
+        STOREDAT.store_mode(mode, imode, error_Renamed, iget, False)
         If mode = 1 Then
-            If modeX = 1 Then
+            If imode = 1 Then
 
                 ' VB6 "0.00%" multiplies by 100: an error of 0.05 shows as "5.00%Error".
                 lblErrorMode.Text = VB6.Format(error_Renamed, "0.00%") & "Error"
-            ElseIf modeX = 2 Then
+            ElseIf imode = 2 Then
                 ' Scientific format: 0.002 shows as "2.00E-03Error".
                 lblErrorMode.Text = VB6.Format(error_Renamed, "0.00E+00") & "Error"
-            ElseIf modeX = 3 Then
+            ElseIf imode = 3 Then
                 lblErrorMode.Text = "Separate error" & crlf & "for each point"
             End If
         ElseIf mode = -1 Then
@@ -385,7 +385,7 @@ Done:
             lblErrorMode.Text = "no error entered; program scales to chisq = 1"
         End If
         ' The name may have changed on Home (Save Data), which stores it as this screen's Continue does.
-        If DataInProgram Then STOREDAT.store_DataFileName(FName, 1)
+        If DataInProgram Then STOREDAT.store_DataFileName(FName, iget)
         LoadDataCaption()
 
         If ADV Then
@@ -417,22 +417,22 @@ Done:
             ' changed 4 june 07, to fix problem with having old XYsignals (during multiple entries to datsscreen)
             ' for a file with errors added to one with no errors
 
-            STOREDAT.store_KM(KM, 1)
-            STOREDAT.store_KM(KM, 1)
-            STOREDAT.store_xysig(X, Y, SIGMAY, KM, 1)
+            STOREDAT.store_KM(KM, iget)
+            STOREDAT.store_KM(KM, iget)
+            STOREDAT.store_xysig(X, Y, SIGMAY, KM, iget)
             If UserYerrInProgram Then
-                STOREDAT.store_sigfile(sigfile, KM, 1)
+                STOREDAT.store_sigfile(sigfile, KM, iget)
             Else
                 ' Without typed Y errors, sigfile is only resized to the current KM, keeping what
                 ' it held.
                 ReDim Preserve sigfile(KM)
             End If
-            STOREDAT.store_npts(npts, 1)
+            STOREDAT.store_npts(npts, iget)
             If XYErr Then
-                STOREDAT.store_modeX(typeX, errorX, 1, False)
-                STOREDAT.store_sigX(SIGMAX, KM, 1)
+                STOREDAT.store_modeX(typeX, errorX, iget, False)
+                STOREDAT.store_sigX(SIGMAX, KM, iget)
                 If UserXerrInProgram Then
-                    STOREDAT.store_sigfileX(sigfileX, KM, 1)
+                    STOREDAT.store_sigfileX(sigfileX, KM, iget)
                 Else
                     ' Without typed X errors, sigfileX is reallocated empty at the current KM.
                     ReDim sigfileX(KM)
@@ -447,7 +447,7 @@ Done:
         End If
 
 
-        If modeX = 3 And UserYerrInProgram = False And DataInProgram Then
+        If imode = 3 And UserYerrInProgram = False And DataInProgram Then
             S = "Y Error Mode is set to individual errors for each point " & vbCrLf
             S = S & "but those errors have not yet been entered.  Please " & vbCrLf
             S = S & "either enter them here, or enter them on the spreadsheet " & vbCrLf
@@ -556,9 +556,8 @@ Done:
         '   to close the help screen
         '----------------------------------------------------------------------------------------------------------
         Dim ret As Short
-        Dim MyHelpFile As String = "dummy"
         ' Asks Windows Help to close when this form closes. The file name is a dummy.
-        ret = WinHelp(Me.Handle.ToInt32, MyHelpFile, HELP_QUIT, 0&)
+        ret = WinHelp(Me.Handle.ToInt32, "dummy", HELP_QUIT, 0&)
     End Sub
 
     Private Sub OpenFile(ByRef FName As String)
@@ -580,15 +579,15 @@ Done:
         npoints = 0
         ReadErr = 0
 
-        ' mode and modeX will determine if errors are specified in the input file: if it is not a
+        ' mode and imode will determine if errors are specified in the input file: if it is not a
         ' separate sigma mode then the errors are specified in the input file, otherwise they are not
-        Dim modeX, mode, typeX As Short
+        Dim imode, mode, typeX As Short
         Dim error_Renamed, errorX As Single
 
         'Reads the Y error mode and, when needed, the X error mode
-        STOREDAT.store_mode(mode, modeX, error_Renamed, 1, False)
+        STOREDAT.store_mode(mode, imode, error_Renamed, iget, False)
 
-        If XYErr Or ModeXSet Then STOREDAT.store_modeX(typeX, errorX, 1, False)
+        If XYErr Or ModeXSet Then STOREDAT.store_modeX(typeX, errorX, iget, False)
 
         objTextFile.Load(FName)
         'check for file open error
@@ -675,9 +674,9 @@ NextLine:
 
                     Ndum = MsgBox(msg, MsgBoxStyle.OkCancel Or MsgBoxStyle.Question, "Four column data file")
 
-                    ' A return of 2 is Cancel. The load stops with the arrays already reallocated
+                    ' On Cancel the load stops with the arrays already reallocated
                     ' but nothing written to STOREDAT, and DataInProgram left unchanged.
-                    If Ndum = 2 Then
+                    If Ndum = MsgBoxResult.Cancel Then
                         Exit Sub
                     Else
                         TwoCol = True
@@ -739,9 +738,9 @@ LastLine:
         msg = msg & " not allowed, and negative errors make no sense."
         msg = msg & "  Please either edit your data or reset the error type"
         msg = msg & " before trying to do a fit."
-        ' File errors are used as the Y errors only in per-point mode (mode 1, modeX 3). In any
+        ' File errors are used as the Y errors only in per-point mode (mode 1, imode 3). In any
         ' other mode SIGMAY is derived by SIG, and file errors are kept in sigfile only.
-        If mode = 1 And modeX = 3 Then
+        If mode = 1 And imode = 3 Then
             For I = 1 To npoints
                 SIGMAY(I) = sigfile(I) 'I placed the signals back into the signals array
                 If SIGMAY(I) <= 0 Then
@@ -753,7 +752,7 @@ LastLine:
             Next I
         ElseIf mode >= -1 Then
             'set the sig according to the error mode
-            SIG(npoints, error_Renamed, mode, modeX, Y, SIGMAY, KM, TooFew)
+            SIG(npoints, error_Renamed, mode, imode, Y, SIGMAY, KM, TooFew)
             If TooFew = 1 Then MsgBox(msg)
         End If
 
@@ -784,20 +783,20 @@ LastLine:
             End If
         End If
 
-        STOREDAT.store_npts(npoints, 0)
-        STOREDAT.store_KM(KM, 0)
-        STOREDAT.store_xysig(X, Y, SIGMAY, KM, 0)
+        STOREDAT.store_npts(npoints, iput)
+        STOREDAT.store_KM(KM, iput)
+        STOREDAT.store_xysig(X, Y, SIGMAY, KM, iput)
         If (XYErr Or ModeXSet) Then
-            STOREDAT.store_sigX(SIGMAX, KM, 0)
+            STOREDAT.store_sigX(SIGMAX, KM, iput)
         End If
         ' The "user errors present" flags are set only when the file had error columns. A
         ' two-column file leaves them as they were.
         If Col = 3 Then
-            STOREDAT.store_sigfile(sigfile, KM, 0)
+            STOREDAT.store_sigfile(sigfile, KM, iput)
             UserYerrInProgram = True
         ElseIf Col = 4 Then
-            STOREDAT.store_sigfile(sigfile, KM, 0)
-            STOREDAT.store_sigfileX(sigfileX, KM, 0)
+            STOREDAT.store_sigfile(sigfile, KM, iput)
+            STOREDAT.store_sigfileX(sigfileX, KM, iput)
             UserYerrInProgram = True
             UserXerrInProgram = True
         End If
@@ -835,14 +834,14 @@ LastLine:
         Dim xcoll As IRange
 
         'Reads the error mode into Sigtype and Errortype and the error value into sigY
-        STOREDAT.store_mode(Sigtype, Errortype, sigY, 1, False)
-        If XYErr Or ModeXSet Then STOREDAT.store_modeX(TypeX, sigX, 1, False)
+        STOREDAT.store_mode(Sigtype, Errortype, sigY, iget, False)
+        If XYErr Or ModeXSet Then STOREDAT.store_modeX(TypeX, sigX, iget, False)
 
         Error_Renamed = 0
         ' After any start the capacity is KM. It grows by 100 when npts reaches it: after the
         ' 100th point, KM goes from 100 to 200.
-        If npts > 16000 Then
-            MsgBox("too many data points; maximum number is " & Str(16000))
+        If npts > KMMax Then
+            MsgBox("too many data points; maximum number is " & Str(KMMax))
             Exit Sub
         ElseIf npts = 0 Then
             KM = 100
@@ -864,7 +863,7 @@ LastLine:
 
         ' K starts after the existing points, so the same routine serves both new entry (npts 0)
         ' and Add Point.
-        For K = npts + 1 To 16000
+        For K = npts + 1 To KMMax
             If XYErr Then
                 If TypeX = 3 Then
                     If Sigtype = 1 And Errortype = 3 Then
@@ -1059,8 +1058,8 @@ GetLine:    'last ans which wasn't accepted is presented again
             End If
             grdData.ReleaseLock()
             npts = npts + 1
-            ' 16000 is the hard limit on points; KM never needs to grow past it.
-            If npts >= 16000 Then
+            ' KMMax is the hard limit on points; KM never needs to grow past it.
+            If npts >= KMMax Then
                 Prompt = "maximum number of " & Str(KM) & "data" & vbCrLf
                 Prompt = Prompt & "points has been reached."
                 MsgBox(Prompt)
@@ -1080,15 +1079,15 @@ GetLine:    'last ans which wasn't accepted is presented again
 ' Reached from "*" or a blank answer with at least 3 points, and also when the loop runs out.
 done:
 
-        STOREDAT.store_npts(npts, 0)
-        STOREDAT.store_KM(KM, 0)
-        STOREDAT.store_xysig(X, Y, SIGMAY, KM, 0)
+        STOREDAT.store_npts(npts, iput)
+        STOREDAT.store_KM(KM, iput)
+        STOREDAT.store_xysig(X, Y, SIGMAY, KM, iput)
         If Sigtype = 1 And Errortype = 3 Then
-            STOREDAT.store_sigfile(sigfile, KM, 0)
+            STOREDAT.store_sigfile(sigfile, KM, iput)
         End If
         If XYErr Or ModeXSet Then
-            STOREDAT.store_sigX(SIGMAX, KM, 0)
-            If TypeX = 3 Then STOREDAT.store_sigfileX(sigfileX, KM, 0)
+            STOREDAT.store_sigX(SIGMAX, KM, iput)
+            If TypeX = 3 Then STOREDAT.store_sigfileX(sigfileX, KM, iput)
         End If
 
         cmdEnterData.Enabled = False
@@ -1257,21 +1256,21 @@ done:
         Dim row, col As Integer
         Dim xcoll As IRange
         Dim temp As New VB6.FixedLengthString(50)
-        Dim mode, modeX, typeX, Ndum, SigFlag, npts As Short
+        Dim mode, imode, typeX, Ndum, SigFlag, npts As Short
         Dim error_Renamed, errorX, tempy As Single
         Dim Ans, Prompt As String
 
         'just give the current title information
-        STOREDAT.store_mode(mode, modeX, error_Renamed, 1, False)
+        STOREDAT.store_mode(mode, imode, error_Renamed, iget, False)
 
         If XYErr Then
             '
             ' a separate sigma is stored for X and also one for Y when XYErr is true
             '
-            STOREDAT.store_modeX(typeX, errorX, 1, False)
+            STOREDAT.store_modeX(typeX, errorX, iget, False)
         End If
 
-        STOREDAT.store_npts(npts, 1)
+        STOREDAT.store_npts(npts, iget)
         'figure out which cell was pressed------------------
 
         grdData.GetLock()
@@ -1289,7 +1288,7 @@ done:
             If col = JColYerr Then
                 ' Y errors can be edited only in per-point mode. In other modes they are derived
                 ' and would be overwritten.
-                If (mode <> 1) Or (mode = 1 And modeX <> 3) Then
+                If (mode <> 1) Or (mode = 1 And imode <> 3) Then
                     MsgBox("Y Error can't be edited in current error mode")
                     GoTo done2
                 End If
@@ -1324,7 +1323,7 @@ RetryGet:   Prompt = "Please edit point."
                     If XYErr And typeX <> 3 Then SIG(npts, errorX, 1, typeX, X, SIGMAX, KM, SigFlag)
                 ElseIf col = JColY Then
                     Y(I) = tempy
-                    If mode <> 1 Or (mode = 1 And modeX <> 3) Then SIG(npts, error_Renamed, mode, modeX, Y, SIGMAY, KM, SigFlag)
+                    If mode <> 1 Or (mode = 1 And imode <> 3) Then SIG(npts, error_Renamed, mode, imode, Y, SIGMAY, KM, SigFlag)
                 ElseIf col = JColYerr Then
                     If tempy <= 0 Then
                         Prompt = "The Y error cannot be zero or negative; The program divides"
@@ -1365,12 +1364,12 @@ RetryGet:   Prompt = "Please edit point."
                 data2grid()
 
                 ' Reads the current KM before the arrays are written back with that bound.
-                STOREDAT.store_KM(KM, 1)
-                STOREDAT.store_xysig(X, Y, SIGMAY, KM, 0)
-                STOREDAT.store_sigfile(sigfile, KM, 0)
+                STOREDAT.store_KM(KM, iget)
+                STOREDAT.store_xysig(X, Y, SIGMAY, KM, iput)
+                STOREDAT.store_sigfile(sigfile, KM, iput)
                 If XYErr Then
-                    STOREDAT.store_sigX(SIGMAX, KM, 0)
-                    STOREDAT.store_sigfileX(sigfileX, KM, 0)
+                    STOREDAT.store_sigX(SIGMAX, KM, iput)
+                    STOREDAT.store_sigfileX(sigfileX, KM, iput)
                 End If
                 CurrentDataSaved = 0
                 FitDone = 0
@@ -1428,7 +1427,7 @@ done2:
             '
             ' begin processing the event for a delete
             '
-            STOREDAT.store_npts(npts, 1)
+            STOREDAT.store_npts(npts, iget)
             Nptsold = npts
 
             grdData.GetLock()
@@ -1484,14 +1483,14 @@ done2:
                 If SRow = 1 And ERow = npts Then
                     ' all data will be deleted
                     retval = MsgBox("All data will be deleted", MsgBoxStyle.Question + MsgBoxStyle.OkCancel, "Delete")
-                    If retval = 2 Then GoTo done2
+                    If retval = MsgBoxResult.Cancel Then GoTo done2
                     cleargrid()
                     cleardata(npts)
                 ElseIf SRow = ERow Then
                     'one point is selected
                     myrange = "Data point " & Str(ERow) & " will be deleted"
                     retval = MsgBox(myrange, MsgBoxStyle.Question + MsgBoxStyle.OkCancel, "Delete")
-                    If retval = 2 Then GoTo done2
+                    If retval = MsgBoxResult.Cancel Then GoTo done2
                     ' Shifts later points down by one over the deleted point. The last old slot
                     ' keeps its value but is beyond npts.
                     For J = SRow To npts - 1
@@ -1509,7 +1508,7 @@ done2:
                     myrange = "Data points " & Str(SRow) & " to " & Str(ERow) & " will be deleted"
                     'Ask if the user wants to delete the range
                     retval = MsgBox(myrange, MsgBoxStyle.Question + MsgBoxStyle.OkCancel, "Delete")
-                    If retval = 2 Then GoTo done2
+                    If retval = MsgBoxResult.Cancel Then GoTo done2
                     '
                     ' remove the range one point at a time
                     '
@@ -1545,13 +1544,13 @@ done2:
                 Else
                     'If there is data then store the new npts and data
                     MsgBox("here")
-                    STOREDAT.store_npts(npts, 0)
-                    STOREDAT.store_xysig(X, Y, SIGMAY, KM, 0)
+                    STOREDAT.store_npts(npts, iput)
+                    STOREDAT.store_xysig(X, Y, SIGMAY, KM, iput)
                     If UserYerrInProgram = True Then
-                        STOREDAT.store_sigfile(sigfile, KM, 0)
+                        STOREDAT.store_sigfile(sigfile, KM, iput)
                     End If
-                    If XYErr Then STOREDAT.store_sigX(SIGMAX, KM, 0)
-                    If UserXerrInProgram Then STOREDAT.store_sigfileX(sigfileX, KM, 0)
+                    If XYErr Then STOREDAT.store_sigX(SIGMAX, KM, iput)
+                    If UserXerrInProgram Then STOREDAT.store_sigfileX(sigfileX, KM, iput)
                     'Set ncols equal to the bigger of npts and ERow
                     grdData.GetLock()
                     ' The cell just below the larger of the old range end and the new point count

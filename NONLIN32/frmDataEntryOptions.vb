@@ -1,14 +1,11 @@
-#Region "Imports"
 Imports System
 Imports Microsoft.VisualBasic.Compatibility
-#End Region
 
 
-#Region "frmDataEntryOptions"
 Friend Class frmDataEntryOptions
     Inherits System.Windows.Forms.Form
 	
-    Private Sub Command1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdOK.Click
+    Private Sub cmdOK_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdOK.Click
 
 
         If optDataFrFile.Checked = False And optDataFrKeyboard.Checked = False Then
@@ -50,4 +47,3 @@ Friend Class frmDataEntryOptions
         End If
     End Sub
 End Class
-#End Region

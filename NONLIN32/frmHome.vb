@@ -1,7 +1,5 @@
 Option Strict Off
 Option Explicit On
-#Region "UpgradeSupportWarning"
-#End Region 
 Imports C1.Win.C1Command
 Friend Class frmHome
     Inherits System.Windows.Forms.Form
@@ -28,7 +26,6 @@ Friend Class frmHome
 
     Private Sub SaveData()
         Dim Response As DialogResult
-        Dim tempval As Object
 
         On Error GoTo ErrorHandler
 
@@ -44,7 +41,7 @@ Friend Class frmHome
         Response = CMDialog1Save.ShowDialog
 
         If Response = DialogResult.Cancel Then
-            tempval = MsgBox("here")
+            MsgBox("here")
             Exit Sub
         End If
 
@@ -153,17 +150,15 @@ ErrorHandler:
 
     Private Sub frmHome_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Activated
         ' Static, so the 11-element array (0 to 10) keeps its contents between activations.
-        Static FitFunc(10) As Short
+        Static IA(10) As Short
 
-        Dim button As Short
-        Dim mode As Short
-        Dim NumPts, ModeX, preset As Short
+        Dim npts As Short
+        Dim imode As Short
+        Dim ModeY, ModeX As Short
         Dim Yerr, xerror As Single
-        Dim acc As Short
-        Dim nParams As Short
-        Dim dataFlag As Boolean
-        Dim response As String
-        Dim retcode As Short
+        Dim JFitFunc As Short
+        Dim NCON As Short
+        Dim NTOT As Short
 
         Me.Cursor = System.Windows.Forms.Cursors.Default
 
@@ -208,10 +203,7 @@ ErrorHandler:
 
             If (ModeXSet) Then
 
-                preset = 1
-                dataFlag = False
-
-                store_modeX(ModeX, xerror, preset, dataFlag)
+                store_modeX(ModeX, xerror, iget, False)
 
                 If (ModeX = 1) Then
 
@@ -241,61 +233,55 @@ ErrorHandler:
             ToolTip1.SetToolTip(cmdFit, "Fits using only Y Errors ")
         End If
 
-        ' Fills acc, which LoadEqPic needs below, so this call must stay ahead of it.
-        store_FitFunc(acc, retcode, nParams, FitFunc, 1)
+        ' Fills JFitFunc, which LoadEqPic needs below, so this call must stay ahead of it.
+        store_FitFunc(JFitFunc, NTOT, NCON, IA, iget)
 
         txtName.Text = eNAME
         txtExp.Text = EXPNAME
 
-        preset = 1
-        dataFlag = False
+        store_mode(ModeY, imode, Yerr, iget, False)
 
-        store_mode(NumPts, mode, Yerr, preset, dataFlag)
-
-        ' NumPts holds the first value returned by store_mode: 1 means a set error, -1 means
+        ' ModeY is the Y error mode: 1 means a set error, -1 means
         ' sqrt(y), and 0 with ModeSet means autoscale. Any other value leaves the label as it was.
-        If (NumPts = 1) Then
+        If (ModeY = 1) Then
 
-            If mode = 1 Then
+            If imode = 1 Then
 
                 lblErrorMode.Text = Microsoft.VisualBasic.Compatibility.VB6.Format(Yerr, "0.00%") & "Error"
 
-            ElseIf mode = 2 Then
+            ElseIf imode = 2 Then
 
                 lblErrorMode.Text = Microsoft.VisualBasic.Compatibility.VB6.Format(Yerr, "0.00E+00") & "Error"
 
-            ElseIf mode = 3 Then
+            ElseIf imode = 3 Then
 
                 lblErrorMode.Text = "Separate error" & crlf & "for each point"
 
             End If
 
-        ElseIf (NumPts = -1) Then
+        ElseIf (ModeY = -1) Then
 
             lblErrorMode.Text = "Error = SQRT(y)"
 
-        ElseIf (NumPts = 0 And ModeSet) Then
+        ElseIf (ModeY = 0 And ModeSet) Then
 
             lblErrorMode.Text = "no error entered; program scales to chisq = 1"
 
         End If
 
         If (DataInProgram <> 0) Then
-            preset = 1
-
-            store_npts(button, preset)
+            store_npts(npts, iget)
 
             ' Str pads positive numbers with a space, so 25 points shows " 25 data points".
-            lblDataInProgram.Text = Str(button) & " data points"
+            lblDataInProgram.Text = Str(npts) & " data points"
 
-            ' OLE colours are &HBBGGRR, so &HC000 is RGB(0,192,0) and &HFF is RGB(255,0,0).
-            cmdPGPlot.BackColor = System.Drawing.ColorTranslator.FromOle(&HC000) 'Green
+            cmdPGPlot.BackColor = System.Drawing.ColorTranslator.FromOle(Green)
             cmdPGPlot.Enabled = True
 
         Else
 
             lblDataInProgram.Text = "No data in program"
-            cmdPGPlot.BackColor = System.Drawing.ColorTranslator.FromOle(&HFF) 'Red
+            cmdPGPlot.BackColor = System.Drawing.ColorTranslator.FromOle(Red)
             cmdPGPlot.Enabled = False
 
 
@@ -304,21 +290,19 @@ ErrorHandler:
         End If
 
 
-        response = "frmHome"
-
-        LoadEqPic(response, acc)
+        LoadEqPic("frmHome", JFitFunc)
 
 
         If (EnableFit()) Then
 
 
             cmdFit.Enabled = True
-            cmdFit.BackColor = System.Drawing.ColorTranslator.FromOle(&HC000)  'Green
+            cmdFit.BackColor = System.Drawing.ColorTranslator.FromOle(Green)
 
         Else
 
             cmdFit.Enabled = False
-            cmdFit.BackColor = System.Drawing.ColorTranslator.FromOle(&HFF) 'Red
+            cmdFit.BackColor = System.Drawing.ColorTranslator.FromOle(Red)
 
         End If
 
@@ -329,7 +313,7 @@ ErrorHandler:
         If (DataInProgram <> 0) Then
 
             ' FName must be set before LoadHomeCaption, which puts it in the title.
-            store_DataFileName(FName, 1)
+            store_DataFileName(FName, iget)
 
         Else
 
@@ -511,23 +495,18 @@ ErrorHandler:
 
     Public Sub mnuXYFit_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuXYFit.Click
         Dim ModeY As Short
-        Dim lastmode, button, ModeX As Short
-        Dim acc, xerror As Single
-        Dim preset As Short
+        Dim lastmode, KM, ModeX As Short
+        Dim Yerr, xerror As Single
         Dim message As String
         Dim Response As Short
         Dim xerr() As Single
-        Dim dataFlag As Boolean
-        Dim retcode As Short
 
 
         ' Changing the error type resets FitDone, so an earlier fit no longer counts.
         FitDone = 0
 
         If (ModeSet) Then
-            preset = 1
-            dataFlag = False
-            store_mode(ModeY, lastmode, acc, preset, dataFlag)
+            store_mode(ModeY, lastmode, Yerr, iget, False)
 
             ' A Y mode of 0 means autoscale to reduced chi-squared = 1, which cannot be combined
             ' with X errors.
@@ -538,21 +517,16 @@ ErrorHandler:
                 message = message & "  -- Cancel to retain the current (use Y Errors only) setting."
 
                 Response = MsgBox(message, MsgBoxStyle.Information + MsgBoxStyle.OkCancel, "Inconsistent error mode settings")
-                ' MsgBoxResult.Ok is 1 and Cancel is 2. Cancel leaves XYERR and the menu checks
-                ' unchanged.
-                If Response = 1 Then
+                ' Cancel leaves XYERR and the menu checks unchanged.
+                If Response = MsgBoxResult.Ok Then
                     ModeSet = False
 
-                    ' ModeY = -2 is written with preset 0, unlike the reads in this form, which
-                    ' pass preset 1.
                     ModeY = -2
-                    preset = 0
-                    dataFlag = False
     
-                    store_mode(ModeY, lastmode, acc, preset, dataFlag)
+                    store_mode(ModeY, lastmode, Yerr, iput, False)
 
                     lblErrorMode.Text = "Y Error Type not set"
-                ElseIf Response = 2 Then
+                ElseIf Response = MsgBoxResult.Cancel Then
                     Exit Sub
                 End If
             End If
@@ -577,23 +551,18 @@ ErrorHandler:
 
 
 
-            store_KM(button, 1)
+            store_KM(KM, iget)
 
 
-            preset = -2
-
-
-            ' Runs only when data is loaded, using the count that store_KM returned in button.
-            store_sigX(xerr, button, preset)
+            ' Runs only when data is loaded, using the count that store_KM returned in KM.
+            store_sigX(xerr, KM, -2)
 
 
         End If
 
         If (ModeXSet) Then
 
-            dataFlag = False
-
-            store_modeX(ModeX, xerror, 1, dataFlag)
+            store_modeX(ModeX, xerror, iget, False)
 
 
             If (ModeX = 1) Then
@@ -623,12 +592,12 @@ ErrorHandler:
 
 
             cmdFit.Enabled = True
-            cmdFit.BackColor = System.Drawing.ColorTranslator.FromOle(&HC000)  'Green
+            cmdFit.BackColor = System.Drawing.ColorTranslator.FromOle(Green)
 
         Else
 
             cmdFit.Enabled = False
-            cmdFit.BackColor = System.Drawing.ColorTranslator.FromOle(&HFF) 'Red
+            cmdFit.BackColor = System.Drawing.ColorTranslator.FromOle(Red)
 
         End If
 
@@ -655,12 +624,12 @@ ErrorHandler:
 
 
             cmdFit.Enabled = True
-            cmdFit.BackColor = System.Drawing.ColorTranslator.FromOle(&HC000)  'Green
+            cmdFit.BackColor = System.Drawing.ColorTranslator.FromOle(Green)
 
         Else
 
             cmdFit.Enabled = False
-            cmdFit.BackColor = System.Drawing.ColorTranslator.FromOle(&HFF) 'Red
+            cmdFit.BackColor = System.Drawing.ColorTranslator.FromOle(Red)
 
         End If
 
