@@ -435,7 +435,7 @@ Partial Friend Class frmPGPlot
         frmHome.Show()
     End Sub
 #End Region
-#Region "Screen Orientation Selection (Annotate Note)"
+#Region "Annotate Note"
 	''' <summary>
 	''' The click point inside the note is kept as a negative offset, so MouseMove can place the
 	''' note's corner with the grabbed point still under the cursor.
@@ -617,7 +617,7 @@ ErrHandler:
         Me.Hide()
     End Sub
 #End Region
-#Region "Error Bar Options"
+#Region "Option Buttons"
     Private Sub optEBarOpt_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles optEBarOpt.CheckedChanged
         If eventSender.Checked Then
 
