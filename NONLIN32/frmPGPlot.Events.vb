@@ -542,7 +542,7 @@ Partial Friend Class frmPGPlot
 		SavePGFile(DatFileName)
 		' Config screen .cfg is always a configuration file
 		' the legend picture is LB file -- not currently used by PGPlot
-		Me.SaveCfg(DatFileName, LBFileName, FileName, 2)
+		Me.SaveCfg(DatFileName, LBFileName, FileName, IScreen)
 
 		Exit Sub
 ErrHandler: 

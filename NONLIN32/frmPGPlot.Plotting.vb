@@ -85,15 +85,15 @@ Partial Friend Class frmPGPlot
         End If
 
         ' The program and file paths are quoted, so a folder name with a space stays one argument.
-        If (IPlotOut = 2) Then
+        If (IPlotOut = IScreen) Then
             myret = Shell("""" & GS & "pgplot.exe"" wv """ & CfgFile & """", AppWinStyle.NormalFocus)
-        ElseIf (IPlotOut = 1) Then
+        ElseIf (IPlotOut = IPostscript) Then
             ' Mode 1 does not wait. This method returns while pgplot.exe may still be writing the
             ' file.
             myret = Shell("""" & GS & "pgplot.exe"" ps """ & CfgFile & """", AppWinStyle.MinimizedNoFocus)
-        ElseIf (IPlotOut = 3) Then
+        ElseIf (IPlotOut = IPSPrint) Then
             Call ShellWait("""" & GS & "pgplot.exe"" ps """ & CfgFile & """")
-        ElseIf (IPlotOut = 4) Then
+        ElseIf (IPlotOut = IGSView) Then
             Call FindGS(GSPath, GSDir)
             If (Len(GSPath) <> 0) Then
                 ' The viewer is pointed at pgtemp.ps in the temp folder. The "ps" run of
@@ -109,7 +109,7 @@ Partial Friend Class frmPGPlot
                 End If
                 strtmp = strtmp & "can't find GSView."
             End If
-        ElseIf (IPlotOut = 5) Then
+        ElseIf (IPlotOut = IGhost) Then
             Call FindGS(GSPath, GSDir)
             If (Len(GSPath) <> 0) Then
                 ' -I adds the Ghostscript folder to the search path. mswinpr2 sends output to a
@@ -518,7 +518,7 @@ Partial Friend Class frmPGPlot
         XNotePos = (lblNote.Left - lblPlot.Left) / lblPlot.Width
         YNotePos = 1 - (lblNote.Top - lblPlot.Top) / lblPlot.Height
         n = 0
-        n = n + 1 : c(n) = "psfile=" & IIf(IPlotOut = 1, PSFile, GetTempDir() & "pgtemp.ps")
+        n = n + 1 : c(n) = "psfile=" & IIf(IPlotOut = IPostscript, PSFile, GetTempDir() & "pgtemp.ps")
         n = n + 1 : c(n) = "data=" & DataFile
         If (PlotSecDataSet) Then n = n + 1 : c(n) = "data2=" & DataFile2
         n = n + 1 : c(n) = "title=" & title
@@ -755,9 +755,9 @@ Partial Friend Class frmPGPlot
         ' Ghostscript printing takes priority over GSView. If neither flag is set, the button does
         ' nothing.
         If ((Ghost)) Then
-            Call PGPlot(5)
+            Call PGPlot(IGhost)
         ElseIf ((GSV)) Then
-            Call PGPlot(4)
+            Call PGPlot(IGSView)
         End If
     End Sub
 
@@ -777,7 +777,7 @@ Partial Friend Class frmPGPlot
             Exit Sub
         Else
             PSFile = cmDlgPGSave.FileName
-            Call PGPlot(1)
+            Call PGPlot(IPostscript)
         End If
         Exit Sub
 
@@ -797,7 +797,7 @@ myerr:
     Private Sub cmdPSPrint_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdPSPrint.Click
 
         ' Mode 3 waits for pgplot, so the PostScript file exists before the print dialog opens.
-        Call PGPlot(3)
+        Call PGPlot(IPSPrint)
         frmPrintPS.ShowDialog()
 
     End Sub
@@ -809,7 +809,7 @@ myerr:
             vsElasticInfo.Visible = 0
             ScreenPlotEnterPressed = False
         Else
-            Call PGPlot(2)
+            Call PGPlot(IScreen)
         End If
     End Sub
 
