@@ -140,11 +140,11 @@ Partial Friend Class frmPGPlot
         Dim ret As Integer
 
         startinfo.cb = Len(startinfo)
-        startinfo.dwFlags = 1
+        startinfo.dwFlags = STARTF_USESHOWWINDOW
 
         ' dwFlags = 1 (STARTF_USESHOWWINDOW) makes CreateProcess honour wShowWindow = 6
         ' (SW_MINIMIZE), so pgplot runs minimized.
-        startinfo.wShowWindow = 6
+        startinfo.wShowWindow = SW_MINIMIZE
         ret = CreateProcess(0, cmdline, 0,
                            0, 1, NORMAL_PRIORITY_CLASS,
                            0, 0, startinfo, procinfo)
@@ -154,7 +154,7 @@ Partial Friend Class frmPGPlot
             ' Waiting with -1 (INFINITE) blocks this form until pgplot.exe exits. Callers depend
             ' on this so that pgtemp.ps is complete before GSView, Ghostscript or the print dialog
             ' opens it.
-            ret = WaitForSingleObject(procinfo.hProcess, -1)
+            ret = WaitForSingleObject(procinfo.hProcess, INFINITE)
             ' Both the thread and process handles from CreateProcess must be closed, or they stay
             ' open for the life of this program.
             ret = CloseHandle(procinfo.hThread)
@@ -209,7 +209,7 @@ Partial Friend Class frmPGPlot
                 drivetype = GetDriveType(drivename)
                 ' Only types 3 (fixed) and 4 (remote) are searched. Removable and CD drives are
                 ' skipped, so they never cause a wait or a not-ready error.
-                If ((drivetype = 3) Or (drivetype = 4)) Then
+                If ((drivetype = DRIVE_FIXED) Or (drivetype = DRIVE_REMOTE)) Then
                     If ((GSV)) Then
 
 
