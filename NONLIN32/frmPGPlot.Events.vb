@@ -313,8 +313,8 @@ Partial Friend Class frmPGPlot
 
         LockTL = False
         LockR = False
-        MinorTickX = 0
-        MinorTickY = 0
+        MinorTickX = MinorTickAuto
+        MinorTickY = MinorTickAuto
         ' The item order gives the index: Automatic 0, On 1, Off 2.
         cboXMTicks.Items.Insert(0, "Automatic")
         cboXMTicks.Items.Insert(1, "On")
@@ -396,8 +396,8 @@ Partial Friend Class frmPGPlot
         ' The EBar option
         IEbarSkip = 1
         ' paper orientation
-        KOrient = 0
-        KSize = 0
+        KOrient = KLandscape
+        KSize = KSmall
         optOrient(1).Checked = True
         optSize(1).Checked = True ' normal
         strInfo = "See More Options tab for additional " & _

@@ -80,10 +80,10 @@ okay:
 
             If Index = 0 Then
                 ' Option 0 stores KOrient = 1 and option 1 stores 0, the reverse of the index.
-                KOrient = 1
+                KOrient = KPortrait
                 optOrient(0).Checked = True
             ElseIf Index = 1 Then
-                KOrient = 0
+                KOrient = KLandscape
                 optOrient(1).Checked = True
             End If
         End If
@@ -107,9 +107,9 @@ okay:
 
             If Index = 0 Then
                 ' KSize equals the option index, 0 or 1.
-                KSize = 0
+                KSize = KSmall
             ElseIf Index = 1 Then
-                KSize = 1
+                KSize = KLarge
             End If
         End If
     End Sub

@@ -665,22 +665,22 @@ Partial Friend Class frmPGPlot
     Private Sub cboXMTicks_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cboXMTicks.SelectedIndexChanged
         Select Case cboXMTicks.SelectedIndex
             Case 0
-                MinorTickX = 0
+                MinorTickX = MinorTickAuto
             Case 1
-                MinorTickX = 1
+                MinorTickX = MinorTickOn
             Case 2
-                MinorTickX = 2
+                MinorTickX = MinorTickOff
         End Select
     End Sub
 
     Private Sub cboYMTicks_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cboYMTicks.SelectedIndexChanged
         Select Case cboYMTicks.SelectedIndex
             Case 0
-                MinorTickY = 0
+                MinorTickY = MinorTickAuto
             Case 1
-                MinorTickY = 1
+                MinorTickY = MinorTickOn
             Case 2
-                MinorTickY = 2
+                MinorTickY = MinorTickOff
         End Select
     End Sub
 
