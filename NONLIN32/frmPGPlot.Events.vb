@@ -175,18 +175,18 @@ Partial Friend Class frmPGPlot
             End If
             ' Linear
             If PGLinLog = 1 Then
-                AutoscalePG(X, SIGMAX, npts, KM, XGrMin, XGrMax, 0, ebarX)
-                AutoscalePG(Y, Sigfit, npts, KM, YGrMin, YGrMax, 0, ebarY)
+                AutoscalePG(X, SIGMAX, npts, KM, XGrMin, XGrMax, LinScale, ebarX)
+                AutoscalePG(Y, Sigfit, npts, KM, YGrMin, YGrMax, LinScale, ebarY)
                 optGrTyp(0).Checked = True
                 ' SemiLog
             ElseIf PGLinLog = 2 Then
-                AutoscalePG(X, SIGMAX, npts, KM, XGrMin, XGrMax, 0, ebarX)
-                AutoscalePG(Y, Sigfit, npts, KM, YGrMin, YGrMax, 1, ebarY)
+                AutoscalePG(X, SIGMAX, npts, KM, XGrMin, XGrMax, LinScale, ebarX)
+                AutoscalePG(Y, Sigfit, npts, KM, YGrMin, YGrMax, LogScale, ebarY)
                 optGrTyp(1).Checked = True
                 'LogLog
             ElseIf PGLinLog = 3 Then
-                AutoscalePG(X, SIGMAX, npts, KM, XGrMin, XGrMax, 1, ebarX)
-                AutoscalePG(Y, Sigfit, npts, KM, YGrMin, YGrMax, 1, ebarY)
+                AutoscalePG(X, SIGMAX, npts, KM, XGrMin, XGrMax, LogScale, ebarX)
+                AutoscalePG(Y, Sigfit, npts, KM, YGrMin, YGrMax, LogScale, ebarY)
                 optGrTyp(2).Checked = True
             End If
             LocalLinLog = PGLinLog

@@ -463,14 +463,14 @@ Partial Friend Class frmPGPlot
             ' The seventh argument is 1 for Y in mode 2 and for both axes in mode 3. Any other
             ' LocalLinLog leaves the ranges unchanged. Y is scaled with Sigfit, not SIGMAY.
             If (LocalLinLog = 1) Then
-                Call AutoscalePG(X, SIGMAX, npts, KM, XGrMin, XGrMax, 0, ebarX)
-                Call AutoscalePG(Y, Sigfit, npts, KM, YGrMin, YGrMax, 0, ebarY)
+                Call AutoscalePG(X, SIGMAX, npts, KM, XGrMin, XGrMax, LinScale, ebarX)
+                Call AutoscalePG(Y, Sigfit, npts, KM, YGrMin, YGrMax, LinScale, ebarY)
             ElseIf (LocalLinLog = 2) Then
-                Call AutoscalePG(X, SIGMAX, npts, KM, XGrMin, XGrMax, 0, ebarX)
-                Call AutoscalePG(Y, Sigfit, npts, KM, YGrMin, YGrMax, 1, ebarY)
+                Call AutoscalePG(X, SIGMAX, npts, KM, XGrMin, XGrMax, LinScale, ebarX)
+                Call AutoscalePG(Y, Sigfit, npts, KM, YGrMin, YGrMax, LogScale, ebarY)
             ElseIf (LocalLinLog = 3) Then
-                Call AutoscalePG(X, SIGMAX, npts, KM, XGrMin, XGrMax, 1, ebarX)
-                Call AutoscalePG(Y, Sigfit, npts, KM, YGrMin, YGrMax, 1, ebarY)
+                Call AutoscalePG(X, SIGMAX, npts, KM, XGrMin, XGrMax, LogScale, ebarX)
+                Call AutoscalePG(Y, Sigfit, npts, KM, YGrMin, YGrMax, LogScale, ebarY)
             End If
         End If
 
