@@ -113,7 +113,7 @@ Partial Friend Class frmPGPlot
         ' If X errors and the X mode are set but imodeX matches none of the cases below, the frame
         ' and pgXEbarOn keep whatever state they had.
         If XYErr And ModeXSet Then
-            If imodeX = 1 Or imodeX = 2 Or (imodeX = 3 And UserXerrInProgram) Then
+            If imodeX = ModeXPercent Or imodeX = ModeXConst Or (imodeX = 3 And UserXerrInProgram) Then
                 fraXEbars.Enabled = True
                 For i = 0 To 2
                     optXEbars(i).Enabled = True

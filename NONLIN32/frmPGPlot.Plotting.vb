@@ -419,7 +419,7 @@ Partial Friend Class frmPGPlot
         ' When XYErr and ModeXSet hold but imodeXSec does not qualify, the X error bar controls
         ' keep whatever state they had before.
         If ((XYErr And ModeXSet)) Then
-            If (imodeXSec = 1 Or imodeXSec = 2 Or imodeXSec = 3 And UserXerrInProgram) Then
+            If (imodeXSec = ModeXPercent Or imodeXSec = ModeXConst Or imodeXSec = 3 And UserXerrInProgram) Then
 
                 fraSecXEbars.Enabled = True
                 For i = 0 To 2
