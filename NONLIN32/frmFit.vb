@@ -97,23 +97,23 @@ Friend Class frmFit
 		xstat = 0
 		ystat = 0
 		errstat = 0
-		' A final argument of 1 fetches the stored values into this form's fields. Go passes 0
-		' when it stores results.
-		Call store_KM(KM, 1)
-		Call store_xysig(X, Y, SIGMAY, KM, 1)
+		' A final argument of iget fetches the stored values into this form's fields. Go passes
+		' iput when it stores results.
+		Call store_KM(KM, iget)
+		Call store_xysig(X, Y, SIGMAY, KM, iget)
 		' ReDim without Preserve clears any earlier fit values. Points are indexed from 1 to KM.
 		ReDim Sigfit(KM)
 		ReDim yfit(KM)
 		ReDim Resid(KM)
-		Call store_mode(MODE, imode, Yerr, 1, False)
-		Call store_npts(npts, 1)
-		Call store_FitFunc(JFitFunc, NTOT, NCON, IA, 1)
-		Call store_AAUser(AAUser, 1)
+		Call store_mode(MODE, imode, Yerr, iget, False)
+		Call store_npts(npts, iget)
+		Call store_FitFunc(JFitFunc, NTOT, NCON, IA, iget)
+		Call store_AAUser(AAUser, iget)
 		If XYErr Then
-			Call store_modeX(imodeX, Xerr, 1, False)
+			Call store_modeX(imodeX, Xerr, iget, False)
 			'Retrieve Xerrors with messages if mode indicates separate error array
 			'for each data point value.
-			Call store_sigX(SIGMAX, KM, 1)
+			Call store_sigX(SIGMAX, KM, iget)
 		End If
 		' Each check that jumps to Leave skips the rest of activation, including the reset of
 		' INumCalls and the window title.
@@ -357,7 +357,7 @@ Leave:
 			ElseIf JFitFunc = 10 Then
 				Func = funcs
 			ElseIf JFitFunc = 11 Then
-				Call store_UserFunc(UserFunc, 1)
+				Call store_UserFunc(UserFunc, iget)
 				' Only the first line of a user function is shown. For "a1*x + a2" followed by a
 				' line break and more text, the part shown is "a1*x + a2".
 				ILeft = InStr(UserFunc, vbCrLf)
@@ -368,7 +368,7 @@ Leave:
 				End If
 				Func = "User-Defined: Y = " & Left & " (analytic derivatives)"
 			ElseIf JFitFunc = 12 Then
-				Call store_UserFunc(UserFunc, 1)
+				Call store_UserFunc(UserFunc, iget)
 				ILeft = InStr(UserFunc, vbCrLf)
 				If ILeft = 0 Then
 					Left = UserFunc
@@ -442,7 +442,7 @@ Leave:
 		If Program = "LIN" Then
 			If XYErr = True And XYFit Then
 				KMX = KM
-				Call store_sigX(SIGMAX, KM, 1)
+				Call store_sigX(SIGMAX, KM, iget)
 				'test to see if fitting function is one of the regular ones that
 				'LSLIN routines know about.
 				If JFitFunc <= 3 Then
@@ -490,8 +490,8 @@ Leave:
 			End If
 		Next i
 		'STORE CHISQ
-		Call store_chisq(CHISQ, 0)
-		Call store_FitParam(AA, Sigfia, 0)
+		Call store_chisq(CHISQ, iput)
+		Call store_FitParam(AA, Sigfia, iput)
 		Call Report(IPrn)
 		' Setting FitDone to -1 makes it read as True. mnuFile_Click tests it against 0, and
 		' FormClosed sets it back to 0.

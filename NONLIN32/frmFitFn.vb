@@ -93,7 +93,7 @@ Friend Class frmFitFn
 
 			End If
 
-			store_FitFunc(JFitFunc, NTOT, NCON, IA, 1)
+			store_FitFunc(JFitFunc, NTOT, NCON, IA, iget)
 
 			'  Unload the form (and, consequently, hide it)
 
@@ -156,7 +156,7 @@ Friend Class frmFitFn
 			If txtPrm(K - 1).Text <> "" Then
 
 				AAUserInProgram = True
-				store_AAUser(AAUser, 0)
+				store_AAUser(AAUser, iput)
 
 				Exit For
 
@@ -167,7 +167,7 @@ Friend Class frmFitFn
 
 		If JFitFunc > 0 Then
 
-			store_FitFunc(JFitFunc, NTOT, NCON, IA, 0)
+			store_FitFunc(JFitFunc, NTOT, NCON, IA, iput)
 
 			FitFuncInProgram = True
 
@@ -186,11 +186,11 @@ Friend Class frmFitFn
 		Dim K As Short
 		Dim ErrCode As Short
 		Dim tempstr As String
-		store_FitFunc(JFitFunc, NTOT, NCON, IA, 1)
+		store_FitFunc(JFitFunc, NTOT, NCON, IA, iget)
 
 		If AAUserInProgram Then
 
-			store_AAUser(AAUser, 1)
+			store_AAUser(AAUser, iget)
 
 			For K = 1 To 5
 

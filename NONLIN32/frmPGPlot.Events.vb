@@ -36,15 +36,15 @@ Partial Friend Class frmPGPlot
         'UPGRADE_WARNING: Couldn't resolve default property of object MODE. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
         'UPGRADE_WARNING: Couldn't resolve default property of object imode. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
         'UPGRADE_WARNING: Couldn't resolve default property of object Yerr. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-        STOREDAT.store_mode(MODE, imode, Yerr, 1, False)
-        STOREDAT.store_npts(npts, 1)
-        STOREDAT.store_KM(KM, 1)
-        STOREDAT.store_xysig(X, Y, SIGMAY, KM, 1)
-        STOREDAT.store_chisq(CHISQ, 1)
+        STOREDAT.store_mode(MODE, imode, Yerr, iget, False)
+        STOREDAT.store_npts(npts, iget)
+        STOREDAT.store_KM(KM, iget)
+        STOREDAT.store_xysig(X, Y, SIGMAY, KM, iget)
+        STOREDAT.store_chisq(CHISQ, iget)
         ReDim YEbar(KM) ' four sigma error bar
         If XYErr Then
-            STOREDAT.store_modeX(imodeX, Xerr, 1, False)
-            STOREDAT.store_sigX(SIGMAX, KM, 1)
+            STOREDAT.store_modeX(imodeX, Xerr, iget, False)
+            STOREDAT.store_sigX(SIGMAX, KM, iget)
         Else
             ' Without X errors SIGMAX becomes KM + 1 zeros, so AutoscalePG below gets zero X
             ' errors rather than values left from an earlier data set.
@@ -69,13 +69,13 @@ Partial Friend Class frmPGPlot
         
 
         If UserYerrInProgram Then
-            STOREDAT.store_sigfile(sigfile, KM, 1)
+            STOREDAT.store_sigfile(sigfile, KM, iget)
         Else
             ReDim sigfile(KM)
         End If
 
         If UserXerrInProgram Then
-            STOREDAT.store_sigfileX(sigfileX, KM, 1)
+            STOREDAT.store_sigfileX(sigfileX, KM, iget)
         Else
             ReDim sigfileX(KM)
         End If
@@ -141,7 +141,7 @@ Partial Friend Class frmPGPlot
         ' With LockTL set, the user's title and labels are kept. Otherwise blank ones get
         ' placeholder text so the graph has a heading.
         If Not LockTL Then
-            STOREDAT.store_graph(title, XLabel, YLabel, XGrMin1, XGrMax1, YGrMin1, YGrMax1, 1)
+            STOREDAT.store_graph(title, XLabel, YLabel, XGrMin1, XGrMax1, YGrMin1, YGrMax1, iget)
 
             If Trim(title) = "" Then title = "graph title"
             If Trim(XLabel) = "" Then XLabel = "x axis"
@@ -204,8 +204,8 @@ Partial Friend Class frmPGPlot
             optPlotFF(1).Enabled = True
             optPlotFF(0).Checked = True ' always start with Yes
 
-            STOREDAT.store_FitFunc(JFitFunc, NTOT, NCON, IA, 1)
-            STOREDAT.store_FitParam(AA, Sigfia, 1)
+            STOREDAT.store_FitFunc(JFitFunc, NTOT, NCON, IA, iget)
+            STOREDAT.store_FitParam(AA, Sigfia, iget)
         Else
             PGPlotFitFunc = False
             optPlotFF(1).Checked = True ' No

@@ -348,14 +348,14 @@ Partial Friend Class frmPGPlot
 
         Call SavePGFile(DataFile2)
 
-        ' The current data set's mode, point count, KM and chi-square are copied into the
-        ' secondary slot (index 1), so that a new primary set can be read afterwards.
-        Call STOREDAT.store_mode(ModeSec, imodeSec, YerrSec, 1, False)
-        Call STOREDAT.store_npts(nptSec, 1)
-        Call STOREDAT.store_KM(KMSec, 1)
-        Call STOREDAT.store_chisq(ChisqSec, 1)
+        ' The current data set's mode, point count, KM and chi-square are fetched into the
+        ' secondary set's fields, so that a new primary set can be read afterwards.
+        Call STOREDAT.store_mode(ModeSec, imodeSec, YerrSec, iget, False)
+        Call STOREDAT.store_npts(nptSec, iget)
+        Call STOREDAT.store_KM(KMSec, iget)
+        Call STOREDAT.store_chisq(ChisqSec, iget)
         If (XYErr = True) Then
-            Call STOREDAT.store_modeX(imodeXSec, XErrSec, 1, False)
+            Call STOREDAT.store_modeX(imodeXSec, XErrSec, iget, False)
         End If
 
         ' Fit function options are copied and enabled only when a fit exists. Otherwise the
@@ -371,8 +371,8 @@ Partial Friend Class frmPGPlot
             optSecPlotFF(0).Enabled = True
             optSecPlotFF(1).Enabled = True
             optSecPlotFF(0).Checked = True
-            Call STOREDAT.store_FitFunc(JFitFuncSec, NTotSec, NCON, IA, 1)
-            Call STOREDAT.store_FitParam(AASec, Sigfia, 1)
+            Call STOREDAT.store_FitFunc(JFitFuncSec, NTotSec, NCON, IA, iget)
+            Call STOREDAT.store_FitParam(AASec, Sigfia, iget)
 
         Else
             pgSecPlotFitFunc = 0
