@@ -57,20 +57,20 @@ Module RptPrnt
 
             ' Cleared before saving, so a cancel left from an earlier pass cannot skip printing.
             CancelFitRptPrn = False
-            Call StorePrintParam(NumCopies, IBeginPage, IEndPage, IMaxPages, PrintRangeAll, CancelFitRptPrn, 0)
+            Call StorePrintParam(NumCopies, IBeginPage, IEndPage, IMaxPages, PrintRangeAll, CancelFitRptPrn, iput)
 
             frmPrintSet.ShowDialog()
 
             ' Read back after the dialog closes, so any values stored while it was open replace
             ' the caller's arguments.
-            Call StoreReloadPrint(ReloadPrint, 1)
-            Call StorePrintParam(NumCopies, IBeginPage, IEndPage, IMaxPages, PrintRangeAll, CancelFitRptPrn, 1)
+            Call StoreReloadPrint(ReloadPrint, iget)
+            Call StorePrintParam(NumCopies, IBeginPage, IEndPage, IMaxPages, PrintRangeAll, CancelFitRptPrn, iget)
 
             If ReloadPrint Then
                 ' The stored flag is cleared too, so the dialog reopens only if reload is asked
                 ' for again.
                 ReloadPrint = False
-                Call StoreReloadPrint(ReloadPrint, 0)
+                Call StoreReloadPrint(ReloadPrint, iput)
             Else
                 Exit Do
             End If

@@ -23,13 +23,13 @@ Friend Class frmPrintSet
 	Private Sub cmdCancel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdCancel.Click
 		' The cancel flag is set before storing, so the stored settings carry the cancel.
 		CancelFitRptPrn = True
-		Call RptPrnt.StorePrintParam(NumCopies, IBegin, IEnd, IMax, PrintRangeAll, CancelFitRptPrn, 0)
+		Call RptPrnt.StorePrintParam(NumCopies, IBegin, IEnd, IMax, PrintRangeAll, CancelFitRptPrn, iput)
 		Me.Close()
 		Me.Dispose()
 	End Sub
 	
     Private Sub cmdOK_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdOK.Click
-        Call RptPrnt.StorePrintParam(NumCopies, IBegin, IEnd, IMax, PrintRangeAll, CancelFitRptPrn, 0)
+        Call RptPrnt.StorePrintParam(NumCopies, IBegin, IEnd, IMax, PrintRangeAll, CancelFitRptPrn, iput)
         Me.Close()
 	End Sub
 	
@@ -37,8 +37,8 @@ Friend Class frmPrintSet
         ' The reload flag and the current settings are stored before this form is hidden and the
         ' printer dialog opens.
         ReloadPrint = True
-        Call RptPrnt.StoreReloadPrint(ReloadPrint, 0)
-        Call RptPrnt.StorePrintParam(NumCopies, IBegin, IEnd, IMax, PrintRangeAll, CancelFitRptPrn, 0)
+        Call RptPrnt.StoreReloadPrint(ReloadPrint, iput)
+        Call RptPrnt.StorePrintParam(NumCopies, IBegin, IEnd, IMax, PrintRangeAll, CancelFitRptPrn, iput)
         Me.Visible = False
         frmFit.vsPrn.PrintDialog(0)
         Me.Close()
@@ -51,9 +51,9 @@ Friend Class frmPrintSet
 
     Private Sub frmPrintSet_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         FormLoading = True
-        ' Load passes 1 as the last argument, and every other caller passes 0. The fields tested
-        ' below are the ones held after this call.
-        Call RptPrnt.StorePrintParam(NumCopies, IBegin, IEnd, IMax, PrintRangeAll, CancelFitRptPrn, 1)
+        ' Load passes iget as the last argument, and every other caller passes iput. The fields
+        ' tested below are the ones held after this call.
+        Call RptPrnt.StorePrintParam(NumCopies, IBegin, IEnd, IMax, PrintRangeAll, CancelFitRptPrn, iget)
 
         ' A report counts as one page when IMax is 1, or when "all" is chosen and IBegin is
         ' already the last page.
