@@ -649,10 +649,10 @@ FITERR:
 	Private Sub frmFit_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
 		Dim iret As Short
 		With Me
-			' WinHelp command 2 is HELP_QUIT, which closes any help window opened for this form.
+			' HELP_QUIT closes any help window opened for this form.
 			' Resetting FitDone makes the next activation show the blank page and the instruction
 			' label again.
-			iret = WinHelp(.Handle.ToInt32, "dummy", 2, 0)
+			iret = WinHelp(.Handle.ToInt32, "dummy", HELP_QUIT, 0)
 			FitDone = 0
 			frmHome.Show()
 		End With
@@ -683,7 +683,7 @@ FITERR:
 	Public Sub mnuExit_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuExit.Click
 		Dim iret As Short
 		With Me
-			iret = WinHelp(.Handle.ToInt32, "dummy", 2, 0)
+			iret = WinHelp(.Handle.ToInt32, "dummy", HELP_QUIT, 0)
 			Me.Close()
 		End With
 	End Sub

@@ -288,7 +288,7 @@ Friend Class frmFitFn
 	Private Sub frmFitFn_FormClosed(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
 		Dim ErrCode As Short
 
-		ErrCode = WinHelp(Me.Handle.ToInt32, "dummy", 2, 0)
+		ErrCode = WinHelp(Me.Handle.ToInt32, "dummy", HELP_QUIT, 0)
 
 	End Sub
  

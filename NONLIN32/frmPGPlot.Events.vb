@@ -588,7 +588,7 @@ ErrHandler:
 	Public Sub mnuHelpPGPLot_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuHelpPGPLot.Click
 		Dim I As Short
 		' removed which caused problems in VBDos.  See help in GSView.
-		I = WinHelp(frmHome.Handle.ToInt32(), VBFitPath & "PGPlot.hlp", 1, &H3C)
+		I = WinHelp(frmHome.Handle.ToInt32(), VBFitPath & "PGPlot.hlp", HELP_CONTEXT, &H3C)
 		
 	End Sub
 	
