@@ -92,11 +92,11 @@ Module RptPrnt
 
         MsgBox("Error " & Str(frmFit.vsPrn.Error))
 
-        If frmFit.vsPrn.Error = CType(6, VSPrinter8Lib.PrinterErrorSettings) Then
+        If frmFit.vsPrn.Error = VSPrinter8Lib.PrinterErrorSettings.paErrNoData Then
 
-            frmFit.vsPrn.Action = CType(7, VSPrinter8Lib.ActionSettings)
+            frmFit.vsPrn.Action = VSPrinter8Lib.ActionSettings.paActionAbortDoc
 
-        ElseIf frmFit.vsPrn.Error = CType(4, VSPrinter8Lib.PrinterErrorSettings) Then
+        ElseIf frmFit.vsPrn.Error = VSPrinter8Lib.PrinterErrorSettings.paErrNoPrinters Then
 
             Dim Msg1 As String
             Msg1 = "This error often means that no printer is installed" & vbCrLf
