@@ -450,9 +450,9 @@ Leave:
 				Else
 					' JQuadAlg is set to Jol on load, and only Jol or Lyb is ever assigned. Any
 					' other value would make this branch run no fit at all.
-					If JQuadAlg = 1 Then
+					If JQuadAlg = Jol Then
 						Call joliette(X(1), Y(1), SIGMAX(1), SIGMAY(1), npts, NTOT, AA(1), Sigfia(1), JFitFunc, CHISQ, pchi, yfit(1), KM, 10)
-					ElseIf JQuadAlg = 2 Then
+					ElseIf JQuadAlg = Lyb Then
 						Call lybanon(X(1), Y(1), SIGMAX(1), SIGMAY(1), npts, MODE, NTOT, NCON, JFitFunc, IA(1), KM, 10, yfit(1), AA(1), Sigfia(1), CHISQ, pchi)
 					End If
 				End If
@@ -1307,7 +1307,7 @@ ErrorHandler:
 	Private Sub vsPrn_MouseDownEvent(ByVal eventSender As System.Object, ByVal eventArgs As AxVSPrinter8Lib._IVSPrinterEvents_MouseDownEvent) Handles vsPrn.MouseDownEvent
 		' Button 2 is the right mouse button, and a shift value of 1 means the Shift key is held
 		' down.
-		If eventArgs.button = 2 And eventArgs.shift = 1 Then
+		If eventArgs.button = VB6.MouseButtonConstants.RightButton And eventArgs.shift = 1 Then
 			'Was the SHIFT+Right button clicked?
 			' toggle advanced mode
 			If ADV = True Then
