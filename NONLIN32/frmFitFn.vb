@@ -128,7 +128,7 @@ Friend Class frmFitFn
 
 		For K = 1 To NTOT
 
-			If chkPrm(K - 1).CheckState = 1 Then
+			If chkPrm(K - 1).CheckState = CheckState.Checked Then
 
 				IA(K) = 0
 				NCON = NCON + 1
@@ -276,7 +276,7 @@ Friend Class frmFitFn
 			' and never clears them.
 			If IA(K) = 0 Then
 
-				chkPrm(K - 1).CheckState = 1
+				chkPrm(K - 1).CheckState = CheckState.Checked
 
 			End If
 
