@@ -271,8 +271,8 @@ Leave:
 		Dim i, i1, i2 As Short
 		Dim sfunc As String
 		Dim func1, func2, func3, func4, func5, func6, func7, func8 As String
-		Dim funcx, funcz, func9, funcu, func10, funcs, frtnic, EtrFunc As String
-		Dim FullFunc As String
+		Dim funcx, funcz, func9, funcu, func10, funcs, funcExp3, funcExp1 As String
+		Dim funcExp2 As String
 		Dim ILeft As Short
 		Dim Left, Right, UserFunc As String
 		'********PRINT READABLE FITTING FUNCTION***************
@@ -300,11 +300,11 @@ Leave:
 		'SPECIAL INVERSE
 		funcx = "Special Inverse: Y = A + B/(X^2) + C/(X^4)"
 		'Exponential form #1
-		EtrFunc = "Exponential Form #1:  Y = A [exp(BX) - 1]"
+		funcExp1 = "Exponential Form #1:  Y = A [exp(BX) - 1]"
 		'Exponential form #2
-		FullFunc = "Exponential Form #2:  Y = A - (A - B) exp(CX)'"
+		funcExp2 = "Exponential Form #2:  Y = A - (A - B) exp(CX)'"
 		'Exponential form #3
-		frtnic = "Exponential Form #3:  Y = A exp(Bx) + C"
+		funcExp3 = "Exponential Form #3:  Y = A exp(Bx) + C"
 		'Special: Spectroscopy
 		funcz = "Special: Y = A*SQRT( (B*X - C)^2 + D^2)"
 		'REAL PART OF COMPLEX FUNCTION
@@ -343,11 +343,11 @@ Leave:
 			ElseIf JFitFunc = 3 Then
 				Func = func3
 			ElseIf JFitFunc = 4 Then
-				Func = EtrFunc
+				Func = funcExp1
 			ElseIf JFitFunc = 5 Then
-				Func = FullFunc
+				Func = funcExp2
 			ElseIf JFitFunc = 6 Then
-				Func = frtnic
+				Func = funcExp3
 			ElseIf JFitFunc = 7 Then
 				Func = funcu
 			ElseIf JFitFunc = 8 Then
