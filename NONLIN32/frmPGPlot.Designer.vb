@@ -210,7 +210,7 @@ Partial Class frmPGPlot
 		Me._optSize_1 = New System.Windows.Forms.RadioButton : Opt(optSize, 1, _optSize_1, fraSize, "Large (normal)")
 		Me.lblPSize = New System.Windows.Forms.Label : Put(fraHardCopy, lblPSize, 10, 100, 80, 18, "Point size:")
 		Me.cboPSize = New System.Windows.Forms.ComboBox : Put(fraHardCopy, cboPSize, 92, 98, 80, 21)
-		Me.lblFSzie = New System.Windows.Forms.Label : Put(fraHardCopy, lblFSzie, 10, 126, 80, 18, "Font size:")
+		Me.lblFSize = New System.Windows.Forms.Label : Put(fraHardCopy, lblFSize, 10, 126, 80, 18, "Font size:")
 		Me.cboFSize = New System.Windows.Forms.ComboBox : Put(fraHardCopy, cboFSize, 92, 124, 80, 21)
 		' tab 3: the note; lblPlot stands for the graph, lblNote is dragged on it
 		Me.fraAnnote = New System.Windows.Forms.GroupBox : Put(C1DockingTabPage3, fraAnnote, 2, 0, 618, 408)
