@@ -177,7 +177,7 @@ Partial Friend Class frmPGPlot
         Dim item As String
 
         Dim gsmain As String
-        Dim drives As Scripting.Folders
+        Dim subfolders As Scripting.Folders
         Dim mainfolder As Scripting.Folder
         Dim subfolder As Scripting.Folder
         Dim fso As Scripting.FileSystemObject
@@ -260,12 +260,12 @@ Partial Friend Class frmPGPlot
                         'now get to directory with latest version of gs
                         If (itest < 0) Then
                             mainfolder = fso.GetFolder(gspath)
-                            drives = mainfolder.SubFolders
+                            subfolders = mainfolder.SubFolders
                             gsmain = gspath
                             ' Every gs*.* subfolder overwrites gsdir and gspath. The one kept is
                             ' the last match in FileSystemObject's enumeration order, not
                             ' necessarily the highest version.
-                            For Each subfolder In drives
+                            For Each subfolder In subfolders
                                 item = item & subfolder.Name & vbCrLf
                                 If ((VB.Left(subfolder.Name, 2) = "gs") And (InStr(subfolder.Name, ".") > 0)) Then
                                     gsdir = gsmain & "\" & subfolder.Name
