@@ -66,7 +66,7 @@ Friend Class frmPrintSet
         vsbNumCopies.Maximum = 10
         ' A stored count of zero is shown as one copy.
         If NumCopies = 0 Then NumCopies = 1
-        txtNumCopies.Text = CInt(NumCopies)
+        txtNumCopies.Text = CStr(NumCopies)
         ' A vertical scroll bar has its minimum at the top, so the value is flipped to make "up"
         ' raise the count. With a maximum of 10, 3 copies gives a value of 10 - 3 + 1 = 8.
         vsbNumCopies.Value = vsbNumCopies.Maximum - NumCopies + 1
