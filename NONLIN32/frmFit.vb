@@ -97,23 +97,23 @@ Friend Class frmFit
 		xstat = 0
 		ystat = 0
 		errstat = 0
-		' A final argument of 1 fetches the stored values into this form's fields. Go passes 0
-		' when it stores results.
-		Call store_KM(KM, 1)
-		Call store_xysig(X, Y, SIGMAY, KM, 1)
+		' A final argument of iget fetches the stored values into this form's fields. Go passes
+		' iput when it stores results.
+		Call store_KM(KM, iget)
+		Call store_xysig(X, Y, SIGMAY, KM, iget)
 		' ReDim without Preserve clears any earlier fit values. Points are indexed from 1 to KM.
 		ReDim Sigfit(KM)
 		ReDim yfit(KM)
 		ReDim Resid(KM)
-		Call store_mode(MODE, imode, Yerr, 1, False)
-		Call store_npts(npts, 1)
-		Call store_FitFunc(JFitFunc, NTOT, NCON, IA, 1)
-		Call store_AAUser(AAUser, 1)
+		Call store_mode(MODE, imode, Yerr, iget, False)
+		Call store_npts(npts, iget)
+		Call store_FitFunc(JFitFunc, NTOT, NCON, IA, iget)
+		Call store_AAUser(AAUser, iget)
 		If XYErr Then
-			Call store_modeX(imodeX, Xerr, 1, False)
+			Call store_modeX(imodeX, Xerr, iget, False)
 			'Retrieve Xerrors with messages if mode indicates separate error array
 			'for each data point value.
-			Call store_sigX(SIGMAX, KM, 1)
+			Call store_sigX(SIGMAX, KM, iget)
 		End If
 		' Each check that jumps to Leave skips the rest of activation, including the reset of
 		' INumCalls and the window title.
@@ -271,8 +271,8 @@ Leave:
 		Dim i, i1, i2 As Short
 		Dim sfunc As String
 		Dim func1, func2, func3, func4, func5, func6, func7, func8 As String
-		Dim funcx, funcz, func9, funcu, func10, funcs, frtnic, EtrFunc As String
-		Dim FullFunc As String
+		Dim funcx, funcz, func9, funcu, func10, funcs, funcExp3, funcExp1 As String
+		Dim funcExp2 As String
 		Dim ILeft As Short
 		Dim Left, Right, UserFunc As String
 		'********PRINT READABLE FITTING FUNCTION***************
@@ -300,11 +300,11 @@ Leave:
 		'SPECIAL INVERSE
 		funcx = "Special Inverse: Y = A + B/(X^2) + C/(X^4)"
 		'Exponential form #1
-		EtrFunc = "Exponential Form #1:  Y = A [exp(BX) - 1]"
+		funcExp1 = "Exponential Form #1:  Y = A [exp(BX) - 1]"
 		'Exponential form #2
-		FullFunc = "Exponential Form #2:  Y = A - (A - B) exp(CX)'"
+		funcExp2 = "Exponential Form #2:  Y = A - (A - B) exp(CX)'"
 		'Exponential form #3
-		frtnic = "Exponential Form #3:  Y = A exp(Bx) + C"
+		funcExp3 = "Exponential Form #3:  Y = A exp(Bx) + C"
 		'Special: Spectroscopy
 		funcz = "Special: Y = A*SQRT( (B*X - C)^2 + D^2)"
 		'REAL PART OF COMPLEX FUNCTION
@@ -343,11 +343,11 @@ Leave:
 			ElseIf JFitFunc = 3 Then
 				Func = func3
 			ElseIf JFitFunc = 4 Then
-				Func = EtrFunc
+				Func = funcExp1
 			ElseIf JFitFunc = 5 Then
-				Func = FullFunc
+				Func = funcExp2
 			ElseIf JFitFunc = 6 Then
-				Func = frtnic
+				Func = funcExp3
 			ElseIf JFitFunc = 7 Then
 				Func = funcu
 			ElseIf JFitFunc = 8 Then
@@ -357,7 +357,7 @@ Leave:
 			ElseIf JFitFunc = 10 Then
 				Func = funcs
 			ElseIf JFitFunc = 11 Then
-				Call store_UserFunc(UserFunc, 1)
+				Call store_UserFunc(UserFunc, iget)
 				' Only the first line of a user function is shown. For "a1*x + a2" followed by a
 				' line break and more text, the part shown is "a1*x + a2".
 				ILeft = InStr(UserFunc, vbCrLf)
@@ -368,7 +368,7 @@ Leave:
 				End If
 				Func = "User-Defined: Y = " & Left & " (analytic derivatives)"
 			ElseIf JFitFunc = 12 Then
-				Call store_UserFunc(UserFunc, 1)
+				Call store_UserFunc(UserFunc, iget)
 				ILeft = InStr(UserFunc, vbCrLf)
 				If ILeft = 0 Then
 					Left = UserFunc
@@ -442,7 +442,7 @@ Leave:
 		If Program = "LIN" Then
 			If XYErr = True And XYFit Then
 				KMX = KM
-				Call store_sigX(SIGMAX, KM, 1)
+				Call store_sigX(SIGMAX, KM, iget)
 				'test to see if fitting function is one of the regular ones that
 				'LSLIN routines know about.
 				If JFitFunc <= 3 Then
@@ -450,9 +450,9 @@ Leave:
 				Else
 					' JQuadAlg is set to Jol on load, and only Jol or Lyb is ever assigned. Any
 					' other value would make this branch run no fit at all.
-					If JQuadAlg = 1 Then
+					If JQuadAlg = Jol Then
 						Call joliette(X(1), Y(1), SIGMAX(1), SIGMAY(1), npts, NTOT, AA(1), Sigfia(1), JFitFunc, CHISQ, pchi, yfit(1), KM, 10)
-					ElseIf JQuadAlg = 2 Then
+					ElseIf JQuadAlg = Lyb Then
 						Call lybanon(X(1), Y(1), SIGMAX(1), SIGMAY(1), npts, MODE, NTOT, NCON, JFitFunc, IA(1), KM, 10, yfit(1), AA(1), Sigfia(1), CHISQ, pchi)
 					End If
 				End If
@@ -490,8 +490,8 @@ Leave:
 			End If
 		Next i
 		'STORE CHISQ
-		Call store_chisq(CHISQ, 0)
-		Call store_FitParam(AA, Sigfia, 0)
+		Call store_chisq(CHISQ, iput)
+		Call store_FitParam(AA, Sigfia, iput)
 		Call Report(IPrn)
 		' Setting FitDone to -1 makes it read as True. mnuFile_Click tests it against 0, and
 		' FormClosed sets it back to 0.
@@ -649,10 +649,10 @@ FITERR:
 	Private Sub frmFit_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
 		Dim iret As Short
 		With Me
-			' WinHelp command 2 is HELP_QUIT, which closes any help window opened for this form.
+			' HELP_QUIT closes any help window opened for this form.
 			' Resetting FitDone makes the next activation show the blank page and the instruction
 			' label again.
-			iret = WinHelp(.Handle.ToInt32, "dummy", 2, 0)
+			iret = WinHelp(.Handle.ToInt32, "dummy", HELP_QUIT, 0)
 			FitDone = 0
 			frmHome.Show()
 		End With
@@ -683,7 +683,7 @@ FITERR:
 	Public Sub mnuExit_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuExit.Click
 		Dim iret As Short
 		With Me
-			iret = WinHelp(.Handle.ToInt32, "dummy", 2, 0)
+			iret = WinHelp(.Handle.ToInt32, "dummy", HELP_QUIT, 0)
 			Me.Close()
 		End With
 	End Sub
@@ -1307,7 +1307,7 @@ ErrorHandler:
 	Private Sub vsPrn_MouseDownEvent(ByVal eventSender As System.Object, ByVal eventArgs As AxVSPrinter8Lib._IVSPrinterEvents_MouseDownEvent) Handles vsPrn.MouseDownEvent
 		' Button 2 is the right mouse button, and a shift value of 1 means the Shift key is held
 		' down.
-		If eventArgs.button = 2 And eventArgs.shift = 1 Then
+		If eventArgs.button = VB6.MouseButtonConstants.RightButton And eventArgs.shift = 1 Then
 			'Was the SHIFT+Right button clicked?
 			' toggle advanced mode
 			If ADV = True Then

@@ -93,7 +93,7 @@ Friend Class frmFitFn
 
 			End If
 
-			store_FitFunc(JFitFunc, NTOT, NCON, IA, 1)
+			store_FitFunc(JFitFunc, NTOT, NCON, IA, iget)
 
 			'  Unload the form (and, consequently, hide it)
 
@@ -128,7 +128,7 @@ Friend Class frmFitFn
 
 		For K = 1 To NTOT
 
-			If chkPrm(K - 1).CheckState = 1 Then
+			If chkPrm(K - 1).CheckState = CheckState.Checked Then
 
 				IA(K) = 0
 				NCON = NCON + 1
@@ -156,7 +156,7 @@ Friend Class frmFitFn
 			If txtPrm(K - 1).Text <> "" Then
 
 				AAUserInProgram = True
-				store_AAUser(AAUser, 0)
+				store_AAUser(AAUser, iput)
 
 				Exit For
 
@@ -167,7 +167,7 @@ Friend Class frmFitFn
 
 		If JFitFunc > 0 Then
 
-			store_FitFunc(JFitFunc, NTOT, NCON, IA, 0)
+			store_FitFunc(JFitFunc, NTOT, NCON, IA, iput)
 
 			FitFuncInProgram = True
 
@@ -186,11 +186,11 @@ Friend Class frmFitFn
 		Dim K As Short
 		Dim ErrCode As Short
 		Dim tempstr As String
-		store_FitFunc(JFitFunc, NTOT, NCON, IA, 1)
+		store_FitFunc(JFitFunc, NTOT, NCON, IA, iget)
 
 		If AAUserInProgram Then
 
-			store_AAUser(AAUser, 1)
+			store_AAUser(AAUser, iget)
 
 			For K = 1 To 5
 
@@ -276,7 +276,7 @@ Friend Class frmFitFn
 			' and never clears them.
 			If IA(K) = 0 Then
 
-				chkPrm(K - 1).CheckState = 1
+				chkPrm(K - 1).CheckState = CheckState.Checked
 
 			End If
 
@@ -288,7 +288,7 @@ Friend Class frmFitFn
 	Private Sub frmFitFn_FormClosed(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
 		Dim ErrCode As Short
 
-		ErrCode = WinHelp(Me.Handle.ToInt32, "dummy", 2, 0)
+		ErrCode = WinHelp(Me.Handle.ToInt32, "dummy", HELP_QUIT, 0)
 
 	End Sub
  

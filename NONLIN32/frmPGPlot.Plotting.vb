@@ -85,15 +85,15 @@ Partial Friend Class frmPGPlot
         End If
 
         ' The program and file paths are quoted, so a folder name with a space stays one argument.
-        If (IPlotOut = 2) Then
+        If (IPlotOut = IScreen) Then
             myret = Shell("""" & GS & "pgplot.exe"" wv """ & CfgFile & """", AppWinStyle.NormalFocus)
-        ElseIf (IPlotOut = 1) Then
+        ElseIf (IPlotOut = IPostscript) Then
             ' Mode 1 does not wait. This method returns while pgplot.exe may still be writing the
             ' file.
             myret = Shell("""" & GS & "pgplot.exe"" ps """ & CfgFile & """", AppWinStyle.MinimizedNoFocus)
-        ElseIf (IPlotOut = 3) Then
+        ElseIf (IPlotOut = IPSPrint) Then
             Call ShellWait("""" & GS & "pgplot.exe"" ps """ & CfgFile & """")
-        ElseIf (IPlotOut = 4) Then
+        ElseIf (IPlotOut = IGSView) Then
             Call FindGS(GSPath, GSDir)
             If (Len(GSPath) <> 0) Then
                 ' The viewer is pointed at pgtemp.ps in the temp folder. The "ps" run of
@@ -109,7 +109,7 @@ Partial Friend Class frmPGPlot
                 End If
                 strtmp = strtmp & "can't find GSView."
             End If
-        ElseIf (IPlotOut = 5) Then
+        ElseIf (IPlotOut = IGhost) Then
             Call FindGS(GSPath, GSDir)
             If (Len(GSPath) <> 0) Then
                 ' -I adds the Ghostscript folder to the search path. mswinpr2 sends output to a
@@ -140,11 +140,11 @@ Partial Friend Class frmPGPlot
         Dim ret As Integer
 
         startinfo.cb = Len(startinfo)
-        startinfo.dwFlags = 1
+        startinfo.dwFlags = STARTF_USESHOWWINDOW
 
         ' dwFlags = 1 (STARTF_USESHOWWINDOW) makes CreateProcess honour wShowWindow = 6
         ' (SW_MINIMIZE), so pgplot runs minimized.
-        startinfo.wShowWindow = 6
+        startinfo.wShowWindow = SW_MINIMIZE
         ret = CreateProcess(0, cmdline, 0,
                            0, 1, NORMAL_PRIORITY_CLASS,
                            0, 0, startinfo, procinfo)
@@ -154,7 +154,7 @@ Partial Friend Class frmPGPlot
             ' Waiting with -1 (INFINITE) blocks this form until pgplot.exe exits. Callers depend
             ' on this so that pgtemp.ps is complete before GSView, Ghostscript or the print dialog
             ' opens it.
-            ret = WaitForSingleObject(procinfo.hProcess, -1)
+            ret = WaitForSingleObject(procinfo.hProcess, INFINITE)
             ' Both the thread and process handles from CreateProcess must be closed, or they stay
             ' open for the life of this program.
             ret = CloseHandle(procinfo.hThread)
@@ -177,7 +177,7 @@ Partial Friend Class frmPGPlot
         Dim item As String
 
         Dim gsmain As String
-        Dim drives As Scripting.Folders
+        Dim subfolders As Scripting.Folders
         Dim mainfolder As Scripting.Folder
         Dim subfolder As Scripting.Folder
         Dim fso As Scripting.FileSystemObject
@@ -209,7 +209,7 @@ Partial Friend Class frmPGPlot
                 drivetype = GetDriveType(drivename)
                 ' Only types 3 (fixed) and 4 (remote) are searched. Removable and CD drives are
                 ' skipped, so they never cause a wait or a not-ready error.
-                If ((drivetype = 3) Or (drivetype = 4)) Then
+                If ((drivetype = DRIVE_FIXED) Or (drivetype = DRIVE_REMOTE)) Then
                     If ((GSV)) Then
 
 
@@ -260,12 +260,12 @@ Partial Friend Class frmPGPlot
                         'now get to directory with latest version of gs
                         If (itest < 0) Then
                             mainfolder = fso.GetFolder(gspath)
-                            drives = mainfolder.SubFolders
+                            subfolders = mainfolder.SubFolders
                             gsmain = gspath
                             ' Every gs*.* subfolder overwrites gsdir and gspath. The one kept is
                             ' the last match in FileSystemObject's enumeration order, not
                             ' necessarily the highest version.
-                            For Each subfolder In drives
+                            For Each subfolder In subfolders
                                 item = item & subfolder.Name & vbCrLf
                                 If ((VB.Left(subfolder.Name, 2) = "gs") And (InStr(subfolder.Name, ".") > 0)) Then
                                     gsdir = gsmain & "\" & subfolder.Name
@@ -348,14 +348,14 @@ Partial Friend Class frmPGPlot
 
         Call SavePGFile(DataFile2)
 
-        ' The current data set's mode, point count, KM and chi-square are copied into the
-        ' secondary slot (index 1), so that a new primary set can be read afterwards.
-        Call STOREDAT.store_mode(ModeSec, imodeSec, YerrSec, 1, False)
-        Call STOREDAT.store_npts(nptSec, 1)
-        Call STOREDAT.store_KM(KMSec, 1)
-        Call STOREDAT.store_chisq(ChisqSec, 1)
+        ' The current data set's mode, point count, KM and chi-square are fetched into the
+        ' secondary set's fields, so that a new primary set can be read afterwards.
+        Call STOREDAT.store_mode(ModeSec, imodeSec, YerrSec, iget, False)
+        Call STOREDAT.store_npts(nptSec, iget)
+        Call STOREDAT.store_KM(KMSec, iget)
+        Call STOREDAT.store_chisq(ChisqSec, iget)
         If (XYErr = True) Then
-            Call STOREDAT.store_modeX(imodeXSec, XErrSec, 1, False)
+            Call STOREDAT.store_modeX(imodeXSec, XErrSec, iget, False)
         End If
 
         ' Fit function options are copied and enabled only when a fit exists. Otherwise the
@@ -371,8 +371,8 @@ Partial Friend Class frmPGPlot
             optSecPlotFF(0).Enabled = True
             optSecPlotFF(1).Enabled = True
             optSecPlotFF(0).Checked = True
-            Call STOREDAT.store_FitFunc(JFitFuncSec, NTotSec, NCON, IA, 1)
-            Call STOREDAT.store_FitParam(AASec, Sigfia, 1)
+            Call STOREDAT.store_FitFunc(JFitFuncSec, NTotSec, NCON, IA, iget)
+            Call STOREDAT.store_FitParam(AASec, Sigfia, iget)
 
         Else
             pgSecPlotFitFunc = 0
@@ -419,7 +419,7 @@ Partial Friend Class frmPGPlot
         ' When XYErr and ModeXSet hold but imodeXSec does not qualify, the X error bar controls
         ' keep whatever state they had before.
         If ((XYErr And ModeXSet)) Then
-            If (imodeXSec = 1 Or imodeXSec = 2 Or imodeXSec = 3 And UserXerrInProgram) Then
+            If (imodeXSec = ModeXPercent Or imodeXSec = ModeXConst Or imodeXSec = 3 And UserXerrInProgram) Then
 
                 fraSecXEbars.Enabled = True
                 For i = 0 To 2
@@ -463,14 +463,14 @@ Partial Friend Class frmPGPlot
             ' The seventh argument is 1 for Y in mode 2 and for both axes in mode 3. Any other
             ' LocalLinLog leaves the ranges unchanged. Y is scaled with Sigfit, not SIGMAY.
             If (LocalLinLog = 1) Then
-                Call AutoscalePG(X, SIGMAX, npts, KM, XGrMin, XGrMax, 0, ebarX)
-                Call AutoscalePG(Y, Sigfit, npts, KM, YGrMin, YGrMax, 0, ebarY)
+                Call AutoscalePG(X, SIGMAX, npts, KM, XGrMin, XGrMax, LinScale, ebarX)
+                Call AutoscalePG(Y, Sigfit, npts, KM, YGrMin, YGrMax, LinScale, ebarY)
             ElseIf (LocalLinLog = 2) Then
-                Call AutoscalePG(X, SIGMAX, npts, KM, XGrMin, XGrMax, 0, ebarX)
-                Call AutoscalePG(Y, Sigfit, npts, KM, YGrMin, YGrMax, 1, ebarY)
+                Call AutoscalePG(X, SIGMAX, npts, KM, XGrMin, XGrMax, LinScale, ebarX)
+                Call AutoscalePG(Y, Sigfit, npts, KM, YGrMin, YGrMax, LogScale, ebarY)
             ElseIf (LocalLinLog = 3) Then
-                Call AutoscalePG(X, SIGMAX, npts, KM, XGrMin, XGrMax, 1, ebarX)
-                Call AutoscalePG(Y, Sigfit, npts, KM, YGrMin, YGrMax, 1, ebarY)
+                Call AutoscalePG(X, SIGMAX, npts, KM, XGrMin, XGrMax, LogScale, ebarX)
+                Call AutoscalePG(Y, Sigfit, npts, KM, YGrMin, YGrMax, LogScale, ebarY)
             End If
         End If
 
@@ -518,7 +518,7 @@ Partial Friend Class frmPGPlot
         XNotePos = (lblNote.Left - lblPlot.Left) / lblPlot.Width
         YNotePos = 1 - (lblNote.Top - lblPlot.Top) / lblPlot.Height
         n = 0
-        n = n + 1 : c(n) = "psfile=" & IIf(IPlotOut = 1, PSFile, GetTempDir() & "pgtemp.ps")
+        n = n + 1 : c(n) = "psfile=" & IIf(IPlotOut = IPostscript, PSFile, GetTempDir() & "pgtemp.ps")
         n = n + 1 : c(n) = "data=" & DataFile
         If (PlotSecDataSet) Then n = n + 1 : c(n) = "data2=" & DataFile2
         n = n + 1 : c(n) = "title=" & title
@@ -665,22 +665,22 @@ Partial Friend Class frmPGPlot
     Private Sub cboXMTicks_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cboXMTicks.SelectedIndexChanged
         Select Case cboXMTicks.SelectedIndex
             Case 0
-                MinorTickX = 0
+                MinorTickX = MinorTickAuto
             Case 1
-                MinorTickX = 1
+                MinorTickX = MinorTickOn
             Case 2
-                MinorTickX = 2
+                MinorTickX = MinorTickOff
         End Select
     End Sub
 
     Private Sub cboYMTicks_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cboYMTicks.SelectedIndexChanged
         Select Case cboYMTicks.SelectedIndex
             Case 0
-                MinorTickY = 0
+                MinorTickY = MinorTickAuto
             Case 1
-                MinorTickY = 1
+                MinorTickY = MinorTickOn
             Case 2
-                MinorTickY = 2
+                MinorTickY = MinorTickOff
         End Select
     End Sub
 
@@ -755,9 +755,9 @@ Partial Friend Class frmPGPlot
         ' Ghostscript printing takes priority over GSView. If neither flag is set, the button does
         ' nothing.
         If ((Ghost)) Then
-            Call PGPlot(5)
+            Call PGPlot(IGhost)
         ElseIf ((GSV)) Then
-            Call PGPlot(4)
+            Call PGPlot(IGSView)
         End If
     End Sub
 
@@ -777,7 +777,7 @@ Partial Friend Class frmPGPlot
             Exit Sub
         Else
             PSFile = cmDlgPGSave.FileName
-            Call PGPlot(1)
+            Call PGPlot(IPostscript)
         End If
         Exit Sub
 
@@ -797,7 +797,7 @@ myerr:
     Private Sub cmdPSPrint_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdPSPrint.Click
 
         ' Mode 3 waits for pgplot, so the PostScript file exists before the print dialog opens.
-        Call PGPlot(3)
+        Call PGPlot(IPSPrint)
         frmPrintPS.ShowDialog()
 
     End Sub
@@ -809,7 +809,7 @@ myerr:
             vsElasticInfo.Visible = 0
             ScreenPlotEnterPressed = False
         Else
-            Call PGPlot(2)
+            Call PGPlot(IScreen)
         End If
     End Sub
 

@@ -36,15 +36,15 @@ Partial Friend Class frmPGPlot
         'UPGRADE_WARNING: Couldn't resolve default property of object MODE. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
         'UPGRADE_WARNING: Couldn't resolve default property of object imode. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
         'UPGRADE_WARNING: Couldn't resolve default property of object Yerr. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-        STOREDAT.store_mode(MODE, imode, Yerr, 1, False)
-        STOREDAT.store_npts(npts, 1)
-        STOREDAT.store_KM(KM, 1)
-        STOREDAT.store_xysig(X, Y, SIGMAY, KM, 1)
-        STOREDAT.store_chisq(CHISQ, 1)
+        STOREDAT.store_mode(MODE, imode, Yerr, iget, False)
+        STOREDAT.store_npts(npts, iget)
+        STOREDAT.store_KM(KM, iget)
+        STOREDAT.store_xysig(X, Y, SIGMAY, KM, iget)
+        STOREDAT.store_chisq(CHISQ, iget)
         ReDim YEbar(KM) ' four sigma error bar
         If XYErr Then
-            STOREDAT.store_modeX(imodeX, Xerr, 1, False)
-            STOREDAT.store_sigX(SIGMAX, KM, 1)
+            STOREDAT.store_modeX(imodeX, Xerr, iget, False)
+            STOREDAT.store_sigX(SIGMAX, KM, iget)
         Else
             ' Without X errors SIGMAX becomes KM + 1 zeros, so AutoscalePG below gets zero X
             ' errors rather than values left from an earlier data set.
@@ -69,13 +69,13 @@ Partial Friend Class frmPGPlot
         
 
         If UserYerrInProgram Then
-            STOREDAT.store_sigfile(sigfile, KM, 1)
+            STOREDAT.store_sigfile(sigfile, KM, iget)
         Else
             ReDim sigfile(KM)
         End If
 
         If UserXerrInProgram Then
-            STOREDAT.store_sigfileX(sigfileX, KM, 1)
+            STOREDAT.store_sigfileX(sigfileX, KM, iget)
         Else
             ReDim sigfileX(KM)
         End If
@@ -113,7 +113,7 @@ Partial Friend Class frmPGPlot
         ' If X errors and the X mode are set but imodeX matches none of the cases below, the frame
         ' and pgXEbarOn keep whatever state they had.
         If XYErr And ModeXSet Then
-            If imodeX = 1 Or imodeX = 2 Or (imodeX = 3 And UserXerrInProgram) Then
+            If imodeX = ModeXPercent Or imodeX = ModeXConst Or (imodeX = 3 And UserXerrInProgram) Then
                 fraXEbars.Enabled = True
                 For i = 0 To 2
                     optXEbars(i).Enabled = True
@@ -141,7 +141,7 @@ Partial Friend Class frmPGPlot
         ' With LockTL set, the user's title and labels are kept. Otherwise blank ones get
         ' placeholder text so the graph has a heading.
         If Not LockTL Then
-            STOREDAT.store_graph(title, XLabel, YLabel, XGrMin1, XGrMax1, YGrMin1, YGrMax1, 1)
+            STOREDAT.store_graph(title, XLabel, YLabel, XGrMin1, XGrMax1, YGrMin1, YGrMax1, iget)
 
             If Trim(title) = "" Then title = "graph title"
             If Trim(XLabel) = "" Then XLabel = "x axis"
@@ -175,18 +175,18 @@ Partial Friend Class frmPGPlot
             End If
             ' Linear
             If PGLinLog = 1 Then
-                AutoscalePG(X, SIGMAX, npts, KM, XGrMin, XGrMax, 0, ebarX)
-                AutoscalePG(Y, Sigfit, npts, KM, YGrMin, YGrMax, 0, ebarY)
+                AutoscalePG(X, SIGMAX, npts, KM, XGrMin, XGrMax, LinScale, ebarX)
+                AutoscalePG(Y, Sigfit, npts, KM, YGrMin, YGrMax, LinScale, ebarY)
                 optGrTyp(0).Checked = True
                 ' SemiLog
             ElseIf PGLinLog = 2 Then
-                AutoscalePG(X, SIGMAX, npts, KM, XGrMin, XGrMax, 0, ebarX)
-                AutoscalePG(Y, Sigfit, npts, KM, YGrMin, YGrMax, 1, ebarY)
+                AutoscalePG(X, SIGMAX, npts, KM, XGrMin, XGrMax, LinScale, ebarX)
+                AutoscalePG(Y, Sigfit, npts, KM, YGrMin, YGrMax, LogScale, ebarY)
                 optGrTyp(1).Checked = True
                 'LogLog
             ElseIf PGLinLog = 3 Then
-                AutoscalePG(X, SIGMAX, npts, KM, XGrMin, XGrMax, 1, ebarX)
-                AutoscalePG(Y, Sigfit, npts, KM, YGrMin, YGrMax, 1, ebarY)
+                AutoscalePG(X, SIGMAX, npts, KM, XGrMin, XGrMax, LogScale, ebarX)
+                AutoscalePG(Y, Sigfit, npts, KM, YGrMin, YGrMax, LogScale, ebarY)
                 optGrTyp(2).Checked = True
             End If
             LocalLinLog = PGLinLog
@@ -204,8 +204,8 @@ Partial Friend Class frmPGPlot
             optPlotFF(1).Enabled = True
             optPlotFF(0).Checked = True ' always start with Yes
 
-            STOREDAT.store_FitFunc(JFitFunc, NTOT, NCON, IA, 1)
-            STOREDAT.store_FitParam(AA, Sigfia, 1)
+            STOREDAT.store_FitFunc(JFitFunc, NTOT, NCON, IA, iget)
+            STOREDAT.store_FitParam(AA, Sigfia, iget)
         Else
             PGPlotFitFunc = False
             optPlotFF(1).Checked = True ' No
@@ -313,8 +313,8 @@ Partial Friend Class frmPGPlot
 
         LockTL = False
         LockR = False
-        MinorTickX = 0
-        MinorTickY = 0
+        MinorTickX = MinorTickAuto
+        MinorTickY = MinorTickAuto
         ' The item order gives the index: Automatic 0, On 1, Off 2.
         cboXMTicks.Items.Insert(0, "Automatic")
         cboXMTicks.Items.Insert(1, "On")
@@ -396,8 +396,8 @@ Partial Friend Class frmPGPlot
         ' The EBar option
         IEbarSkip = 1
         ' paper orientation
-        KOrient = 0
-        KSize = 0
+        KOrient = KLandscape
+        KSize = KSmall
         optOrient(1).Checked = True
         optSize(1).Checked = True ' normal
         strInfo = "See More Options tab for additional " & _
@@ -435,7 +435,7 @@ Partial Friend Class frmPGPlot
         frmHome.Show()
     End Sub
 #End Region
-#Region "Screen Orientation Selection (Annotate Note)"
+#Region "Annotate Note"
 	''' <summary>
 	''' The click point inside the note is kept as a negative offset, so MouseMove can place the
 	''' note's corner with the grabbed point still under the cursor.
@@ -542,7 +542,7 @@ Partial Friend Class frmPGPlot
 		SavePGFile(DatFileName)
 		' Config screen .cfg is always a configuration file
 		' the legend picture is LB file -- not currently used by PGPlot
-		Me.SaveCfg(DatFileName, LBFileName, FileName, 2)
+		Me.SaveCfg(DatFileName, LBFileName, FileName, IScreen)
 
 		Exit Sub
 ErrHandler: 
@@ -588,7 +588,7 @@ ErrHandler:
 	Public Sub mnuHelpPGPLot_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuHelpPGPLot.Click
 		Dim I As Short
 		' removed which caused problems in VBDos.  See help in GSView.
-		I = WinHelp(frmHome.Handle.ToInt32(), VBFitPath & "PGPlot.hlp", 1, &H3C)
+		I = WinHelp(frmHome.Handle.ToInt32(), VBFitPath & "PGPlot.hlp", HELP_CONTEXT, &H3C)
 		
 	End Sub
 	
@@ -617,7 +617,7 @@ ErrHandler:
         Me.Hide()
     End Sub
 #End Region
-#Region "Error Bar Options"
+#Region "Option Buttons"
     Private Sub optEBarOpt_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles optEBarOpt.CheckedChanged
         If eventSender.Checked Then
 
