@@ -3,7 +3,7 @@ Partial Class frmPGPlot
 	Public WithEvents vsElasticInfo As System.Windows.Forms.TextBox
 	Public WithEvents lblLockTL As System.Windows.Forms.Label
 	Public WithEvents lblXMTick As System.Windows.Forms.Label
-	Public WithEvents lblFSzie As System.Windows.Forms.Label
+	Public WithEvents lblFSize As System.Windows.Forms.Label
 	Public WithEvents lblPSize As System.Windows.Forms.Label
 	Public WithEvents lblFont As System.Windows.Forms.Label
 	Public WithEvents lblPoint As System.Windows.Forms.Label
